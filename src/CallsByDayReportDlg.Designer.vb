@@ -1,0 +1,518 @@
+Partial Class CallsByDayReportDlg
+#Region " Windows Form Designer generated code "
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <Global.System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Dim UltraTab3 As Infragistics.Win.UltraWinTabControl.UltraTab = New Infragistics.Win.UltraWinTabControl.UltraTab
+        Dim UltraTab4 As Infragistics.Win.UltraWinTabControl.UltraTab = New Infragistics.Win.UltraWinTabControl.UltraTab
+        Dim UltraTab5 As Infragistics.Win.UltraWinTabControl.UltraTab = New Infragistics.Win.UltraWinTabControl.UltraTab
+        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(CallsByDayReportDlg))
+        Me.UltraTabPageControl1 = New Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+        Me.cdteDatesTo = New C1.Win.C1Input.C1DateEdit
+        Me.cdteDatesFrom = New C1.Win.C1Input.C1DateEdit
+        Me.cboToHours = New System.Windows.Forms.ComboBox
+        Me.cboFromHours = New System.Windows.Forms.ComboBox
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.optDetail = New System.Windows.Forms.RadioButton
+        Me.optSummary = New System.Windows.Forms.RadioButton
+        Me.UltraTabPageControl2 = New Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+        Me.chkTable = New System.Windows.Forms.CheckBox
+        Me.chkDepartureTime = New System.Windows.Forms.CheckBox
+        Me.chkSeatingTime = New System.Windows.Forms.CheckBox
+        Me.chkArrivalTime = New System.Windows.Forms.CheckBox
+        Me.Label23 = New System.Windows.Forms.Label
+        Me.chkPhoneNumber = New System.Windows.Forms.CheckBox
+        Me.chkStatus = New System.Windows.Forms.CheckBox
+        Me.chkGroupSize = New System.Windows.Forms.CheckBox
+        Me.chkLastName = New System.Windows.Forms.CheckBox
+        Me.chkFirstName = New System.Windows.Forms.CheckBox
+        Me.UltraTabPageControl3 = New Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+        Me.cnedRightMargin = New C1.Win.C1Input.C1NumericEdit
+        Me.Label31 = New System.Windows.Forms.Label
+        Me.cnedLeftMargin = New C1.Win.C1Input.C1NumericEdit
+        Me.Label30 = New System.Windows.Forms.Label
+        Me.cnedBottomMargin = New C1.Win.C1Input.C1NumericEdit
+        Me.Label29 = New System.Windows.Forms.Label
+        Me.cnedTopMargin = New C1.Win.C1Input.C1NumericEdit
+        Me.Label28 = New System.Windows.Forms.Label
+        Me.Label26 = New System.Windows.Forms.Label
+        Me.Label27 = New System.Windows.Forms.Label
+        Me.Label25 = New System.Windows.Forms.Label
+        Me.Label24 = New System.Windows.Forms.Label
+        Me.UltraTabControl1 = New Infragistics.Win.UltraWinTabControl.UltraTabControl
+        Me.UltraTabSharedControlsPage1 = New Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+        Me.btnGenerate = New System.Windows.Forms.Button
+        Me.btnCancel = New System.Windows.Forms.Button
+        Me.UltraTabPageControl1.SuspendLayout()
+        CType(Me.cdteDatesTo, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cdteDatesFrom, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.UltraTabPageControl2.SuspendLayout()
+        Me.UltraTabPageControl3.SuspendLayout()
+        CType(Me.cnedRightMargin, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cnedLeftMargin, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cnedBottomMargin, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cnedTopMargin, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.UltraTabControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.UltraTabControl1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'UltraTabPageControl1
+        '
+        Me.UltraTabPageControl1.Controls.Add(Me.cdteDatesTo)
+        Me.UltraTabPageControl1.Controls.Add(Me.cdteDatesFrom)
+        Me.UltraTabPageControl1.Controls.Add(Me.cboToHours)
+        Me.UltraTabPageControl1.Controls.Add(Me.cboFromHours)
+        Me.UltraTabPageControl1.Controls.Add(Me.Label3)
+        Me.UltraTabPageControl1.Controls.Add(Me.Label2)
+        Me.UltraTabPageControl1.Controls.Add(Me.Label1)
+        Me.UltraTabPageControl1.Controls.Add(Me.optDetail)
+        Me.UltraTabPageControl1.Controls.Add(Me.optSummary)
+        Me.UltraTabPageControl1.Location = New System.Drawing.Point(1, 23)
+        Me.UltraTabPageControl1.Name = "UltraTabPageControl1"
+        Me.UltraTabPageControl1.Size = New System.Drawing.Size(334, 314)
+        '
+        'cdteDatesTo
+        '
+        Me.cdteDatesTo.Calendar.CalendarDimensions = New System.Drawing.Size(1, 2)
+        Me.cdteDatesTo.Calendar.ScrollChange = 1
+        Me.cdteDatesTo.Calendar.ShowClearButton = False
+        Me.cdteDatesTo.Calendar.ShowTodayButton = False
+        Me.cdteDatesTo.Calendar.ShowTodayCircle = False
+        Me.cdteDatesTo.CustomFormat = "dd MMM yyyy"
+        Me.cdteDatesTo.FormatType = C1.Win.C1Input.FormatTypeEnum.CustomFormat
+        Me.cdteDatesTo.Location = New System.Drawing.Point(68, 48)
+        Me.cdteDatesTo.Name = "cdteDatesTo"
+        Me.cdteDatesTo.Size = New System.Drawing.Size(104, 20)
+        Me.cdteDatesTo.TabIndex = 85
+        Me.cdteDatesTo.Tag = Nothing
+        Me.cdteDatesTo.VisibleButtons = C1.Win.C1Input.DropDownControlButtonFlags.DropDown
+        '
+        'cdteDatesFrom
+        '
+        Me.cdteDatesFrom.Calendar.CalendarDimensions = New System.Drawing.Size(1, 2)
+        Me.cdteDatesFrom.Calendar.ScrollChange = 1
+        Me.cdteDatesFrom.Calendar.ShowClearButton = False
+        Me.cdteDatesFrom.Calendar.ShowTodayButton = False
+        Me.cdteDatesFrom.Calendar.ShowTodayCircle = False
+        Me.cdteDatesFrom.CustomFormat = "dd MMM yyyy"
+        Me.cdteDatesFrom.FormatType = C1.Win.C1Input.FormatTypeEnum.CustomFormat
+        Me.cdteDatesFrom.Location = New System.Drawing.Point(68, 16)
+        Me.cdteDatesFrom.Name = "cdteDatesFrom"
+        Me.cdteDatesFrom.Size = New System.Drawing.Size(104, 20)
+        Me.cdteDatesFrom.TabIndex = 84
+        Me.cdteDatesFrom.Tag = Nothing
+        Me.cdteDatesFrom.VisibleButtons = C1.Win.C1Input.DropDownControlButtonFlags.DropDown
+        '
+        'cboToHours
+        '
+        Me.cboToHours.Location = New System.Drawing.Point(188, 48)
+        Me.cboToHours.Name = "cboToHours"
+        Me.cboToHours.Size = New System.Drawing.Size(80, 21)
+        Me.cboToHours.TabIndex = 27
+        Me.cboToHours.Text = "ComboBox2"
+        '
+        'cboFromHours
+        '
+        Me.cboFromHours.Location = New System.Drawing.Point(188, 16)
+        Me.cboFromHours.Name = "cboFromHours"
+        Me.cboFromHours.Size = New System.Drawing.Size(80, 21)
+        Me.cboFromHours.TabIndex = 26
+        Me.cboFromHours.Text = "ComboBox1"
+        '
+        'Label3
+        '
+        Me.Label3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label3.Location = New System.Drawing.Point(12, 80)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(310, 1)
+        Me.Label3.TabIndex = 25
+        '
+        'Label2
+        '
+        Me.Label2.BackColor = System.Drawing.Color.Transparent
+        Me.Label2.Location = New System.Drawing.Point(20, 48)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(48, 16)
+        Me.Label2.TabIndex = 24
+        Me.Label2.Text = "To:"
+        '
+        'Label1
+        '
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.Location = New System.Drawing.Point(20, 16)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(48, 16)
+        Me.Label1.TabIndex = 23
+        Me.Label1.Text = "From:"
+        '
+        'optDetail
+        '
+        Me.optDetail.BackColor = System.Drawing.Color.Transparent
+        Me.optDetail.Location = New System.Drawing.Point(20, 116)
+        Me.optDetail.Name = "optDetail"
+        Me.optDetail.Size = New System.Drawing.Size(264, 24)
+        Me.optDetail.TabIndex = 20
+        Me.optDetail.Text = "Detail"
+        '
+        'optSummary
+        '
+        Me.optSummary.BackColor = System.Drawing.Color.Transparent
+        Me.optSummary.Location = New System.Drawing.Point(20, 92)
+        Me.optSummary.Name = "optSummary"
+        Me.optSummary.Size = New System.Drawing.Size(264, 24)
+        Me.optSummary.TabIndex = 19
+        Me.optSummary.Text = "Summary"
+        '
+        'UltraTabPageControl2
+        '
+        Me.UltraTabPageControl2.Controls.Add(Me.chkTable)
+        Me.UltraTabPageControl2.Controls.Add(Me.chkDepartureTime)
+        Me.UltraTabPageControl2.Controls.Add(Me.chkSeatingTime)
+        Me.UltraTabPageControl2.Controls.Add(Me.chkArrivalTime)
+        Me.UltraTabPageControl2.Controls.Add(Me.Label23)
+        Me.UltraTabPageControl2.Controls.Add(Me.chkPhoneNumber)
+        Me.UltraTabPageControl2.Controls.Add(Me.chkStatus)
+        Me.UltraTabPageControl2.Controls.Add(Me.chkGroupSize)
+        Me.UltraTabPageControl2.Controls.Add(Me.chkLastName)
+        Me.UltraTabPageControl2.Controls.Add(Me.chkFirstName)
+        Me.UltraTabPageControl2.Location = New System.Drawing.Point(-10000, -10000)
+        Me.UltraTabPageControl2.Name = "UltraTabPageControl2"
+        Me.UltraTabPageControl2.Size = New System.Drawing.Size(334, 314)
+        '
+        'chkTable
+        '
+        Me.chkTable.BackColor = System.Drawing.Color.Transparent
+        Me.chkTable.Location = New System.Drawing.Point(16, 96)
+        Me.chkTable.Name = "chkTable"
+        Me.chkTable.Size = New System.Drawing.Size(192, 20)
+        Me.chkTable.TabIndex = 73
+        Me.chkTable.Text = "Table"
+        '
+        'chkDepartureTime
+        '
+        Me.chkDepartureTime.BackColor = System.Drawing.Color.Transparent
+        Me.chkDepartureTime.Location = New System.Drawing.Point(16, 216)
+        Me.chkDepartureTime.Name = "chkDepartureTime"
+        Me.chkDepartureTime.Size = New System.Drawing.Size(192, 20)
+        Me.chkDepartureTime.TabIndex = 72
+        Me.chkDepartureTime.Text = "Departure Time"
+        '
+        'chkSeatingTime
+        '
+        Me.chkSeatingTime.BackColor = System.Drawing.Color.Transparent
+        Me.chkSeatingTime.Location = New System.Drawing.Point(16, 192)
+        Me.chkSeatingTime.Name = "chkSeatingTime"
+        Me.chkSeatingTime.Size = New System.Drawing.Size(192, 20)
+        Me.chkSeatingTime.TabIndex = 71
+        Me.chkSeatingTime.Text = "Seating Time"
+        '
+        'chkArrivalTime
+        '
+        Me.chkArrivalTime.BackColor = System.Drawing.Color.Transparent
+        Me.chkArrivalTime.Location = New System.Drawing.Point(16, 168)
+        Me.chkArrivalTime.Name = "chkArrivalTime"
+        Me.chkArrivalTime.Size = New System.Drawing.Size(192, 20)
+        Me.chkArrivalTime.TabIndex = 70
+        Me.chkArrivalTime.Text = "Arrival Time"
+        '
+        'Label23
+        '
+        Me.Label23.BackColor = System.Drawing.Color.Transparent
+        Me.Label23.Location = New System.Drawing.Point(16, 16)
+        Me.Label23.Name = "Label23"
+        Me.Label23.Size = New System.Drawing.Size(88, 16)
+        Me.Label23.TabIndex = 69
+        Me.Label23.Text = "Customer Name"
+        '
+        'chkPhoneNumber
+        '
+        Me.chkPhoneNumber.BackColor = System.Drawing.Color.Transparent
+        Me.chkPhoneNumber.Location = New System.Drawing.Point(16, 120)
+        Me.chkPhoneNumber.Name = "chkPhoneNumber"
+        Me.chkPhoneNumber.Size = New System.Drawing.Size(192, 20)
+        Me.chkPhoneNumber.TabIndex = 68
+        Me.chkPhoneNumber.Text = "Phone Number"
+        '
+        'chkStatus
+        '
+        Me.chkStatus.BackColor = System.Drawing.Color.Transparent
+        Me.chkStatus.Location = New System.Drawing.Point(16, 144)
+        Me.chkStatus.Name = "chkStatus"
+        Me.chkStatus.Size = New System.Drawing.Size(192, 20)
+        Me.chkStatus.TabIndex = 67
+        Me.chkStatus.Text = "Status"
+        '
+        'chkGroupSize
+        '
+        Me.chkGroupSize.BackColor = System.Drawing.Color.Transparent
+        Me.chkGroupSize.Location = New System.Drawing.Point(16, 72)
+        Me.chkGroupSize.Name = "chkGroupSize"
+        Me.chkGroupSize.Size = New System.Drawing.Size(192, 20)
+        Me.chkGroupSize.TabIndex = 66
+        Me.chkGroupSize.Text = "Group Size"
+        '
+        'chkLastName
+        '
+        Me.chkLastName.BackColor = System.Drawing.Color.Transparent
+        Me.chkLastName.Location = New System.Drawing.Point(40, 48)
+        Me.chkLastName.Name = "chkLastName"
+        Me.chkLastName.Size = New System.Drawing.Size(192, 20)
+        Me.chkLastName.TabIndex = 65
+        Me.chkLastName.Text = "Last Name"
+        '
+        'chkFirstName
+        '
+        Me.chkFirstName.BackColor = System.Drawing.Color.Transparent
+        Me.chkFirstName.Location = New System.Drawing.Point(40, 32)
+        Me.chkFirstName.Name = "chkFirstName"
+        Me.chkFirstName.Size = New System.Drawing.Size(192, 20)
+        Me.chkFirstName.TabIndex = 64
+        Me.chkFirstName.Text = "First Name"
+        '
+        'UltraTabPageControl3
+        '
+        Me.UltraTabPageControl3.Controls.Add(Me.cnedRightMargin)
+        Me.UltraTabPageControl3.Controls.Add(Me.Label31)
+        Me.UltraTabPageControl3.Controls.Add(Me.cnedLeftMargin)
+        Me.UltraTabPageControl3.Controls.Add(Me.Label30)
+        Me.UltraTabPageControl3.Controls.Add(Me.cnedBottomMargin)
+        Me.UltraTabPageControl3.Controls.Add(Me.Label29)
+        Me.UltraTabPageControl3.Controls.Add(Me.cnedTopMargin)
+        Me.UltraTabPageControl3.Controls.Add(Me.Label28)
+        Me.UltraTabPageControl3.Controls.Add(Me.Label26)
+        Me.UltraTabPageControl3.Controls.Add(Me.Label27)
+        Me.UltraTabPageControl3.Controls.Add(Me.Label25)
+        Me.UltraTabPageControl3.Controls.Add(Me.Label24)
+        Me.UltraTabPageControl3.Location = New System.Drawing.Point(-10000, -10000)
+        Me.UltraTabPageControl3.Name = "UltraTabPageControl3"
+        Me.UltraTabPageControl3.Size = New System.Drawing.Size(334, 314)
+        '
+        'cnedRightMargin
+        '
+        Me.cnedRightMargin.Location = New System.Drawing.Point(252, 68)
+        Me.cnedRightMargin.Name = "cnedRightMargin"
+        Me.cnedRightMargin.Size = New System.Drawing.Size(68, 20)
+        Me.cnedRightMargin.TabIndex = 71
+        Me.cnedRightMargin.Tag = Nothing
+        '
+        'Label31
+        '
+        Me.Label31.BackColor = System.Drawing.Color.Transparent
+        Me.Label31.Location = New System.Drawing.Point(196, 72)
+        Me.Label31.Name = "Label31"
+        Me.Label31.Size = New System.Drawing.Size(36, 16)
+        Me.Label31.TabIndex = 70
+        Me.Label31.Text = "Right:"
+        '
+        'cnedLeftMargin
+        '
+        Me.cnedLeftMargin.Location = New System.Drawing.Point(88, 68)
+        Me.cnedLeftMargin.Name = "cnedLeftMargin"
+        Me.cnedLeftMargin.Size = New System.Drawing.Size(68, 20)
+        Me.cnedLeftMargin.TabIndex = 69
+        Me.cnedLeftMargin.Tag = Nothing
+        '
+        'Label30
+        '
+        Me.Label30.BackColor = System.Drawing.Color.Transparent
+        Me.Label30.Location = New System.Drawing.Point(32, 72)
+        Me.Label30.Name = "Label30"
+        Me.Label30.Size = New System.Drawing.Size(36, 16)
+        Me.Label30.TabIndex = 68
+        Me.Label30.Text = "Left:"
+        '
+        'cnedBottomMargin
+        '
+        Me.cnedBottomMargin.Location = New System.Drawing.Point(252, 40)
+        Me.cnedBottomMargin.Name = "cnedBottomMargin"
+        Me.cnedBottomMargin.Size = New System.Drawing.Size(68, 20)
+        Me.cnedBottomMargin.TabIndex = 67
+        Me.cnedBottomMargin.Tag = Nothing
+        '
+        'Label29
+        '
+        Me.Label29.BackColor = System.Drawing.Color.Transparent
+        Me.Label29.Location = New System.Drawing.Point(196, 44)
+        Me.Label29.Name = "Label29"
+        Me.Label29.Size = New System.Drawing.Size(48, 16)
+        Me.Label29.TabIndex = 66
+        Me.Label29.Text = "Bottom:"
+        '
+        'cnedTopMargin
+        '
+        Me.cnedTopMargin.Location = New System.Drawing.Point(88, 40)
+        Me.cnedTopMargin.Name = "cnedTopMargin"
+        Me.cnedTopMargin.Size = New System.Drawing.Size(68, 20)
+        Me.cnedTopMargin.TabIndex = 65
+        Me.cnedTopMargin.Tag = Nothing
+        '
+        'Label28
+        '
+        Me.Label28.BackColor = System.Drawing.Color.Transparent
+        Me.Label28.Location = New System.Drawing.Point(32, 44)
+        Me.Label28.Name = "Label28"
+        Me.Label28.Size = New System.Drawing.Size(36, 16)
+        Me.Label28.TabIndex = 64
+        Me.Label28.Text = "Top:"
+        '
+        'Label26
+        '
+        Me.Label26.BackColor = System.Drawing.Color.Transparent
+        Me.Label26.Location = New System.Drawing.Point(12, 104)
+        Me.Label26.Name = "Label26"
+        Me.Label26.Size = New System.Drawing.Size(48, 16)
+        Me.Label26.TabIndex = 63
+        Me.Label26.Text = "Sorting"
+        Me.Label26.Visible = False
+        '
+        'Label27
+        '
+        Me.Label27.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label27.Location = New System.Drawing.Point(68, 108)
+        Me.Label27.Name = "Label27"
+        Me.Label27.Size = New System.Drawing.Size(260, 1)
+        Me.Label27.TabIndex = 62
+        Me.Label27.Visible = False
+        '
+        'Label25
+        '
+        Me.Label25.BackColor = System.Drawing.Color.Transparent
+        Me.Label25.Location = New System.Drawing.Point(8, 16)
+        Me.Label25.Name = "Label25"
+        Me.Label25.Size = New System.Drawing.Size(48, 16)
+        Me.Label25.TabIndex = 61
+        Me.Label25.Text = "Margins"
+        '
+        'Label24
+        '
+        Me.Label24.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label24.Location = New System.Drawing.Point(64, 20)
+        Me.Label24.Name = "Label24"
+        Me.Label24.Size = New System.Drawing.Size(260, 1)
+        Me.Label24.TabIndex = 56
+        '
+        'UltraTabControl1
+        '
+        Me.UltraTabControl1.Controls.Add(Me.UltraTabSharedControlsPage1)
+        Me.UltraTabControl1.Controls.Add(Me.UltraTabPageControl1)
+        Me.UltraTabControl1.Controls.Add(Me.UltraTabPageControl3)
+        Me.UltraTabControl1.Controls.Add(Me.UltraTabPageControl2)
+        Me.UltraTabControl1.Location = New System.Drawing.Point(12, 16)
+        Me.UltraTabControl1.Name = "UltraTabControl1"
+        Me.UltraTabControl1.SharedControlsPage = Me.UltraTabSharedControlsPage1
+        Me.UltraTabControl1.Size = New System.Drawing.Size(338, 340)
+        Me.UltraTabControl1.TabIndex = 33
+        UltraTab3.TabPage = Me.UltraTabPageControl1
+        UltraTab3.Text = "Search For"
+        UltraTab4.TabPage = Me.UltraTabPageControl2
+        UltraTab4.Text = "What to show on Report"
+        UltraTab4.Visible = False
+        UltraTab5.TabPage = Me.UltraTabPageControl3
+        UltraTab5.Text = "Options"
+        Me.UltraTabControl1.Tabs.AddRange(New Infragistics.Win.UltraWinTabControl.UltraTab() {UltraTab3, UltraTab4, UltraTab5})
+        '
+        'UltraTabSharedControlsPage1
+        '
+        Me.UltraTabSharedControlsPage1.Location = New System.Drawing.Point(-10000, -10000)
+        Me.UltraTabSharedControlsPage1.Name = "UltraTabSharedControlsPage1"
+        Me.UltraTabSharedControlsPage1.Size = New System.Drawing.Size(334, 314)
+        '
+        'btnGenerate
+        '
+        Me.btnGenerate.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnGenerate.Location = New System.Drawing.Point(184, 368)
+        Me.btnGenerate.Name = "btnGenerate"
+        Me.btnGenerate.TabIndex = 36
+        Me.btnGenerate.Text = "Generate"
+        '
+        'btnCancel
+        '
+        Me.btnCancel.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnCancel.Location = New System.Drawing.Point(272, 368)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.TabIndex = 35
+        Me.btnCancel.Text = "Cancel"
+        '
+        'CallsByDayReportDlg
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(364, 402)
+        Me.Controls.Add(Me.btnGenerate)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.UltraTabControl1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "CallsByDayReportDlg"
+        Me.Text = "CallsByDayReportDlg"
+        Me.UltraTabPageControl1.ResumeLayout(False)
+        CType(Me.cdteDatesTo, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cdteDatesFrom, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.UltraTabPageControl2.ResumeLayout(False)
+        Me.UltraTabPageControl3.ResumeLayout(False)
+        CType(Me.cnedRightMargin, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cnedLeftMargin, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cnedBottomMargin, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cnedTopMargin, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.UltraTabControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.UltraTabControl1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+#End Region
+
+    Friend WithEvents cnedTopMargin As C1.Win.C1Input.C1NumericEdit
+    Friend WithEvents btnGenerate As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents chkFirstName As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLastName As System.Windows.Forms.CheckBox
+    Friend WithEvents chkGroupSize As System.Windows.Forms.CheckBox
+    Friend WithEvents chkStatus As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPhoneNumber As System.Windows.Forms.CheckBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents chkArrivalTime As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSeatingTime As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDepartureTime As System.Windows.Forms.CheckBox
+    Friend WithEvents chkTable As System.Windows.Forms.CheckBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cnedBottomMargin As C1.Win.C1Input.C1NumericEdit
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents cnedLeftMargin As C1.Win.C1Input.C1NumericEdit
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents UltraTabPageControl2 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cnedRightMargin As C1.Win.C1Input.C1NumericEdit
+    Friend WithEvents UltraTabPageControl3 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents optSummary As System.Windows.Forms.RadioButton
+    Friend WithEvents optDetail As System.Windows.Forms.RadioButton
+    Friend WithEvents cboFromHours As System.Windows.Forms.ComboBox
+    Friend WithEvents cboToHours As System.Windows.Forms.ComboBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents cdteDatesFrom As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents cdteDatesTo As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents UltraTabPageControl1 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents UltraTabControl1 As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,4 @@
+Partial Class SetupWizard
+    Inherits System.Windows.Forms.Form
+
+End Class
