@@ -145,6 +145,14 @@ Partial Public Class CallLogger
         LoadReservationGrid(alstMatchingReservations)
     End Sub
 
+    Private Sub LoadCustomerGrid(ByVal alstCustomers As ArrayList)
+        search.FillCustomerGrid(flxCustomers, alstCustomers)
+    End Sub
+
+    Private Sub LoadReservationGrid(ByVal alstReservations As ArrayList)
+        customer.FillReservationGrid(flxReservations, alstReservations)
+    End Sub
+
     Private Sub ClearCustomerGrid()
         ' Row 0 is kept as the header row. This is why LogCall starts at row 1.
         flxCustomers.Rows.Count = 1

@@ -175,6 +175,10 @@ Public Class CustomerSearchResults
 
     End Sub
 
+    Private Sub LoadGrid()
+        search.FillCustomerGrid(flxCustomers, malstCustomers)
+    End Sub
+
     Private Sub SelectCustomer()
         ' The id comes from the hidden column 0 of the current row.
         mintSelectedCustomerId = CInt(flxCustomers(flxCustomers.Row, 0))

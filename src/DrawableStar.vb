@@ -24,6 +24,19 @@ Imports System.Drawing.Drawing2D
     Public Overrides Sub Draw(ByVal gr As System.Drawing.Graphics)
         ' Fill the star.
         Dim corners As PointF() = GetStarPoints()
+        ' At run time the star shows the table's state colour, a hatch when chosen, and its
+        ' identifier, as a rectangle table does.
+        If IsRunTime Then
+            gr.FillPolygon(New SolidBrush(Me.NonSelectFillColor), corners)
+            If SelectedRuntime Then gr.FillPolygon(New HatchBrush(HatchStyle.DiagonalCross, Me.FillColor, Color.DarkSalmon), corners)
+            gr.DrawPolygon(New Pen(Me.ForeColor, Me.LineWidth), corners)
+            Dim strformat As New StringFormat()
+            strformat.Alignment = StringAlignment.Center
+            strformat.LineAlignment = StringAlignment.Center
+            gr.DrawString(Me.TableIdentifier, New Font(New FontFamily("Times New Roman"), 12, FontStyle.Regular, GraphicsUnit.Pixel), _
+                          Brushes.Black, Me.X1 + CInt((Me.X2 - Me.X1) / 2), Me.Y2 + 7, strformat)
+            Return
+        End If
         Dim brush As New SolidBrush(Me.FillColor)
         ' Fill first so the outline drawn next stays on top.
         gr.FillPolygon(brush, corners)

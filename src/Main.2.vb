@@ -11,6 +11,6 @@ Imports Microsoft.Win32
 Imports Infragistics.Win.UltraWinChart
 
 Partial Public Class Main
-    Inherits rmsDataAccess.baseForm
+    Inherits baseForm
 
 End Class

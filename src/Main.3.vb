@@ -15,7 +15,7 @@ Imports Infragistics.Win.UltraWinTree
 Imports Infragistics.Win.UltraWinChart
 
 Partial Public Class Main
-    Inherits rmsInterface.Interface.baseForm
+    Inherits baseForm
 
 #Region " Windows Form Designer generated code "
     'NOTE: The following procedure is required by the Windows Form Designer

@@ -49,6 +49,26 @@ Public Class Occasion
 
     End Sub
 
+    ''' <summary>
+    ''' Fills the grid from the saved OCCASIONS table, from row 1 as Save reads it, and notes the
+    ''' largest id so new rows get the next ones.
+    ''' </summary>
+    Private Sub LoadGrid()
+        Dim dt As DataTable = rmsDataAccess.ConfigInfo.GetDataTable("OCCASIONS")
+        Dim intRow As Int32 = 1
+        mintLargestId = 0
+        flxList.Rows.Count = 1
+        If dt Is Nothing Then Exit Sub
+        flxList.Rows.Count = dt.Rows.Count + 1
+        For Each dr As DataRow In dt.Rows
+            flxList(intRow, mintOccasionIdCol) = CType(dr("OccasionId"), Int32)
+            flxList(intRow, mintDisabledCol) = CType(dr("Disabled"), Boolean)
+            flxList(intRow, mintOccasionsCol) = dr("Occasion").ToString()
+            If CType(dr("OccasionId"), Int32) > mintLargestId Then mintLargestId = CType(dr("OccasionId"), Int32)
+            intRow += 1
+        Next
+    End Sub
+
     Private Sub Occasion_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Save the existing data in the DB
         Dim blnRet As Boolean

@@ -365,6 +365,13 @@ Partial Public Class SetupWizard
 		End If
 	End Function
 
+	''' <summary>True when the chosen folder can be reached; otherwise says so (877).</summary>
+	Private Function IsDriveReady(ByVal strPath As String) As Boolean
+		If Directory.Exists(strPath) Then Return True
+		rmsDefinitions.Messages.ShowErrorMessage(877)
+		Return False
+	End Function
+
 	Private Function VerifyDbLocation() As Boolean
 		If ctxtDbFilename.Text.Trim.Length = 0 Then
 			Return False

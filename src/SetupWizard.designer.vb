@@ -16,10 +16,6 @@ Partial Class SetupWizard
     Friend Const DRIVE_CDROM As Integer = 5
     Friend Const DRIVE_RAMDISK As Integer = 6
 
-    <System.Runtime.InteropServices.DllImport("KERNEL32.DLL", EntryPoint:="GetDriveType")> _
-    Private Shared Function GetDriveType(ByVal lpString As IntPtr) As Integer
-    End Function
-
     Private Shared ReadOnly MYCOMPUTER As String = "My Computer"
 
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -400,7 +400,7 @@ Public Class TablesSelect
         Dim alstStatus As New ArrayList
         Dim vobjItem As New NonDbTableReservations
         Dim trItem As New TableReservation
-        Dim vobjColorOptions As TableOptions = New TableOptions
+        Dim vobjColorOptions As rmsDefinitions.TableOptions = New rmsDefinitions.TableOptions
 
         'Calculate the current time slot
         TableReservationInterface.CalculateFrameTicks(mdatReservationDate, mintReservationTime, lngFrameStopTicks, lngReservationTicks, lngFrameStartTicks)
@@ -669,7 +669,7 @@ Public Class TablesSelect
 
     End Sub
     Private Sub FillKey()
-        Dim vobjColorOptions As New TableOptions
+        Dim vobjColorOptions As New rmsDefinitions.TableOptions
 
         'Get the table options data
         vobjColorOptions = TableOptionsInterface.GetTableOptionsWithDefaults()

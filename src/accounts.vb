@@ -206,6 +206,22 @@ Public Class accounts
         End If
     End Function
 
+    ''' <summary>One row for each account below the header row; the first account is selected.</summary>
+    Private Sub FillGrid()
+        Dim alstAccounts As ArrayList = rmsInterface.AccountsInterface.GetAccounts()
+        Dim intRow As Integer = flxAccounts.Rows.Fixed
+
+        flxAccounts.Rows.Count = flxAccounts.Rows.Fixed + alstAccounts.Count
+        For Each objAccount As rmsDefinitions.Accounts In alstAccounts
+            flxAccounts(intRow, mintAccountIdCol) = objAccount.AccountId
+            flxAccounts(intRow, mintAccountNameCol) = objAccount.AccountName
+            flxAccounts(intRow, mintPrivilege) = GetText("ACCOUNTPRIVILEGE", objAccount.Privilege.ToString)
+            flxAccounts(intRow, mintStatus) = GetText("ACCOUNTSTATUS", objAccount.Status.ToString)
+            intRow += 1
+        Next
+        If alstAccounts.Count > 0 Then flxAccounts.Row = flxAccounts.Rows.Fixed
+    End Sub
+
     Private Sub GetAccount(ByVal intAccountNumber As Integer)
 
         mobjAccount = rmsInterface.AccountsInterface.GetAccount(intAccountNumber)

@@ -294,6 +294,28 @@ End Function
       flxReservations.Rows.Count = 1
    End Sub
 
+   Private Sub loadGrid()
+      FillReservationGrid(flxReservations, malstReservations)
+   End Sub
+
+   ''' <summary>
+   ''' Fills a reservation grid laid out as ReservationId, Date, Time, # People, Status.
+   ''' </summary>
+   Friend Shared Sub FillReservationGrid(ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal alstReservations As ArrayList)
+      Dim intRow As Integer = 1
+      grid.Rows.Count = 1
+      If alstReservations Is Nothing Then Exit Sub
+      grid.Rows.Count = alstReservations.Count + 1
+      For Each objReservation As rmsDefinitions.Reservations In alstReservations
+         grid(intRow, 0) = objReservation.ReservationId
+         grid(intRow, 1) = objReservation.ReservationDate.ToShortDateString
+         grid(intRow, 2) = rmsInterface.CommonUtils.FormatReservationTime(objReservation.ReservationTime)
+         grid(intRow, 3) = objReservation.GroupSize
+         grid(intRow, 4) = rmsDataAccess.staticInfo.GetText("RESERVATIONSTATUS", objReservation.Status)
+         intRow += 1
+      Next
+   End Sub
+
    Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
       SetupNewMode()
    End Sub

@@ -612,4 +612,75 @@ Partial Public Class Main
 
     End Sub
 
+    ''' <summary>
+    ''' Fills the grid with the viewed day: a row for every time slot of the opening hours (and
+    ''' for any other time that has a booking). Summary gives one row a slot with the bookings
+    ''' and covers in it; Detail one row a reservation, with its status and tables.
+    ''' </summary>
+    Private Sub loadReservations()
+        Dim objOptions As rmsDefinitions.Options = optionsInterface.GetOptions()
+        Dim slstSlots As New SortedList(Of Integer, List(Of rmsDefinitions.Reservations))
+        Dim lstRows As New List(Of Object())
+        Dim intStart, intEnd, intTime, intCount, intCovers As Integer
+        Dim strText As String
+
+        ReservationsInterface.GetOpeningHours(mdatCurrentReservationDate, intStart, intEnd)
+        If intStart >= 0 Then
+            intTime = intStart
+            Do While intTime < intEnd
+                slstSlots(intTime) = New List(Of rmsDefinitions.Reservations)
+                intTime = CommonUtils.GetNextTimePeriod(intTime, objOptions.Granularity)
+            Loop
+        End If
+        For Each objReservation As rmsDefinitions.Reservations In ReservationsInterface.GetAllReservationsByDay(mdatCurrentReservationDate)
+            If Not slstSlots.ContainsKey(objReservation.ReservationTime) Then
+                slstSlots(objReservation.ReservationTime) = New List(Of rmsDefinitions.Reservations)
+            End If
+            slstSlots(objReservation.ReservationTime).Add(objReservation)
+        Next
+
+        For Each kvSlot As KeyValuePair(Of Integer, List(Of rmsDefinitions.Reservations)) In slstSlots
+            Dim strTime As String = CommonUtils.FormatReservationTime(kvSlot.Key)
+            If optSummary.Checked Then
+                intCount = 0
+                intCovers = 0
+                For Each objReservation As rmsDefinitions.Reservations In kvSlot.Value
+                    If ReservationsInterface.IsActiveStatus(objReservation.Status) Then
+                        intCount += 1
+                        intCovers += objReservation.GroupSize
+                    End If
+                Next
+                strText = ""
+                If intCount > 0 Then strText = intCount & If(intCount = 1, " reservation, ", " reservations, ") & intCovers & " people"
+                lstRows.Add(New Object() {strTime, kvSlot.Key, 0, 0, strText, strText, "", ""})
+            ElseIf kvSlot.Value.Count = 0 Then
+                lstRows.Add(New Object() {strTime, kvSlot.Key, 0, 0, "", "", "", ""})
+            Else
+                For Each objReservation As rmsDefinitions.Reservations In kvSlot.Value
+                    strText = Trim(objReservation.LastName & If(objReservation.FirstName.Trim = "", "", ", " & objReservation.FirstName))
+                    If objReservation.Walkin Then strText = Trim(strText & " (walk-in)")
+                    strText &= " - " & objReservation.GroupSize & " people"
+                    If objReservation.Notes.Trim <> "" Then strText &= " - " & objReservation.Notes.Trim
+                    lstRows.Add(New Object() {strTime, kvSlot.Key, objReservation.ReservationId, objReservation.Status, strText, strText, _
+                        staticInfo.GetText("RESERVATIONSTATUS", objReservation.Status), _
+                        TableReservationInterface.GetTableIdentifiers(objReservation.ReservationId)})
+                Next
+            End If
+        Next
+
+        flxReservations.Rows.Count = lstRows.Count
+        For intRow As Integer = 0 To lstRows.Count - 1
+            For intCol As Integer = 0 To 7
+                flxReservations.Item(intRow, intCol) = lstRows(intRow)(intCol)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>True when the reservation's time has passed: it is then corrected through PastReservations.</summary>
+    Private Function IsReservationInPast(ByVal intReservationId As Integer) As Boolean
+        Dim objReservation As rmsDefinitions.Reservations = ReservationsInterface.GetReservation(intReservationId)
+        If objReservation Is Nothing Then Return False
+        Return ReservationsInterface.TimeOfReservation(objReservation) < Now
+    End Function
+
 End Class

@@ -13,8 +13,6 @@ Imports System.Runtime.InteropServices
 Partial Public Class SetupWizard
     Inherits System.Windows.Forms.Form
 
-    Private Declare Ansi Function GetDriveType Lib "KERNEL32.DLL" (ByVal lpString As IntPtr) As Int32
-
     ''' <summary>
     ''' Selects the node keyed by the lower-cased path, loading one level at a time when the node is
     ''' not yet in the tree. Returns False as soon as any level has no node.
@@ -69,11 +67,12 @@ Partial Public Class SetupWizard
         Return fullyQualifedName.Substring(pos + 1)
     End Function
     Friend Shared Function GetDriveTypeApi(ByVal path As String) As Integer
-        ' The path is copied to unmanaged ANSI memory because the declared import takes a pointer,
-        ' and the memory is freed right after the call.
-        Dim ptr As IntPtr = Marshal.StringToCoTaskMemAnsi(path)
-        GetDriveTypeApi = GetDriveType(ptr)
-        Marshal.FreeCoTaskMem(ptr)
+        ' KERNEL32's GetDriveType can't be called here; DriveInfo gives the same DRIVE_* numbers.
+        Try
+            Return CInt(New DriveInfo(path).DriveType)
+        Catch ex As ArgumentException
+            Return DRIVE_NO_ROOT_DIR
+        End Try
     End Function
 End Class
 

@@ -89,6 +89,28 @@ Public Class search
         flxCustomers.Rows.Count = 1
     End Sub
 
+    Private Sub loadGrid(ByVal alstCustomers As ArrayList)
+        FillCustomerGrid(flxCustomers, alstCustomers)
+    End Sub
+
+    ''' <summary>
+    ''' Fills a customer grid laid out as CustomerId, Name, Address, City, Phone.
+    ''' </summary>
+    Friend Shared Sub FillCustomerGrid(ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal alstCustomers As ArrayList)
+        Dim intRow As Integer = 1
+        grid.Rows.Count = 1
+        If alstCustomers Is Nothing Then Exit Sub
+        grid.Rows.Count = alstCustomers.Count + 1
+        For Each objCustomer As Customers In alstCustomers
+            grid(intRow, 0) = objCustomer.CustomerId
+            grid(intRow, 1) = (objCustomer.LastName & ", " & objCustomer.FirstName).Trim(" "c, ","c)
+            grid(intRow, 2) = (objCustomer.Address1 & " " & objCustomer.Address2).Trim
+            grid(intRow, 3) = objCustomer.Town
+            grid(intRow, 4) = ("(" & objCustomer.AreaCode & ") " & objCustomer.PhoneNumber).Replace("() ", "")
+            intRow += 1
+        Next
+    End Sub
+
     Private Sub setupButtons()
         ' SCR# 20 - make sure at least 1 customer before allowing a select
         If flxCustomers.Rows.Count <= 1 Then

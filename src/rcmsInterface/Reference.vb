@@ -18,7 +18,7 @@ Namespace rcmsInterface
         
         Public Sub New()
             MyBase.New
-            Me.Url = "http://www.reservations.example/rcmsWebService/rcmsInterface.asmx"
+            Me.Url = If(System.Configuration.ConfigurationManager.AppSettings("rcmsInterface.Url"), "http://www.reservations.example/rcmsWebService/rcmsInterface.asmx")
         End Sub
         
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/rmsSmartClientWS/rcmsInterface/GetAllReservationsByDay", RequestNamespace:="http://tempuri.org/rmsSmartClientWS/rcmsInterface", ResponseNamespace:="http://tempuri.org/rmsSmartClientWS/rcmsInterface", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
