@@ -8,31 +8,31 @@ Imports rmsDefinitions
 ''' Help topics come from Help.xml beside the program: &lt;topic name="form name or file"
 ''' title="..."&gt;text&lt;/topic&gt;; the topic named "contents" is the table of contents.
 ''' </summary>
-Public Class FormUtils
+Public Module FormUtils
     Private Const HELP_FILE As String = "Help.xml"
 
-    Public Shared Sub SetFormProperties(ByVal frm As Form)
+    Public Sub SetFormProperties(ByVal frm As Form)
         frm.KeyPreview = True
         frm.StartPosition = FormStartPosition.CenterScreen
     End Sub
 
-    Public Shared Sub SetDialogFormProperties(ByVal frm As Form)
+    Public Sub SetDialogFormProperties(ByVal frm As Form)
         SetFormProperties(frm)
         frm.ShowInTaskbar = False
         frm.MinimizeBox = False
         frm.MaximizeBox = False
     End Sub
 
-    Public Shared Sub ShowHelp(ByVal frm As Form)
+    Public Sub ShowHelp(ByVal frm As Form)
         ShowHelpByTopic(frm, frm.Name)
     End Sub
 
-    Public Shared Sub ShowHelpTOC(ByVal frm As Form)
+    Public Sub ShowHelpTOC(ByVal frm As Form)
         ShowHelpByTopic(frm, "contents")
     End Sub
 
     ''' <summary>Shows the topic in a plain window; an unknown topic shows the contents.</summary>
-    Public Shared Sub ShowHelpByTopic(ByVal frm As Form, ByVal topic As String)
+    Public Sub ShowHelpByTopic(ByVal frm As Form, ByVal topic As String)
         Dim doc As New XmlDocument
         doc.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, HELP_FILE))
         Dim node As XmlElement = FindTopic(doc, topic)
@@ -52,7 +52,7 @@ Public Class FormUtils
         dlg.Dispose()
     End Sub
 
-    Private Shared Function FindTopic(ByVal doc As XmlDocument, ByVal topic As String) As XmlElement
+    Private Function FindTopic(ByVal doc As XmlDocument, ByVal topic As String) As XmlElement
         For Each node As XmlElement In doc.DocumentElement.SelectNodes("topic")
             If String.Compare(node.GetAttribute("name"), topic, True) = 0 Then Return node
         Next
@@ -60,7 +60,7 @@ Public Class FormUtils
     End Function
 
     ''' <summary>Puts the form back where SetPosition last saved it.</summary>
-    Public Shared Sub GetPosition(ByVal frm As Form)
+    Public Sub GetPosition(ByVal frm As Form)
         Dim values() As String = ConfigInfo.GetText("POSITIONS", frm.Name).Split(","c)
         If values.Length <> 5 Then Exit Sub
         frm.StartPosition = FormStartPosition.Manual
@@ -69,15 +69,15 @@ Public Class FormUtils
         frm.WindowState = CType(CInt(values(0)), FormWindowState)
     End Sub
 
-    Public Shared Sub SetPosition(ByVal formName As String, ByVal pos As ScreenLocationSize)
+    Public Sub SetPosition(ByVal formName As String, ByVal pos As ScreenLocationSize)
         ConfigInfo.SetText("POSITIONS", formName, String.Join(",", pos.WindowState, pos.X, pos.Y, pos.Width, pos.Height))
     End Sub
 
-    Public Shared Function GetOption(ByVal key As String) As String
+    Public Function GetOption(ByVal key As String) As String
         Return ConfigInfo.GetText("OPTIONS", key)
     End Function
 
-    Public Shared Sub SetOption(ByVal key As String, ByVal value As String)
+    Public Sub SetOption(ByVal key As String, ByVal value As String)
         ConfigInfo.SetText("OPTIONS", key, value)
     End Sub
-End Class
+End Module

@@ -55,3 +55,8 @@ Namespace Activation
         ReservationManagementSystem = 1
     End Enum
 End Namespace
+
+''' <summary>Status of a logged call (lookup list CALLSTATUS).</summary>
+Public Enum CallStatusEnum
+    UNKNOWN = 1
+End Enum

@@ -87,7 +87,7 @@ Public Module Messages
         {836, "The database already exists. Do you want to replace it with the backup?"},
         {837, "The database is in use. Please close every program that uses it and try again."},
         {845, "Customer Report"},
-        {846, "The From date must be on or before the To date."},
+        {846, "Please enter both dates. The From date must be on or before the To date."},
         {849, "The left and right margins can be at most 4 inches."},
         {851, "Nothing has been selected for this report. Please choose at least one item to show."},
         {852, "The start time must be before the end time."},

@@ -7,7 +7,7 @@ Imports rmsDataAccess
 ''' midnight at the end of the day); granularity 1 is an hour, 2 a half hour, 3 a quarter hour
 ''' and 4 ten minutes.
 ''' </summary>
-Public Class CommonUtils
+Public Module CommonUtils
 
     Private Const mintBlankHour As Integer = -1000
     Private Const mintBlankMinutes As Integer = -1001
@@ -15,7 +15,7 @@ Public Class CommonUtils
     Private Const mintClosed As Integer = -1
 
     ''' <summary>True when the database file that Config.xml names is there.</summary>
-    Public Shared Function ValidateDatabaseExists() As Boolean
+    Public Function ValidateDatabaseExists() As Boolean
         Dim strPath As String = dbSQLBase.CurrentDatabasePath
         If strPath = "" OrElse Not File.Exists(strPath) Then
             Log.LogWrite("Database not found: " & strPath)
@@ -25,7 +25,7 @@ Public Class CommonUtils
     End Function
 
     ''' <summary>Asks for a .rms file; "" when the dialog is cancelled.</summary>
-    Public Shared Function FindExistingDb(ByVal strInitialDir As String) As String
+    Public Function FindExistingDb(ByVal strInitialDir As String) As String
         Dim objOpen As New OpenFileDialog
 
         objOpen.Title = "Find Database"
@@ -45,7 +45,7 @@ Public Class CommonUtils
     End Function
 
     ''' <summary>Minutes in one reservation period of the granularity.</summary>
-    Public Shared Function GetPeriodMinutes(ByVal intGranularity As Integer) As Integer
+    Public Function GetPeriodMinutes(ByVal intGranularity As Integer) As Integer
         Select Case intGranularity
             Case 2
                 Return 30
@@ -58,28 +58,28 @@ Public Class CommonUtils
         End Select
     End Function
 
-    Public Shared Function ReturnHours(ByVal intTime As Integer) As Integer
+    Public Function ReturnHours(ByVal intTime As Integer) As Integer
         Return intTime \ 100
     End Function
 
-    Public Shared Function ReturnMinutes(ByVal intTime As Integer) As Integer
+    Public Function ReturnMinutes(ByVal intTime As Integer) As Integer
         Return intTime Mod 100
     End Function
 
     ''' <summary>1930 gives "7:30 PM"; 0 and 2400 give "12:00 AM".</summary>
-    Public Shared Function FormatReservationTime(ByVal intTime As Integer) As String
+    Public Function FormatReservationTime(ByVal intTime As Integer) As String
         Dim datTime As New DateTime(2000, 1, 1, ReturnHours(intTime) Mod 24, ReturnMinutes(intTime), 0)
         Return datTime.ToString("h:mm tt", Globalization.CultureInfo.InvariantCulture)
     End Function
 
     ''' <summary>The time one period later, e.g. 1930 and half hours give 2000.</summary>
-    Public Shared Function GetNextTimePeriod(ByVal intTime As Integer, ByVal intGranularity As Integer) As Integer
+    Public Function GetNextTimePeriod(ByVal intTime As Integer, ByVal intGranularity As Integer) As Integer
         Dim intMinutes As Integer = ReturnHours(intTime) * 60 + ReturnMinutes(intTime) + GetPeriodMinutes(intGranularity)
         Return (intMinutes \ 60) * 100 + intMinutes Mod 60
     End Function
 
     ''' <summary>Whole periods from intStartTime to intTime, e.g. 1800 to 1930 in half hours is 3.</summary>
-    Public Shared Function GetDiffInPeriods(ByVal intGranularity As Integer, ByVal intStartTime As Integer, ByVal intTime As Integer) As Integer
+    Public Function GetDiffInPeriods(ByVal intGranularity As Integer, ByVal intStartTime As Integer, ByVal intTime As Integer) As Integer
         Dim intMinutes As Integer = (ReturnHours(intTime) * 60 + ReturnMinutes(intTime)) - (ReturnHours(intStartTime) * 60 + ReturnMinutes(intStartTime))
         Return intMinutes \ GetPeriodMinutes(intGranularity)
     End Function
@@ -88,7 +88,7 @@ Public Class CommonUtils
     ''' Every time of the day from 12:00 AM to midnight (2400) at the granularity; SelectedValue is
     ''' the hhmm Integer. "Closed" (-1) comes first when asked for, for a day without hours.
     ''' </summary>
-    Public Shared Sub FillHoursCombo(ByVal cbo As ComboBox, ByVal intGranularity As Integer, ByVal blnAddBlank As Boolean, ByVal blnAddClosed As Boolean)
+    Public Sub FillHoursCombo(ByVal cbo As ComboBox, ByVal intGranularity As Integer, ByVal blnAddBlank As Boolean, ByVal blnAddClosed As Boolean)
         Dim dt As DataTable = NewList(GetType(Integer))
         Dim intTime As Integer
 
@@ -103,7 +103,7 @@ Public Class CommonUtils
     End Sub
 
     ''' <summary>The hours 1 to 12, to go with an AM/PM list.</summary>
-    Public Shared Sub FillJustHoursCombo(ByVal cbo As ComboBox, ByVal blnAddBlank As Boolean)
+    Public Sub FillJustHoursCombo(ByVal cbo As ComboBox, ByVal blnAddBlank As Boolean)
         Dim dt As DataTable = NewList(GetType(Integer))
         If blnAddBlank Then dt.Rows.Add(mintBlankHour, "")
         For i As Integer = 1 To 12
@@ -113,16 +113,16 @@ Public Class CommonUtils
     End Sub
 
     ''' <summary>The minutes of the hour at which a period of the granularity starts.</summary>
-    Public Shared Sub FillJustMinutesGranularityCombo(ByVal cbo As ComboBox, ByVal intGranularity As Integer, ByVal blnAddBlank As Boolean)
+    Public Sub FillJustMinutesGranularityCombo(ByVal cbo As ComboBox, ByVal intGranularity As Integer, ByVal blnAddBlank As Boolean)
         FillMinutes(cbo, GetPeriodMinutes(intGranularity), blnAddBlank)
     End Sub
 
-    Public Shared Sub FillAllMinutesCombo(ByVal cbo As ComboBox, ByVal blnAddBlank As Boolean)
+    Public Sub FillAllMinutesCombo(ByVal cbo As ComboBox, ByVal blnAddBlank As Boolean)
         FillMinutes(cbo, 1, blnAddBlank)
     End Sub
 
     ''' <summary>AM is 1 and PM is 2.</summary>
-    Public Shared Sub FillAmPmCombo(ByVal cbo As ComboBox, ByVal blnAddBlank As Boolean)
+    Public Sub FillAmPmCombo(ByVal cbo As ComboBox, ByVal blnAddBlank As Boolean)
         Dim dt As DataTable = NewList(GetType(Integer))
         If blnAddBlank Then dt.Rows.Add(mintBlankAmPm, "")
         dt.Rows.Add(1, "AM")
@@ -131,7 +131,7 @@ Public Class CommonUtils
     End Sub
 
     ''' <summary>The reservation statuses; SelectedValue is the status number as a String.</summary>
-    Public Shared Sub FillStatusCombo(ByVal cbo As ComboBox, ByVal blnAddBlank As Boolean)
+    Public Sub FillStatusCombo(ByVal cbo As ComboBox, ByVal blnAddBlank As Boolean)
         Dim dt As DataTable = NewList(GetType(String))
         If blnAddBlank Then dt.Rows.Add("", "")
         For Each row As DataRow In staticInfo.GetList("RESERVATIONSTATUS").Rows
@@ -140,7 +140,7 @@ Public Class CommonUtils
         Bind(cbo, dt)
     End Sub
 
-    Private Shared Sub FillMinutes(ByVal cbo As ComboBox, ByVal intStep As Integer, ByVal blnAddBlank As Boolean)
+    Private Sub FillMinutes(ByVal cbo As ComboBox, ByVal intStep As Integer, ByVal blnAddBlank As Boolean)
         Dim dt As DataTable = NewList(GetType(Integer))
         If blnAddBlank Then dt.Rows.Add(mintBlankMinutes, "")
         For i As Integer = 0 To 59 Step intStep
@@ -149,14 +149,14 @@ Public Class CommonUtils
         Bind(cbo, dt)
     End Sub
 
-    Private Shared Function NewList(ByVal objValueType As Type) As DataTable
+    Private Function NewList(ByVal objValueType As Type) As DataTable
         Dim dt As New DataTable
         dt.Columns.Add("VALUE", objValueType)
         dt.Columns.Add("TEXT", GetType(String))
         Return dt
     End Function
 
-    Private Shared Sub Bind(ByVal cbo As ComboBox, ByVal dt As DataTable)
+    Private Sub Bind(ByVal cbo As ComboBox, ByVal dt As DataTable)
         cbo.DataSource = Nothing
         cbo.Items.Clear()
         cbo.DisplayMember = "TEXT"
@@ -164,4 +164,4 @@ Public Class CommonUtils
         cbo.DataSource = dt
     End Sub
 
-End Class
+End Module

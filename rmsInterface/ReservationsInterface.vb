@@ -120,7 +120,12 @@ Public Class ReservationsInterface
     ''' Checks a reservation before it is saved. vblnPastReservation is True for a reservation that
     ''' has already happened (it may not lie in the future) and False for a booking (it may not lie
     ''' in the past). Returns False with the message id of the first error in rintError; warnings
-    ''' (MessagesBase.Reservation ids) are added to ralstWarnings.
+    ''' (MessagesBase.Reservation ids) are added to ralstWarnings. Errors: 776 no date; 780 no party
+    ''' size; 783 no name; 784 a booking with neither a customer nor a phone number; 773 a booking in
+    ''' the past; 775 (the date) a past reservation dated in the future; 770 (weekday, opening time)
+    ''' closed that day; 772 (weekday, opening time, closing time) outside the opening hours.
+    ''' Warnings: 778 the covers at that time would pass the maximum occupancy; 790 a past
+    ''' reservation still Pending; 782 and 794 an area code or phone number of another length.
     ''' </summary>
     Public Shared Function Validate(ByVal objReservation As Reservations, ByVal vblnPastReservation As Boolean, _
                              ByRef rintError As Integer, ByVal ralstWarnings As ArrayList) As Boolean
@@ -204,7 +209,10 @@ Public Class ReservationsInterface
     ''' <summary>
     ''' Checks the hour, minute and AM/PM choices of a past reservation (-1000, -1001, -1002 =
     ''' not chosen). The reservation time is needed; each other time is all chosen or all blank, and
-    ''' arrival, seating and departure follow in that order.
+    ''' arrival, seating and departure follow in that order. Errors: 814 no reservation time; 786,
+    ''' 787, 785 an arrival, seating or departure time only partly chosen; 885 seated without an
+    ''' arrival; 875 departed without a seating; 873 seated before arriving; 793 departed before
+    ''' being seated.
     ''' </summary>
     Public Shared Function ValidatePastReservationHours(ByVal objTimes As PastReservationTimes, ByRef rintError As Integer, _
                                                  ByVal ralstWarnings As ArrayList) As Boolean

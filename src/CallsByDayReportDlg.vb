@@ -212,6 +212,40 @@ Public Class CallsByDayReportDlg
         If CDec(cnedRightMargin.Value) > 4 Then cnedRightMargin.Value = 4.0 : rmsDefinitions.Messages.ShowMessage(849)
     End Sub
 
+    ''' <summary>The detail lines as shown: date, time, number, caller name, matched customer and status of each call.</summary>
+    Private Function BuildDetailDataTable(ByVal dstData As DataSet) As DataTable
+        Dim dtbReport As New DataTable("CallLogDetail")
+        dtbReport.Columns.Add("CallDate").Caption = "Date"
+        dtbReport.Columns.Add("CallTime").Caption = "Time"
+        dtbReport.Columns.Add("Phone").Caption = "Phone"
+        dtbReport.Columns.Add("CallerName").Caption = "Caller ID Name"
+        dtbReport.Columns.Add("Customer").Caption = "Customer"
+        dtbReport.Columns.Add("Status").Caption = "Status"
+        For Each drRow As DataRow In dstData.Tables(0).Rows
+            dtbReport.Rows.Add(CDate(drRow("CallDate")).ToString("dd MMM yyyy"),
+                               rmsInterface.CommonUtils.FormatReservationTime(CInt(drRow("CallTime"))),
+                               Trim("(" & drRow("AreaCode").ToString() & ") " & drRow("PhoneNumber").ToString()).Replace("() ", ""),
+                               drRow("TelCoName").ToString(),
+                               drRow("CustomerName").ToString(),
+                               If(IsDBNull(drRow("CallStatus")), "", rmsDataAccess.staticInfo.GetText("CALLSTATUS", drRow("CallStatus"))))
+        Next
+        Return dtbReport
+    End Function
+
+    ''' <summary>The summary lines as shown: per day the calls, the different numbers and the calls from known customers.</summary>
+    Private Function BuildSummaryDataTable(ByVal dstData As DataSet) As DataTable
+        Dim dtbReport As New DataTable("CallLogSummary")
+        dtbReport.Columns.Add("CallDate").Caption = "Date"
+        dtbReport.Columns.Add("Calls", GetType(Integer)).Caption = "Calls"
+        dtbReport.Columns.Add("Numbers", GetType(Integer)).Caption = "Numbers"
+        dtbReport.Columns.Add("KnownCalls", GetType(Integer)).Caption = "Known Customers"
+        For Each drRow As DataRow In dstData.Tables(0).Rows
+            dtbReport.Rows.Add(Date.ParseExact(drRow("CallDay").ToString(), "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture).ToString("dd MMM yyyy"),
+                               CInt(drRow("Calls")), CInt(drRow("Numbers")), CInt(drRow("KnownCalls")))
+        Next
+        Return dtbReport
+    End Function
+
 #End Region
 
 End Class

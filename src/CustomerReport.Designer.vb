@@ -51,5 +51,28 @@ Partial Class CustomerReport
     Friend WithEvents PreviewToolBarButton31 As C1.Win.C1PrintPreview.PreviewToolBarButton
     Friend WithEvents PreviewToolBarButton32 As C1.Win.C1PrintPreview.PreviewToolBarButton
     Friend WithEvents PreviewToolBarButton33 As C1.Win.C1PrintPreview.PreviewToolBarButton
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.C1Report1 = New C1.Win.C1Report.C1Report()
+        Me.C1PrintPreview1 = New C1.Win.C1PrintPreview.C1PrintPreview()
+        Me.SuspendLayout()
+        '
+        'C1PrintPreview1
+        '
+        Me.C1PrintPreview1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.C1PrintPreview1.Location = New System.Drawing.Point(0, 0)
+        Me.C1PrintPreview1.Name = "C1PrintPreview1"
+        Me.C1PrintPreview1.Size = New System.Drawing.Size(900, 700)
+        '
+        'CustomerReport
+        '
+        Me.ClientSize = New System.Drawing.Size(900, 700)
+        Me.Controls.Add(Me.C1PrintPreview1)
+        Me.Name = "CustomerReport"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Customer Report"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        Me.ResumeLayout(False)
+    End Sub
 #End Region
 End Class

@@ -418,4 +418,29 @@ Partial Public Class CustomerReport
 
     End Sub
 
+    ''' <summary>Writes the report's rows, in its order and with its columns, as CSV.</summary>
+    Private Function WriteCsvFile(ByVal strFilename As String) As Boolean
+        Dim strColumns As New List(Of String)
+        Dim strCaptions As New List(Of String)
+        Dim addColumn = Sub(col As String, caption As String)
+                            strColumns.Add(col)
+                            strCaptions.Add(caption)
+                        End Sub
+        If mobjReportOptions.ShowFirstName Then addColumn("FirstName", "First Name")
+        If mobjReportOptions.ShowLastName Then addColumn("LastName", "Last Name")
+        If mobjReportOptions.ShowAddress Then
+            addColumn("Address1", "Address")
+            addColumn("Town", "City / Town")
+            addColumn("ProvState", "State / Prov.")
+            addColumn("Country", "Country")
+            addColumn("PostalZip", "Zip/Postal")
+        End If
+        If mobjReportOptions.ShowPhoneNumber Then
+            addColumn("AreaCode", "Area Code")
+            addColumn("PhoneNumber", "Phone")
+        End If
+        If mobjReportOptions.ShowNumberVisits Then addColumn("VisitCount", "# of Visits")
+        Return rmsInterface.ReportCommonUtils.WriteCsv(strFilename, mdsData.Tables(0).DefaultView, strColumns.ToArray(), strCaptions.ToArray())
+    End Function
+
 End Class

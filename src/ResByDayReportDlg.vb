@@ -245,6 +245,36 @@ Public Class ResByDayReportDlg
 
     End Sub
 
+    ''' <summary>
+    ''' One line per reservation as the report shows it: date, time, names, group size, its tables
+    ''' (from dsTables, joined by ReservationId), phone, status and the arrival, seating and
+    ''' departure times.
+    ''' </summary>
+    Private Function BuildDataTable(ByVal dsReservations As DataSet, ByVal dsTables As DataSet) As DataTable
+        Dim dtbReport As New DataTable("Reservations")
+        Dim strTables As String
+        Dim formatTime = Function(objTime As Object) If(IsDBNull(objTime) OrElse CInt(objTime) <= 0, "", FormatReservationTime(CInt(objTime)))
+
+        For Each strColumn As String In {"ReservationDate", "Time", "FirstName", "LastName", "GroupSize", "Tables", "Phone", "Status", "Arrival", "Seated", "Departure"}
+            dtbReport.Columns.Add(strColumn)
+        Next
+        For Each drRes As DataRow In dsReservations.Tables(0).Rows
+            strTables = ""
+            If dsTables IsNot Nothing AndAlso dsTables.Tables.Count > 0 Then
+                For Each drTable As DataRow In dsTables.Tables(0).Select("ReservationId = " & CInt(drRes("ReservationId")))
+                    strTables &= If(strTables = "", "", ", ") & drTable("TableIdentifier").ToString()
+                Next
+            End If
+            dtbReport.Rows.Add(CDate(drRes("ReservationDate")).ToString("ddd dd MMM yyyy"),
+                               formatTime(drRes("ReservationTime")),
+                               drRes("FirstName").ToString(), drRes("LastName").ToString(), drRes("GroupSize").ToString(), strTables,
+                               Trim("(" & drRes("AreaCode").ToString() & ") " & drRes("PhoneNumber").ToString()).Replace("() ", ""),
+                               If(IsDBNull(drRes("Status")), "", rmsDataAccess.staticInfo.GetText("RESERVATIONSTATUS", drRes("Status"))),
+                               formatTime(drRes("ArrivalTime")), formatTime(drRes("SeatingTime")), formatTime(drRes("DepartureTime")))
+        Next
+        Return dtbReport
+    End Function
+
 #End Region
 
 End Class

@@ -61,6 +61,29 @@ Partial Class TrendsReport
     Friend WithEvents PreviewToolBarButton4 As C1.Win.C1PrintPreview.PreviewToolBarButton
     Friend WithEvents C1Report1 As C1.Win.C1Report.C1Report
     Friend WithEvents PreviewToolBarButton5 As C1.Win.C1PrintPreview.PreviewToolBarButton
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.C1Report1 = New C1.Win.C1Report.C1Report()
+        Me.C1PrintPreview1 = New C1.Win.C1PrintPreview.C1PrintPreview()
+        Me.SuspendLayout()
+        '
+        'C1PrintPreview1
+        '
+        Me.C1PrintPreview1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.C1PrintPreview1.Location = New System.Drawing.Point(0, 0)
+        Me.C1PrintPreview1.Name = "C1PrintPreview1"
+        Me.C1PrintPreview1.Size = New System.Drawing.Size(900, 700)
+        '
+        'TrendsReport
+        '
+        Me.ClientSize = New System.Drawing.Size(900, 700)
+        Me.Controls.Add(Me.C1PrintPreview1)
+        Me.Name = "TrendsReport"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Trends Report"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        Me.ResumeLayout(False)
+    End Sub
 #End Region
 
 End Class

@@ -544,4 +544,43 @@ Partial Public Class TrendsReport
 
     End Sub
 
+    '************************************************************************************
+    'Description:   Writes the report's rows as CSV: the period and the measures it shows
+    '************************************************************************************
+    Private Function WriteCsvFile(ByVal sFilename As String) As Boolean
+        Dim sColumns As New List(Of String) From {"Period"}
+        Dim sCaptions As New List(Of String) From {"Period"}
+        Dim addColumns = Sub(bShow As Boolean, sPairs() As String)
+                             If Not bShow Then Return
+                             For i As Integer = 0 To sPairs.Length - 1 Step 2
+                                 sColumns.Add(sPairs(i))
+                                 sCaptions.Add(sPairs(i + 1))
+                             Next
+                         End Sub
+        With mobjReportOptions
+            addColumns(.IncludeTotalRes, {"TotalReservations", "Total Reservations"})
+            addColumns(.IncludePhoneRes, {"PhoneReservations", "Phone Reservations"})
+            addColumns(.IncludeWalkinRes, {"WalkinReservations", "Walk-in Reservations"})
+            addColumns(.IncludeTotalCust, {"TotalCustomers", "Total Customers"})
+            addColumns(.IncludePhoneCust, {"PhoneCustomers", "Phone Customers"})
+            addColumns(.IncludeWalkinCust, {"WalkinCustomers", "Walk-in Customers"})
+            addColumns(.IncludeGroupSize, {"MaxGroupSize", "Max Group Size", "MinGroupSize", "Min Group Size", "AvgGroupSize", "Avg Group Size"})
+            addColumns(.IncludeWaitTimes, {"MaxWaitLength", "Max Wait", "MinWaitLength", "Min Wait", "AvgWaitLength", "Avg Wait"})
+            addColumns(.IncludeStayLengths, {"MaxStayLength", "Max Stay", "MinStayLength", "Min Stay", "AveStayLength", "Avg Stay"})
+            addColumns(.IncludeLostCust, {"LostCustomers", "Lost Customers"})
+        End With
+        Return rmsInterface.ReportCommonUtils.WriteCsv(sFilename, mdsData.Tables("data").DefaultView, sColumns.ToArray(), sCaptions.ToArray())
+    End Function
+
+    '************************************************************************************
+    'Description:   Writes the by-function rows as CSV, every column under its caption
+    '************************************************************************************
+    Private Function WriteCsvFileByFunction(ByVal sFilename As String) As Boolean
+        Dim dtData As DataTable = mdsData.Tables("data")
+        Dim sColumns = dtData.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray()
+        Dim sCaptions = dtData.Columns.Cast(Of DataColumn).Select(Function(c) c.Caption).ToArray()
+        Return rmsInterface.ReportCommonUtils.WriteCsv(sFilename, dtData.DefaultView, sColumns, sCaptions)
+    End Function
+
+
 End Class

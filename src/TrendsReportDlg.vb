@@ -751,4 +751,256 @@ Public Class TrendsReportDlg
         Loop
     End Sub
 
+    ''' <summary>
+    ''' Checks the options: a report or a chart (code 824), From not after To (763), a weekday
+    ''' (887), something to show in the report or the chart (862 with its name), and an hour range
+    ''' that the summing period fits (749 with the range).
+    ''' </summary>
+    Private Function ValidateOptions(ByVal objOptions As rmsDefinitions.TrendsReport, ByRef rintCode As Integer, ByRef rstrMessage As String) As Boolean
+        rintCode = 0
+        rstrMessage = ""
+        With objOptions
+            If Not .ShowReport AndAlso Not .ShowChart Then
+                rintCode = 824
+            ElseIf .DatesFrom.Date > .DatesTo.Date Then
+                rintCode = 763
+            ElseIf Not ReportCommonUtils.IncludedDays(objOptions).Contains(True) Then
+                rintCode = 887
+            ElseIf .ShowReport AndAlso Not (.IncludeTotalRes OrElse .IncludePhoneRes OrElse .IncludeWalkinRes OrElse .IncludeTotalCust OrElse .IncludePhoneCust OrElse
+                                            .IncludeWalkinCust OrElse .IncludeGroupSize OrElse .IncludeWaitTimes OrElse .IncludeStayLengths OrElse .IncludeLostCust) Then
+                rintCode = 862
+                rstrMessage = "report"
+            ElseIf .ShowChart AndAlso Not (.ChartIncludeTotalRes OrElse .ChartIncludePhoneRes OrElse .ChartIncludeWalkinRes OrElse .ChartIncludeTotalCust OrElse .ChartIncludePhoneCust OrElse
+                                           .ChartIncludeWalkinCust OrElse .ChartIncludeGroupSize OrElse .ChartIncludeWaitTimes OrElse .ChartIncludeStayLengths OrElse .ChartIncludeLostCust) Then
+                rintCode = 862
+                rstrMessage = "chart"
+            ElseIf .StartTime >= .EndTime OrElse (CDec(.SumBy) > 0 AndAlso CDec(.SumBy) < 1 AndAlso ToMinutes(.StartTime) + CDec(.SumBy) * 6000 > ToMinutes(.EndTime)) Then
+                rintCode = 749
+                rstrMessage = FormatTime(.StartTime) & " - " & FormatTime(.EndTime)
+            End If
+        End With
+        Return rintCode = 0
+    End Function
+
+    Private Shared Function ToMinutes(ByVal intTime As Integer) As Integer
+        Return (intTime \ 100) * 60 + intTime Mod 100
+    End Function
+
+    ''' <summary>An hhmm time as "HH:mm" (2400 gives "24:00").</summary>
+    Private Shared Function FormatTime(ByVal intTime As Integer) As String
+        Return (intTime \ 100).ToString("00") & ":" & (intTime Mod 100).ToString("00")
+    End Function
+
+    ''' <summary>
+    ''' The periods of the report with their figures, in the table "data": FromDate, ToDate,
+    ''' FromTime, ToTime, Period (the label the chart shows) and one column per measure. Group by
+    ''' time (GroupByNone) gives the time slots of one day, each summed over every date of the
+    ''' range; the other groupings give the periods from DatesFrom to DatesTo, a day's slots, days,
+    ''' weeks or months as SumBy says. Only the ticked weekdays count.
+    ''' </summary>
+    Private Function GenerateDataTable(ByVal dtData As DataTable, ByVal objOptions As rmsDefinitions.TrendsReport) As Boolean
+        Dim dtReservations As DataTable = TrendsReportInterface.GetTrendsData(objOptions.DatesFrom, objOptions.DatesTo)
+        Dim decSumBy As Decimal = CDec(objOptions.SumBy)
+        Dim blnDays() As Boolean = ReportCommonUtils.IncludedDays(objOptions)
+
+        dtData.TableName = "data"
+        dtData.Columns.Add("FromDate", GetType(Date))
+        dtData.Columns.Add("ToDate", GetType(Date))
+        dtData.Columns.Add("FromTime", GetType(String))
+        dtData.Columns.Add("ToTime", GetType(String))
+        dtData.Columns.Add("Period", GetType(String))
+        AddMeasureColumns(dtData)
+
+        If dtReservations Is Nothing Then Return False
+        For Each objPeriod In GetPeriods(objOptions, objOptions.GroupBy = EnumGroupBy.GroupByNone)
+            Dim datFrom As Date = objPeriod.Item1
+            Dim datTo As Date = objPeriod.Item2
+            Dim intFrom As Integer = objPeriod.Item3
+            Dim intTo As Integer = objPeriod.Item4
+            ' A period of one day on an unticked weekday is left out.
+            If datFrom = datTo AndAlso objOptions.GroupBy <> EnumGroupBy.GroupByNone AndAlso Not blnDays(datFrom.DayOfWeek) Then Continue For
+            Dim drRow As DataRow = dtData.NewRow()
+            drRow("FromDate") = datFrom
+            drRow("ToDate") = datTo
+            If objOptions.GroupBy = EnumGroupBy.GroupByNone Then
+                drRow("FromTime") = FormatTime(intFrom)
+                drRow("ToTime") = FormatTime(intTo)
+                drRow("Period") = FormatTime(intFrom) & " - " & FormatTime(intTo)
+                datFrom = objOptions.DatesFrom.Date
+                datTo = objOptions.DatesTo.Date
+            ElseIf decSumBy < 1 Then
+                drRow("FromTime") = datFrom.ToString("dd/MM ") & FormatTime(intFrom)
+                drRow("ToTime") = datTo.ToString("dd/MM ") & FormatTime(intTo)
+                drRow("Period") = datFrom.ToString("dd MMM ") & FormatTime(intFrom)
+            Else
+                drRow("FromTime") = datFrom.ToString("dd MMM yyyy")
+                drRow("ToTime") = datTo.ToString("dd MMM yyyy")
+                drRow("Period") = If(datFrom = datTo, datFrom.ToString("ddd dd MMM"), datFrom.ToString("dd MMM") & " - " & datTo.ToString("dd MMM"))
+            End If
+            SumPeriod(SelectReservations(dtReservations, blnDays, datFrom, datTo, intFrom, intTo, objOptions.EndTime), drRow)
+            dtData.Rows.Add(drRow)
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The report by function, in the table "data": per measure the report includes (TypeDesc)
+    ''' and per ticked day of the range (Date, Weekend, DayOfWeek), the measure in each time slot
+    ''' of the day (Column1, Column2, ... captioned with the slot's start).
+    ''' </summary>
+    Private Function GenerateDataTableByFunction(ByVal dtData As DataTable, ByVal objOptions As rmsDefinitions.TrendsReport) As Boolean
+        Dim dtReservations As DataTable = TrendsReportInterface.GetTrendsData(objOptions.DatesFrom, objOptions.DatesTo)
+        Dim blnDays() As Boolean = ReportCommonUtils.IncludedDays(objOptions)
+        Dim lstSlots = GetPeriods(objOptions, True)
+        Dim lstMeasures As New List(Of String())
+
+        If dtReservations Is Nothing Then Return False
+        With objOptions
+            If .IncludeTotalRes Then lstMeasures.Add({"TotalReservations", "Total Reservations"})
+            If .IncludePhoneRes Then lstMeasures.Add({"PhoneReservations", "Phone Reservations"})
+            If .IncludeWalkinRes Then lstMeasures.Add({"WalkinReservations", "Walk-in Reservations"})
+            If .IncludeTotalCust Then lstMeasures.Add({"TotalCustomers", "Total Customers"})
+            If .IncludePhoneCust Then lstMeasures.Add({"PhoneCustomers", "Phone Customers"})
+            If .IncludeWalkinCust Then lstMeasures.Add({"WalkinCustomers", "Walk-in Customers"})
+            If .IncludeGroupSize Then lstMeasures.Add({"AvgGroupSize", "Average Group Size"})
+            If .IncludeWaitTimes Then lstMeasures.Add({"AvgWaitLength", "Average Wait (minutes)"})
+            If .IncludeStayLengths Then lstMeasures.Add({"AveStayLength", "Average Stay (minutes)"})
+            If .IncludeLostCust Then lstMeasures.Add({"LostCustomers", "Lost Customers"})
+        End With
+
+        dtData.TableName = "data"
+        dtData.Columns.Add("TypeDesc", GetType(String))
+        dtData.Columns.Add("Date", GetType(String))
+        dtData.Columns.Add("Weekend", GetType(String)).Caption = "Sat/Sun"
+        dtData.Columns.Add("DayOfWeek", GetType(String)).Caption = "Day"
+        For k As Integer = 0 To lstSlots.Count - 1
+            dtData.Columns.Add("Column" & (k + 1), GetType(Double)).Caption = FormatTime(lstSlots(k).Item3)
+        Next
+
+        Dim drTemplate As New DataTable
+        AddMeasureColumns(drTemplate)
+        For Each strMeasure() As String In lstMeasures
+            Dim datDay As Date = objOptions.DatesFrom.Date
+            Do While datDay <= objOptions.DatesTo.Date
+                If blnDays(datDay.DayOfWeek) Then
+                    Dim drRow As DataRow = dtData.NewRow()
+                    drRow("TypeDesc") = strMeasure(1)
+                    drRow("Date") = datDay.ToString("dd MMM")
+                    drRow("Weekend") = If(datDay.DayOfWeek = DayOfWeek.Saturday OrElse datDay.DayOfWeek = DayOfWeek.Sunday, "Yes", "")
+                    drRow("DayOfWeek") = datDay.ToString("ddd")
+                    For k As Integer = 0 To lstSlots.Count - 1
+                        Dim drSum As DataRow = drTemplate.NewRow()
+                        SumPeriod(SelectReservations(dtReservations, blnDays, datDay, datDay, lstSlots(k).Item3, lstSlots(k).Item4, objOptions.EndTime), drSum)
+                        drRow("Column" & (k + 1)) = drSum(strMeasure(0))
+                    Next
+                    dtData.Rows.Add(drRow)
+                End If
+                datDay = datDay.AddDays(1)
+            Loop
+        Next
+        Return True
+    End Function
+
+    ''' <summary>The columns of the measures, named as the trends layouts bind them.</summary>
+    Private Shared Sub AddMeasureColumns(ByVal dtData As DataTable)
+        For Each strColumn As String In {"TotalReservations", "PhoneReservations", "WalkinReservations", "TotalCustomers", "PhoneCustomers", "WalkinCustomers",
+                                         "MaxGroupSize", "MinGroupSize", "AvgGroupSize", "MaxWaitLength", "MinWaitLength", "AvgWaitLength",
+                                         "MaxStayLength", "MinStayLength", "AveStayLength", "LostCustomers"}
+            dtData.Columns.Add(strColumn, If(strColumn.StartsWith("Av"), GetType(Double), GetType(Integer)))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The periods (from date, to date, from time, to time) that CalculateNextStartTime steps
+    ''' through from DatesFrom and StartTime; with blnOneDay only those of the first day, which are
+    ''' the time slots of any day.
+    ''' </summary>
+    Private Function GetPeriods(ByVal objOptions As rmsDefinitions.TrendsReport, ByVal blnOneDay As Boolean) As List(Of Tuple(Of Date, Date, Integer, Integer))
+        Dim lstPeriods As New List(Of Tuple(Of Date, Date, Integer, Integer))
+        Dim datStart As Date = objOptions.DatesFrom.Date
+        Dim datLast As Date = If(blnOneDay, datStart, objOptions.DatesTo.Date)
+        Dim intStart As Integer = objOptions.StartTime
+        Dim datEnd, datNext As Date
+        Dim intEnd, intNext As Integer
+        Dim blnLast As Boolean = False
+
+        Do While Not blnLast
+            blnLast = CalculateNextStartTime(datStart, datEnd, intStart, intEnd, CDec(objOptions.SumBy), objOptions.StartTime, objOptions.EndTime, datLast, datNext, intNext)
+            If blnOneDay AndAlso CDec(objOptions.SumBy) >= 1 Then datEnd = datStart
+            lstPeriods.Add(Tuple.Create(datStart, datEnd, intStart, intEnd))
+            ' A step that goes nowhere (an unknown SumBy) ends the list.
+            If datNext = datStart AndAlso intNext = intStart Then Exit Do
+            datStart = datNext
+            intStart = intNext
+        Loop
+        Return lstPeriods
+    End Function
+
+    ''' <summary>
+    ''' The reservations from datFrom to datTo on the ticked weekdays whose time is from intFrom up
+    ''' to intTo (up to and including it when intTo is the day's end time).
+    ''' </summary>
+    Private Shared Function SelectReservations(ByVal dtReservations As DataTable, ByVal blnDays() As Boolean, ByVal datFrom As Date, ByVal datTo As Date,
+                                               ByVal intFrom As Integer, ByVal intTo As Integer, ByVal intEndTime As Integer) As List(Of DataRow)
+        Dim lstRows As New List(Of DataRow)
+        For Each drRes As DataRow In dtReservations.Rows
+            Dim datRes As Date = CDate(drRes("ReservationDate")).Date
+            Dim intTime As Integer = CInt(drRes("ReservationTime"))
+            If datRes >= datFrom AndAlso datRes <= datTo AndAlso blnDays(datRes.DayOfWeek) AndAlso intTime >= intFrom AndAlso
+               (intTime < intTo OrElse (intTo = intEndTime AndAlso intTime = intTo)) Then lstRows.Add(drRes)
+        Next
+        Return lstRows
+    End Function
+
+    ''' <summary>
+    ''' Sums a period's reservations into drRow: counts and customers (group sizes) by phone and
+    ''' walk-in, group sizes, wait (arrival to seating) and stay (seating to departure) in minutes,
+    ''' and the customers of cancelled reservations as lost customers.
+    ''' </summary>
+    Private Shared Sub SumPeriod(ByVal lstRows As List(Of DataRow), ByVal drRow As DataRow)
+        Dim lstSizes As New List(Of Integer)
+        Dim lstWaits As New List(Of Integer)
+        Dim lstStays As New List(Of Integer)
+        Dim intPhone, intWalkin, intPhoneCust, intWalkinCust, intLost As Integer
+        Dim minutesOf = Function(objTime As Object) If(IsDBNull(objTime), 0, ToMinutes(CInt(objTime)))
+
+        For Each drRes As DataRow In lstRows
+            Dim intSize As Integer = If(IsDBNull(drRes("GroupSize")), 0, CInt(drRes("GroupSize")))
+            If Not IsDBNull(drRes("Status")) AndAlso CInt(drRes("Status")) = Constants.eReservationStatus.Cancelled Then
+                intLost += intSize
+                Continue For
+            End If
+            lstSizes.Add(intSize)
+            If Not IsDBNull(drRes("Walkin")) AndAlso CBool(drRes("Walkin")) Then
+                intWalkin += 1
+                intWalkinCust += intSize
+            Else
+                intPhone += 1
+                intPhoneCust += intSize
+            End If
+            Dim intArrival As Integer = minutesOf(drRes("ArrivalTime"))
+            Dim intSeating As Integer = minutesOf(drRes("SeatingTime"))
+            Dim intDeparture As Integer = minutesOf(drRes("DepartureTime"))
+            If intArrival > 0 AndAlso intSeating >= intArrival Then lstWaits.Add(intSeating - intArrival)
+            If intSeating > 0 AndAlso intDeparture >= intSeating Then lstStays.Add(intDeparture - intSeating)
+        Next
+        drRow("TotalReservations") = intPhone + intWalkin
+        drRow("PhoneReservations") = intPhone
+        drRow("WalkinReservations") = intWalkin
+        drRow("TotalCustomers") = intPhoneCust + intWalkinCust
+        drRow("PhoneCustomers") = intPhoneCust
+        drRow("WalkinCustomers") = intWalkinCust
+        drRow("LostCustomers") = intLost
+        For Each objSet In {Tuple.Create(lstSizes, "MaxGroupSize", "MinGroupSize", "AvgGroupSize"),
+                            Tuple.Create(lstWaits, "MaxWaitLength", "MinWaitLength", "AvgWaitLength"),
+                            Tuple.Create(lstStays, "MaxStayLength", "MinStayLength", "AveStayLength")}
+            If objSet.Item1.Count > 0 Then
+                drRow(objSet.Item2) = objSet.Item1.Max()
+                drRow(objSet.Item3) = objSet.Item1.Min()
+                drRow(objSet.Item4) = Math.Round(objSet.Item1.Average(), 1)
+            End If
+        Next
+    End Sub
+
+
 End Class

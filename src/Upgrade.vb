@@ -200,6 +200,7 @@ Public Class Upgrade
 
                     'change the database name to the newly upgraded database
                     RegistryInterface.SetRegistry("Upgrade", strTempFile)
+                    RegistryInterface.SetRegistry("Upgrading", vstrDatabaseName)
 
                 End If
 

@@ -748,7 +748,7 @@ Namespace C1.Win.C1FlexGrid
                             If mCols(c).DataType Is GetType(Boolean) AndAlso r >= mRows.Fixed AndAlso r < mRows.Count Then
                                 Dim v As Object = Me(r, c)
                                 ControlPaint.DrawCheckBox(g, rc.Left + (rc.Width - 13) \ 2, rc.Top + (rc.Height - 13) \ 2, 13, 13,
-                                    If(v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso CBool(v), ButtonState.Checked, ButtonState.Normal))
+                                    If(TypeOf v Is Boolean AndAlso CBool(v), ButtonState.Checked, ButtonState.Normal))
                             ElseIf dir = TextDirectionEnum.Up Then
                                 Dim state As Drawing2D.GraphicsState = g.Save()
                                 g.TranslateTransform(rc.Left, rc.Bottom)
@@ -891,7 +891,7 @@ Namespace C1.Win.C1FlexGrid
             If Not CanEdit(mRow, mCol) Then Return
             If mCols(mCol).DataType Is GetType(Boolean) Then
                 Dim v As Object = If(mRow < mRows.Count, Me(mRow, mCol), Nothing)
-                Commit(Not (v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso CBool(v)))
+                Commit(Not (TypeOf v Is Boolean AndAlso CBool(v)))
                 Return
             End If
             Dim rs As Integer() = RowSpans(ClientHeight).Find(Function(p) p(0) = mRow)
@@ -938,14 +938,63 @@ Namespace C1.Win.C1FlexGrid
             doc.DocumentName = docName
             mPrintHeader = header : mPrintFooter = footer
             mPrintFit = (flags And PrintGridFlags.FitToPageWidth) <> 0
-            If (flags And PrintGridFlags.ShowPreviewDialog) <> 0 Then
-                Using dlg As New PrintPreviewDialog
-                    dlg.Document = doc
-                    dlg.ShowDialog(Me)
+            If (flags And PrintGridFlags.ShowPreviewDialog) <> 0 Then ShowPreview(doc) Else doc.Print()
+        End Sub
+
+        ''' <summary>Shows the pages, drawn as they print, in a window whose Print button prints them.
+        ''' Without a printer the page is taken to be letter size with one-inch margins.</summary>
+        Private Sub ShowPreview(doc As PrintDocument)
+            Dim page As New Rectangle(0, 0, 850, 1100), m As New Margins(100, 100, 100, 100)
+            Try
+                page = doc.DefaultPageSettings.Bounds
+                m = doc.DefaultPageSettings.Margins
+            Catch ex As InvalidPrinterException
+            End Try
+            Dim pages As New List(Of Bitmap), more As Boolean
+            mPrintRow = mRows.Fixed
+            Do
+                Dim bmp As New Bitmap(page.Width, page.Height)
+                bmp.SetResolution(100, 100)
+                Using g As Graphics = Graphics.FromImage(bmp)
+                    g.Clear(Color.White)
+                    Dim e As New PrintPageEventArgs(g, New Rectangle(m.Left, m.Top, page.Width - m.Left - m.Right, page.Height - m.Top - m.Bottom), page, Nothing)
+                    PrintPage(Me, e)
+                    more = e.HasMorePages
                 End Using
-            Else
-                doc.Print()
-            End If
+                pages.Add(bmp)
+            Loop While more AndAlso pages.Count < 1000
+            Dim idx As Integer = 0
+            Using f As New Form With {.Text = doc.DocumentName, .Size = New Size(920, 800), .StartPosition = FormStartPosition.CenterScreen}
+                Dim pic As New PictureBox With {.SizeMode = PictureBoxSizeMode.AutoSize, .Image = pages(0), .Location = New Point(10, 10)}
+                Dim pane As New Panel With {.Dock = DockStyle.Fill, .AutoScroll = True, .BackColor = SystemColors.AppWorkspace}
+                Dim bar As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 32}
+                Dim status As New Label With {.AutoSize = True, .Padding = New Padding(0, 6, 0, 0), .Text = "Page 1 of " & pages.Count}
+                Dim go As Action(Of Integer) = Sub(i)
+                                                   idx = Math.Max(0, Math.Min(pages.Count - 1, i))
+                                                   pic.Image = pages(idx)
+                                                   status.Text = "Page " & (idx + 1) & " of " & pages.Count
+                                               End Sub
+                Dim prn As New Button With {.Text = "Print"}, prev As New Button With {.Text = "Previous"}
+                Dim nxt As New Button With {.Text = "Next"}, cls As New Button With {.Text = "Close", .DialogResult = DialogResult.Cancel}
+                AddHandler prn.Click, Sub()
+                                          Try
+                                              doc.Print()
+                                          Catch ex As Exception
+                                              MessageBox.Show(f, ex.Message, doc.DocumentName)
+                                          End Try
+                                      End Sub
+                AddHandler prev.Click, Sub() go(idx - 1)
+                AddHandler nxt.Click, Sub() go(idx + 1)
+                bar.Controls.AddRange(New Control() {prn, prev, nxt, cls, status})
+                pane.Controls.Add(pic)
+                f.Controls.Add(pane)
+                f.Controls.Add(bar)
+                f.CancelButton = cls
+                f.ShowDialog(Me)
+            End Using
+            For Each b As Bitmap In pages
+                b.Dispose()
+            Next
         End Sub
 
         ''' <summary>Prints one page: the header, the fixed rows and as many rows as fit, then the footer.</summary>

@@ -106,7 +106,7 @@ Namespace C1.Win.C1Input
 
         Public Overrides Property Text As String
             Get
-                Return If(mEmpty, "", MyBase.Text)
+                Return If(mEmpty, "", MyBase.Value.ToString(MyBase.CustomFormat))
             End Get
             Set(value As String)
                 If value = "" Then Me.Value = DBNull.Value Else Me.Value = CDate(value)

@@ -1,6 +1,6 @@
 ' Stand-in for the ComponentOne C1PrintPreview control (C1.Win.C1PrintPreview), which can't be
-' had here. Written from its callers (CustomerReport, TrendsReport): a print preview of a
-' PrintDocument's pages with a toolbar for print, export, paging, zoom and close. Each button
+' had here. Written from its callers (CustomerReport, TrendsReport): a print preview of a C1Report
+' document's pages with a toolbar for print, export, paging, zoom and close. Each button
 ' raises PreviewButtonClick first, so the form can handle it (e.Handled) instead.
 Imports System.Drawing.Printing
 
@@ -171,7 +171,7 @@ Namespace C1.Win.C1PrintPreview
 
         ' Sizes the page for the zoom mode and shows which page this is.
         Friend Sub ApplyZoom()
-            Dim dpi As Single = 96
+            Dim dpi As Single
             Using g = CreateGraphics()
                 dpi = g.DpiX
             End Using

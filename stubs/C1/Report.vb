@@ -52,7 +52,7 @@ Namespace C1.Win.C1Report
         Public Property Italic As Boolean
 
         Friend Function ToFont() As Font
-            Return New Font(Name, Size, If(Bold, FontStyle.Bold, FontStyle.Regular) Or If(Italic, FontStyle.Italic, FontStyle.Regular), GraphicsUnit.Point)
+            Return New Font(Name, Size, If(Bold, FontStyle.Bold, FontStyle.Regular) Or If(Italic, FontStyle.Italic, FontStyle.Regular), GraphicsUnit.World)
         End Function
     End Class
 
@@ -218,7 +218,9 @@ Namespace C1.Win.C1Report
 
         ' Draws one page in points from the page's top left corner (a twip is 1/20 point).
         Friend Shared Sub DrawPage(g As Graphics, page As List(Of PageItem))
-            g.PageUnit = GraphicsUnit.Point
+            ' Points through a transform, with fonts sized in the same units (drawing in the Point page unit misplaces text under Mono).
+            g.PageUnit = GraphicsUnit.Pixel
+            g.ScaleTransform(g.DpiX / 72.0F, g.DpiY / 72.0F)
             For Each it In page
                 Dim f = it.Field
                 Dim r As New RectangleF(it.X / 20.0F, it.Y / 20.0F, f.Width / 20.0F, f.Height / 20.0F)
@@ -341,11 +343,12 @@ Namespace C1.Win.C1Report
                               y = Layout.MarginTop
                               If Sections(SectionTypeEnum.PageHeader).Visible Then place(Sections(SectionTypeEnum.PageHeader), Nothing)
                           End Sub
-            ' Places a section, on a new page when it does not fit.
+            ' Places a section, on a new page when it does not fit (a group header with room for a detail row too).
             Dim fit = Sub(type As SectionTypeEnum, row As DataRowView)
                           Dim sec = Sections(type)
                           If Not sec.Visible Then Return
-                          If y + sec.ActualHeight() > bottom AndAlso page.Count > 0 Then newPage()
+                          Dim keep = If(type = SectionTypeEnum.GroupHeader1 AndAlso Sections(SectionTypeEnum.Detail).Visible, Sections(SectionTypeEnum.Detail).ActualHeight(), 0)
+                          If y + sec.ActualHeight() + keep > bottom AndAlso page.Count > 0 Then newPage()
                           place(sec, row)
                       End Sub
             newPage()
@@ -501,10 +504,10 @@ Namespace C1.Win.C1Report
                                 Dim xf As New XFont(f.Font.Name, f.Font.Size, If(f.Font.Bold, XFontStyle.Bold, XFontStyle.Regular) Or If(f.Font.Italic, XFontStyle.Italic, XFontStyle.Regular))
                                 Dim br As New XSolidBrush(XColor.FromArgb(f.ForeColor.ToArgb()))
                                 Dim tw = g.MeasureString(it.Text, xf).Width
-                                If tw <= r.Width Then
+                                If tw <= r.Width OrElse r.Height < 2 * xf.GetHeight() Then
                                     g.DrawString(it.Text, xf, br, r, sf)
                                 Else
-                                    ' Too wide for one line: wrapped, the block placed by the vertical alignment.
+                                    ' Too wide for one line and room for more: wrapped, the block placed by the vertical alignment.
                                     Dim h = Math.Min(r.Height, Math.Ceiling(tw / r.Width) * xf.GetHeight())
                                     Dim tf As New PdfSharp.Drawing.Layout.XTextFormatter(g) With {.Alignment = CType(a(0) + 1, PdfSharp.Drawing.Layout.XParagraphAlignment)}
                                     tf.DrawString(it.Text, xf, br, New XRect(r.X, r.Y + (r.Height - h) * a(1) / 2, r.Width, h))
