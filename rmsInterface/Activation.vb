@@ -27,7 +27,7 @@ End Enum
 ''' </summary>
 Public Class Activation
 
-    Public Const TrialDays As Integer = 30
+    Public Const TrialDays As Integer = 60
     Public Const GraceDays As Integer = 7
     Private Const mstrFileName As String = "rms.lic"
     Private Const mstrDateFormat As String = "yyyy-MM-dd HH:mm:ss"

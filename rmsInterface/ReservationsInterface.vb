@@ -183,11 +183,12 @@ Public Class ReservationsInterface
     End Function
 
     ''' <summary>
-    ''' Covers already booked (not cancelled, completed or no-show) whose stay overlaps the
-    ''' reservation's time, the reservation itself left out.
+    ''' Covers already booked (not cancelled, completed or no-show) whose stay, the average
+    ''' reservation length of the options, overlaps the reservation's time, the reservation itself
+    ''' left out.
     ''' </summary>
     Public Shared Function GetOccupancy(ByVal objReservation As Reservations) As Integer
-        Dim intLength As Integer = TableReservationInterface.GetInUseLength()
+        Dim intLength As Integer = optionsInterface.GetOptions().ReservationLength
         Dim datWhen As Date = TimeOfReservation(objReservation)
         Dim intTotal As Integer
         Dim datOther As Date

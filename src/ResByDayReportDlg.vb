@@ -119,6 +119,7 @@ Public Class ResByDayReportDlg
 
         Call FillHoursCombo(cboFromHours, objOptions.Granularity, False, False)
         Call FillHoursCombo(cboToHours, objOptions.Granularity, False, False)
+        cboToHours.SelectedValue = 2400
 
         chkFirstName.Checked = True
         chkLastName.Checked = True

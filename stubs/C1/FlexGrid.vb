@@ -232,7 +232,7 @@ Namespace C1.Win.C1FlexGrid
             End Get
             Set(value As String)
                 mCaption = value
-                If mGrid.Rows.Fixed > 0 Then mGrid(0, mGrid.Cols.mItems.IndexOf(Me)) = value
+                If mGrid.Rows.Fixed > 0 AndAlso mGrid.Rows.Count > 0 Then mGrid(0, mGrid.Cols.mItems.IndexOf(Me)) = value
             End Set
         End Property
     End Class
@@ -313,7 +313,7 @@ Namespace C1.Win.C1FlexGrid
         Private mPrint As GridPrinter
         Private mRow As Integer = -1, mCol As Integer, mRowSel As Integer = -1, mColSel As Integer
         Private mTop As Integer, mLeft As Integer, mSortCol As Integer = -1, mSortDesc As Boolean
-        Private mRedraw As Boolean = True, mInit As Boolean, mEnding As Boolean
+        Private mRedraw As Boolean = True, mInit As Boolean, mEnding As Boolean, mShowRow As Boolean
         Private ReadOnly mVBar As New VScrollBar With {.Dock = DockStyle.Right, .Visible = False}
         Private ReadOnly mHBar As New HScrollBar With {.Dock = DockStyle.Bottom, .Visible = False}
         Private mEditor As TextBox
@@ -472,8 +472,8 @@ Namespace C1.Win.C1FlexGrid
             Dim old As CellRange = Selection
             Dim moved As Boolean = r <> mRow OrElse c <> mCol
             mRow = r : mCol = c : mRowSel = rs : mColSel = cs
-            If mRow >= 0 Then EnsureVisible(mRow)
-            Repaint()
+            mShowRow = mRow >= 0
+            If mRedraw Then LayoutChanged()
             If moved Then
                 RaiseEvent RowColChange(Me, EventArgs.Empty)
                 RaiseEvent AfterRowColChange(Me, New RangeEventArgs(old, Selection))
@@ -569,6 +569,8 @@ Namespace C1.Win.C1FlexGrid
             Next
             mTop = If(mVBar.Visible, mVBar.Value \ 10, 0)
             mLeft = If(mHBar.Visible, mHBar.Value, 0)
+            If mShowRow AndAlso mRow >= 0 Then EnsureVisible(mRow)
+            mShowRow = False
             Invalidate()
         End Sub
 
@@ -711,7 +713,7 @@ Namespace C1.Win.C1FlexGrid
         End Function
 
         Private Function Merges(r As Integer, c As Integer) As Boolean
-            Return AllowMerging <> AllowMergingEnum.None AndAlso mCols(c).AllowMerging AndAlso r >= mRows.Fixed
+            Return AllowMerging <> AllowMergingEnum.None AndAlso mCols(c).AllowMerging AndAlso r >= mRows.Fixed AndAlso r < mRows.Count
         End Function
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)

@@ -229,7 +229,9 @@ Namespace C1.Win.C1Report
                         g.DrawLine(p, r.Left, r.Top, r.Right, r.Bottom)
                     End Using
                 Else
-                    Using fnt = f.Font.ToFont(), b As New SolidBrush(f.ForeColor), sf As New StringFormat(StringFormatFlags.NoClip)
+                    Using fnt = f.Font.ToFont(), b As New SolidBrush(f.ForeColor), sf As New StringFormat
+                        ' Wrapped where the field holds two lines or more; else one line, running over if it must.
+                        If r.Height < 2 * fnt.Size * 1.15F Then sf.FormatFlags = StringFormatFlags.NoWrap Or StringFormatFlags.NoClip
                         Dim a = C1Report.AlignParts(f.Align)
                         sf.Alignment = CType(a(0), StringAlignment)
                         sf.LineAlignment = CType(a(1), StringAlignment)
@@ -240,11 +242,11 @@ Namespace C1.Win.C1Report
         End Sub
     End Class
 
-    ' Font files for the PDF writer (it can't read fonts from the system here): the DejaVu fonts,
+    ' Font files for the PDF writer where it can't read fonts from the system (Mono): the DejaVu fonts,
     ' serif for Times faces, sans for the rest; a missing bold or italic face is simulated.
     Friend Class FontFiles
         Implements PdfSharp.Fonts.IFontResolver
-        Private Const Folder = "/usr/share/fonts/truetype/dejavu/"
+        Friend Const Folder = "/usr/share/fonts/truetype/dejavu/"
 
         Public Function ResolveTypeface(familyName As String, isBold As Boolean, isItalic As Boolean) As PdfSharp.Fonts.FontResolverInfo Implements PdfSharp.Fonts.IFontResolver.ResolveTypeface
             Dim face = If(familyName.StartsWith("Times"), "DejaVuSerif", "DejaVuSans")
@@ -431,7 +433,7 @@ Namespace C1.Win.C1Report
             End If
         End Sub
 
-        ' Plain text: 90 twips a character, 285 twips a line, pages parted by a form feed. A rule
+        ' Plain text: 80 twips a character, 285 twips a line, pages parted by a form feed. A rule
         ' shows only on a line that has no text.
         Private Function RenderText(pages As List(Of List(Of PageItem))) As String
             Dim sb As New System.Text.StringBuilder
@@ -440,7 +442,7 @@ Namespace C1.Win.C1Report
                 Dim rules As New Dictionary(Of Integer, Char())
                 For Each it In pg
                     Dim f = it.Field
-                    Dim w = Math.Max(1, f.Width \ 90)
+                    Dim w = Math.Max(1, f.Width \ 80)
                     Dim parts As New List(Of String)
                     If f.IsLine Then
                         If f.Height = 0 Then parts.Add(New String("-"c, w))
@@ -463,7 +465,7 @@ Namespace C1.Win.C1Report
                     Dim target = If(f.IsLine, rules, CType(lines, IDictionary(Of Integer, Char())))
                     For Each t In parts
                         If t.Length > w Then t = t.Substring(0, w)
-                        Dim col = Math.Max(0, (it.X - Layout.MarginLeft) \ 90) + (w - t.Length) * a(0) \ 2
+                        Dim col = Math.Max(0, (it.X - Layout.MarginLeft) \ 80) + (w - t.Length) * a(0) \ 2
                         If Not target.ContainsKey(lineNo) Then target(lineNo) = New String(" "c, 400).ToCharArray()
                         t.CopyTo(0, target(lineNo), Math.Min(col, 400 - t.Length), t.Length)
                         lineNo += 1
@@ -486,7 +488,7 @@ Namespace C1.Win.C1Report
 
         Private Sub RenderPdf(pages As List(Of List(Of PageItem)), fileName As String)
             Dim size = Layout.PageSize()
-            If PdfSharp.Fonts.GlobalFontSettings.FontResolver Is Nothing Then PdfSharp.Fonts.GlobalFontSettings.FontResolver = New FontFiles
+            If PdfSharp.Fonts.GlobalFontSettings.FontResolver Is Nothing AndAlso Directory.Exists(FontFiles.Folder) Then PdfSharp.Fonts.GlobalFontSettings.FontResolver = New FontFiles
             Using pdf As New PdfDocument
                 For Each pg In pages
                     Dim p = pdf.AddPage()
