@@ -19,14 +19,14 @@ Partial Public Class CallLogger
 
     ''' <summary>
     ''' Stores the call details before the base ShowDialog, because the Load handler reads these
-    ''' fields. The number must have at least three characters, or Substring throws.
+    ''' fields.
     ''' </summary>
     Public Overloads Function ShowDialog(ByVal strPhoneNumber As String, _
                                          ByVal strCustomerName As String) As DialogResult
         ' The first three characters are the area code and the rest is the number, so "5551234567"
         ' gives "555" and "1234567".
-        mstrAreaCode = strPhoneNumber.Substring(0, 3)
-        mstrPhoneNumber = strPhoneNumber.Substring(3)
+        mstrAreaCode = Strings.Left(strPhoneNumber, 3)
+        mstrPhoneNumber = Strings.Mid(strPhoneNumber, 4)
         mstrCustomerName = strCustomerName
 
         Return Me.ShowDialog()
