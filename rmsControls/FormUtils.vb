@@ -47,6 +47,7 @@ Public Module FormUtils
         dlg.Text = node.GetAttribute("title")
         dlg.Size = New Size(480, 360)
         dlg.Controls.Add(txt)
+        AddHandler dlg.Shown, Sub() txt.Select(0, 0)
         SetDialogFormProperties(dlg)
         dlg.ShowDialog(frm)
         dlg.Dispose()
@@ -81,3 +82,20 @@ Public Module FormUtils
         ConfigInfo.SetText("OPTIONS", key, value)
     End Sub
 End Module
+
+''' <summary>
+''' Mono does not turn the F1 key into a HelpRequested event as Windows does; this filter, added
+''' at the start, raises it on the focused control's form so that each form's F1 handler runs.
+''' </summary>
+Public Class HelpKeyFilter
+    Implements IMessageFilter
+    Private Const WM_KEYDOWN As Integer = &H100
+
+    Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        If m.Msg <> WM_KEYDOWN OrElse CInt(m.WParam) <> Keys.F1 Then Return False
+        Dim ctl As Control = Control.FromChildHandle(m.HWnd)
+        If ctl Is Nothing OrElse ctl.FindForm() Is Nothing Then Return False
+        GetType(Control).GetMethod("OnHelpRequested", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl.FindForm(), New Object() {New HelpEventArgs(Cursor.Position)})
+        Return True
+    End Function
+End Class

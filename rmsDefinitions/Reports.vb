@@ -81,7 +81,7 @@ End Class
     Public Property IncludeThursday As Boolean
     Public Property IncludeFriday As Boolean
     Public Property IncludeSaturday As Boolean
-    Public Property SumBy As Integer
+    Public Property SumBy As Decimal
     Public Property GroupBy As Integer
     Public Property ShowReport As Boolean
     Public Property ShowChart As Boolean

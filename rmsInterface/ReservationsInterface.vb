@@ -121,7 +121,7 @@ Public Class ReservationsInterface
     ''' has already happened (it may not lie in the future) and False for a booking (it may not lie
     ''' in the past). Returns False with the message id of the first error in rintError; warnings
     ''' (MessagesBase.Reservation ids) are added to ralstWarnings. Errors: 776 no date; 780 no party
-    ''' size; 783 no name; 784 a booking with neither a customer nor a phone number; 773 a booking in
+    ''' size; 783 no name; 784 a booking (not a walk-in) with neither a customer nor a phone number; 773 a booking in
     ''' the past; 775 (the date) a past reservation dated in the future; 770 (weekday, opening time)
     ''' closed that day; 772 (weekday, opening time, closing time) outside the opening hours.
     ''' Warnings: 778 the covers at that time would pass the maximum occupancy; 790 a past
@@ -140,7 +140,8 @@ Public Class ReservationsInterface
             rintError = 780
         ElseIf Trim(objReservation.LastName & "") = "" AndAlso Trim(objReservation.FirstName & "") = "" Then
             rintError = 783
-        ElseIf Not vblnPastReservation AndAlso objReservation.CustomerId <= 0 AndAlso Trim(objReservation.PhoneNumber & "") = "" Then
+        ElseIf Not vblnPastReservation AndAlso Not objReservation.Walkin AndAlso objReservation.CustomerId <= 0 AndAlso _
+                Trim(objReservation.PhoneNumber & "") = "" Then
             rintError = 784
         End If
         If rintError <> 0 Then Return False

@@ -74,10 +74,10 @@ Public Class TestChart
             Loop
             g.DrawRectangle(penAxis, rcPlot)
             ' Period labels, thinned out so that they do not overlap.
-            Dim intEvery As Integer = Math.Max(1, CInt(Math.Ceiling(intCount * 70.0 / rcPlot.Width)))
+            Dim intEvery As Integer = Math.Max(1, CInt(Math.Ceiling(intCount * 90.0 / rcPlot.Width)))
             For i As Integer = 0 To intCount - 1 Step intEvery
                 Dim strLabel As String = mdtData.Rows(i)("Period").ToString()
-                g.DrawString(strLabel, fnt, Brushes.Black, New RectangleF(xOf(i) - 35 * intEvery, rcPlot.Bottom + 4, 70 * intEvery, 40), New StringFormat With {.Alignment = StringAlignment.Center})
+                g.DrawString(strLabel, fnt, Brushes.Black, New RectangleF(xOf(i) - 45 * intEvery, rcPlot.Bottom + 4, 90 * intEvery, 40), New StringFormat With {.Alignment = StringAlignment.Center})
             Next
             For k As Integer = 0 To lstSeries.Count - 1
                 Dim s = lstSeries(k)

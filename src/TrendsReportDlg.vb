@@ -300,7 +300,7 @@ Public Class TrendsReportDlg
         chkAllHours.Checked = True
         ' Setting this fires chkAllDays_CheckedChanged, which checks every weekday.
         chkAllDays.Checked = True
-        cboSum.SelectedValue = 1
+        cboSum.SelectedValue = 1D
 
         ' This handler enables the phone and walk-in boxes only if their total box is already
         ' checked. The total boxes are checked afterwards, and their own handlers then enable the
@@ -496,13 +496,14 @@ Public Class TrendsReportDlg
         objReportOptions.ChartCandleStayLengths = chkChartStayLengthsHiLo.Checked
 
         ' The three option checks are independent, but the radio buttons allow only one to be
-        ' checked. With Group By Date, sums under a day (or no sum, SumBy 0) map to GroupByDate.
-        ' Daily, weekly and monthly sums map to GroupByHour.
+        ' checked. With Group By Date, sums under a day (or no sum, SumBy 0) map to GroupByHour,
+        ' whose layout shows each period's time; daily, weekly and monthly sums map to
+        ' GroupByDate, whose layout shows each period's dates.
         If optGroupDate.Checked = True Then
             If objReportOptions.SumBy < 1 Then
-                objReportOptions.GroupBy = EnumGroupBy.GroupByDate
-            Else
                 objReportOptions.GroupBy = EnumGroupBy.GroupByHour
+            Else
+                objReportOptions.GroupBy = EnumGroupBy.GroupByDate
             End If
         End If
         If optGroupTime.Checked = True Then

@@ -14,6 +14,7 @@ Public Class Loader
 
         ' Add handler to handle the exception raised by main threads
         AddHandler Application.ThreadException, AddressOf MyThreadHandler
+        Application.AddMessageFilter(New rmsControls.HelpKeyFilter)
 
         ' Loops only while RunIt returns True, which happens when the user logs out of the main
         ' window. Every other outcome ends the program. The licence is rechecked on each pass.
