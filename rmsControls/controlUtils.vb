@@ -24,10 +24,11 @@ Public Class controlUtils
         ctxt.PasswordChar = "*"c
     End Sub
 
-    ''' <summary>A margin in inches, shown with two decimals.</summary>
+    ''' <summary>A margin in inches, shown with two decimals, starting at one inch.</summary>
     Public Shared Sub FormatC1NumericEditMargin(ByVal cned As C1NumericEdit)
         cned.DecimalPlaces = 2
         cned.Increment = 0.1D
+        cned.Value = 1D
     End Sub
 
     ''' <summary>A read-only list: a heading row, intCols columns, whole rows selected.</summary>
