@@ -4,7 +4,7 @@ Public Class staticInfo
         {"ACCOUNTPRIVILEGE", {"Administrator", "User"}},
         {"ACCOUNTSTATUS", {"Enabled", "Disabled"}},
         {"RESERVATIONGRANULARITY", {"Hour", "Half hour", "Quarter hour", "Ten minutes"}},
-        {"RESERVATIONSTATUS", {"Pending", "Arrived", "Seated", "Completed", "Cancelled"}},
+        {"RESERVATIONSTATUS", {"Pending", "Arrived", "Seated", "Completed", "Cancelled", "No Show"}},
         {"CALLSTATUS", {"Unknown"}}}
 
     ''' <summary>The list as a table with columns VALUE (1, 2, ...) and TEXT.</summary>

@@ -7,6 +7,7 @@ Public Class Constants
         Seated = 3
         Completed = 4
         Cancelled = 5
+        NoShow = 6
     End Enum
 
     ''' <summary>Set when the stored backup schedule changed, so the main window reloads its schedule.</summary>

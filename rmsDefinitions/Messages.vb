@@ -95,7 +95,7 @@ Public Module Messages
         {854, "No Shows"},
         {855, "The reservations could not be marked as no-shows."},
         {856, "The reservations were marked as no-shows."},
-        {857, "Mark all of today's pending reservations whose time has passed as no-shows?"},
+        {857, "Clicking ""Continue"" will update the status of all 'Pending' reservations that are more than 4 hours overdue to the status of 'No Show'.  This change cannot be undone and it is advised that you backup the database before you do this."},
         {858, "Backup Database"},
         {859, "Restore Database"},
         {861, "New Customers"},

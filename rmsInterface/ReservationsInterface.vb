@@ -10,7 +10,6 @@ Public Class ReservationsInterface
     ''' <summary>Pending reservations this many hours past their time become No Show.</summary>
     Private Const NoShowHours As Integer = 4
     ''' <summary>The status No Show, after the five of constants.eReservationStatus.</summary>
-    Public Const NoShowStatus As Integer = 6
 
     Public Shared Function GetReservation(ByVal vintReservationId As Integer) As Reservations
         Dim dt As DataTable = dbSQLBase.GetDataTable("SELECT * FROM Reservations WHERE ReservationId = @p0", vintReservationId)
@@ -85,7 +84,7 @@ Public Class ReservationsInterface
                     CInt(constants.eReservationStatus.Pending), DbDate(datLimit.Date)))
                 If TimeOfReservation(objReservation) <= datLimit Then
                     dbSQLBase.ExecuteNonQuery("UPDATE Reservations SET Status = @p0 WHERE ReservationId = @p1", _
-                        NoShowStatus, objReservation.ReservationId)
+                        CInt(constants.eReservationStatus.NoShow), objReservation.ReservationId)
                 End If
             Next
             Return True
