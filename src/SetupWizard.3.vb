@@ -98,6 +98,7 @@ Partial Public Class SetupWizard
 			If VerifyStarter() = False Then
 				rmsDefinitions.Messages.ShowErrorMessage(758)
 				Application.Exit()
+				Exit Sub
 			End If
 			loadtree()
 			'go to the location tab
@@ -529,6 +530,7 @@ Partial Public Class SetupWizard
 			If blnReturn = False Then
 				rmsDefinitions.Messages.ShowErrorMessage(758)
 				Application.Exit()
+				Return False
 			End If
 
 			'Create Database File From Template 

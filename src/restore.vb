@@ -198,6 +198,7 @@ Public Class Restore
                 If rmsDefinitions.Messages.ShowQuestion(836) = MsgBoxResult.Yes Then
                     blnKillSource = True
                 Else
+                    rmsDataAccess.dbSQLBase.OpenDatabase()
                     Exit Sub
                 End If
             End If
