@@ -445,12 +445,9 @@ Public Class ReportTests
         File.WriteAllText(Path.Combine(folder, "rcmsWebService.exe.config"), File.ReadAllText(exe & ".config").Replace("""LatestVersion"" value=""1.4.0""", """LatestVersion"" value=""" & latest & """"))
         Dim service = Process.Start(New ProcessStartInfo("mono", "rcmsWebService.exe " & port) With {.WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardOutput = True})
         service.StandardOutput.ReadLine()
-        Dim config = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None)
-        config.AppSettings.Settings.Remove("rcmsInterface.Url")
-        config.AppSettings.Settings.Add("rcmsInterface.Url", "http://127.0.0.1:" & port & "/rcmsInterface.asmx")
-        config.Save(ConfigurationSaveMode.Modified)
-        ConfigurationManager.RefreshSection("appSettings")
-        IO.File.AppendAllText("/tmp/probe/cfg.txt", config.FilePath & vbLf)
+        File.WriteAllText(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile,
+                          "<configuration><appSettings><add key=""rcmsInterface.Url"" value=""http://127.0.0.1:" & port & "/rcmsInterface.asmx"" /></appSettings></configuration>")
+        Reload()
         IO.File.AppendAllText("/tmp/probe/cfg.txt", "URL=" & ConfigurationManager.AppSettings("rcmsInterface.Url") & vbLf)
         Return service
     End Function
@@ -459,7 +456,13 @@ Public Class ReportTests
         If Not service.HasExited Then service.Kill()
         service.WaitForExit()
         File.Delete(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile)
-        ConfigurationManager.RefreshSection("appSettings")
+        Reload()
+    End Sub
+
+    ''' <summary>Mono's RefreshSection keeps a config file read before it existed: its cached configuration is dropped instead.</summary>
+    Private Shared Sub Reload()
+        Dim system = GetType(ConfigurationManager).GetField("configSystem", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        system.GetType().GetField("cfg", Hidden).SetValue(system, Nothing)
     End Sub
 
     <Fact> Public Sub CheckForUpdatesSaysWhetherANewerVersionExists()

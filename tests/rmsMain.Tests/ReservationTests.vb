@@ -7,7 +7,7 @@ Imports Xunit
 Public Class ReservationTests
     Private Shared ReadOnly Tomorrow As Date = Now.Date.AddDays(1)
 
-    ''' <summary>The options row the setup wizard writes: every day open from start to end (hhmm), area code 555.</summary>
+    ''' <summary>The options rows the setup wizard writes: every day open from start to end (hhmm), area code 555.</summary>
     Private Shared Function AddOptions(ByVal start As Integer, ByVal finish As Integer, Optional ByVal granularity As Integer = 2,
                                        Optional ByVal closed As DayOfWeek = CType(-1, DayOfWeek)) As rmsDefinitions.Options
         Dim o As New rmsDefinitions.Options With {.DefaultAreaCode = "555", .Granularity = granularity, .ReservationLength = 120, .MaximumOccupancy = 10}
@@ -16,6 +16,7 @@ Public Class ReservationTests
             CallByName(o, "End" & d.ToString, CallType.Let, If(d = closed, -1, finish))
         Next
         optionsInterface.Add(o)
+        CallOptionsInterface.Add(New CallOptions)
         Return o
     End Function
 
@@ -270,8 +271,8 @@ Public Class ReservationTests
         frm.Show()
         Assert.Equal(Messages.GetString(857), frm.lblMessage.Text)
         Assert.Equal({Question(856)}, Dialogs.Answer(Sub() frm.btnContinue.PerformClick(), DialogResult.OK))
-        Assert.Equal({Constants.eReservationStatus.NoShow, Constants.eReservationStatus.Arrived, Constants.eReservationStatus.Pending},
-                     {overdue, arrived, coming}.Select(Function(i) CType(ReservationsInterface.GetReservation(i).Status, Constants.eReservationStatus)))
+        Assert.Equal({CInt(Constants.eReservationStatus.NoShow), Constants.eReservationStatus.Arrived, Constants.eReservationStatus.Pending},
+                     {overdue, arrived, coming}.Select(Function(i) ReservationsInterface.GetReservation(i).Status))
         Assert.False(frm.Visible)
     End Sub
 
@@ -435,20 +436,5 @@ Public Class ReservationTests
         Dim status = TableReservationInterface.GetTableStatus(1, own, atTicks, stopTicks, startTicks).Cast(Of NonDbTableReservations)
         Assert.Equal({$"{t(0)} Seated 30 0", $"{t(1)} Next 0 45"},
                      status.Select(Function(s) $"{s.TableId} {s.LastName} {s.MinutesUntilFree} {s.MinutesUntilNeeded}"))
-    End Sub
-End Class
-Public Class DebugTests
-    <Fact> Public Sub Dbg()
-        TestDb.Create()
-        optionsInterface.Add(New rmsDefinitions.Options With {.Granularity = 2})
-        Dim frm As New Main With {.PriviledgeLevel = 1}
-        Dim errs As String = ""
-        AddHandler Application.ThreadException, Sub(o, e) errs &= e.Exception.ToString()
-        Dim seen = Dialogs.Answer(Sub() frm.Show(), DialogResult.OK)
-        Assert.True(False, errs & " disposed=" & frm.IsDisposed)
-        Dim a = String.Join("|", seen) & " vis=" & frm.Visible & " created=" & frm.IsHandleCreated & " t=" & frm.optToday.Checked
-        frm.optTodayPlus1.Checked = True
-        a &= " t=" & frm.optToday.Checked & " t1=" & frm.optTodayPlus1.Checked & " lbl=" & frm.lblReservationDate.Text & " new=" & frm.btnNew.Enabled & frm.btnNew.Visible & frm.btnNew.CanSelect & " rows=" & frm.flxReservations.Rows.Count
-        Assert.True(False, a)
     End Sub
 End Class
