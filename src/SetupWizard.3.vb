@@ -714,7 +714,7 @@ Partial Public Class SetupWizard
 
 				If loadDirectories Then
 					' Add directories.
-					dir_names = Directory.GetDirectories(parentNode.Key)
+					dir_names = Directory.GetDirectories(CStr(parentNode.Tag))
 					For Each node_name In dir_names
 						If parentNode.Nodes.Exists(node_name) Then
 							parentNode.Nodes(node_name).Text = RemovePath(node_name)
@@ -730,7 +730,7 @@ Partial Public Class SetupWizard
 
 				If loadFiles Then
 					' Add files.
-					file_names = Directory.GetFiles(parentNode.Key)
+					file_names = Directory.GetFiles(CStr(parentNode.Tag))
 					For Each node_name In file_names
 						If parentNode.Nodes.Exists(node_name) Then
 							parentNode.Nodes(node_name).Text = RemovePath(node_name)

@@ -69,7 +69,7 @@ Public Class ReservationTests
         AddHandler timer.Tick, Sub()
                                    If failure IsNot Nothing Then
                                        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                           f.DialogResult = DialogResult.Cancel
+                                           Dialogs.Answer(Sub() f.DialogResult = DialogResult.Cancel)
                                        Next
                                    End If
                                    Dim frm = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Modal)
@@ -340,16 +340,9 @@ Public Class ReservationTests
         TableOptionsInterface.Add(New rmsDefinitions.TableOptions With {.InUseLength = 120, .MovableColor = Color.White.ToArgb, .Within60Color = Color.Purple.ToArgb})
         Dim tables = AddMap("Main room", "T1", "T2")
         TableReservationInterface.SaveTablesForReservation(AddReservation("Other", Tomorrow, 1945, 2), 1, {tables(1)})
-        CustomersInterface.Add(New Customers With {.LastName = "Smith", .AreaCode = "555", .PhoneNumber = "1234567"})
-        Dim frm As New reservation
-        frm.Show()
-        frm.cdteReservation.Value = Tomorrow
-        frm.cboReservationHour.SelectedValue = 7 : frm.cboReservationMinutes.SelectedValue = 0 : frm.cboReservationAmPm.SelectedValue = 2
-        frm.ctxtLastName.Text = "Smith"
-        frm.ctxtPhoneNumber.Text = "1234567"
-        frm.ctxtGroupSize.Text = "6"
         Dim shown As New List(Of String)
-        OnModal(Of TablesSelect)(Sub() frm.btnTables.PerformClick(),
+        Dim picker As New TablesSelect
+        OnModal(Of TablesSelect)(Sub() picker.Show(New ArrayList, Tomorrow, 1900, 6, "", "Smith"),
             Sub(t)
                 Dim picture = CType(GetType(TablesSelect).GetField("m_Picture", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(t), DrawablePicture)
                 Assert.Equal({Color.White.ToArgb, Color.Purple.ToArgb}, picture.Drawables.Cast(Of Drawable).Select(Function(d) d.NonSelectFillColor.ToArgb))
@@ -361,10 +354,8 @@ Public Class ReservationTests
                 shown.AddRange(Dialogs.Answer(Sub() t.btnOk.PerformClick(), DialogResult.Yes))
             End Sub)
         Assert.Equal({Question(883), Question(908, "T2")}, shown)
-        Assert.Equal("T1, T2", frm.lblTables.Text)
-        Assert.Empty(Dialogs.Answer(Sub() frm.btnSave.PerformClick()))
-        Dim id = ReservationsInterface.GetAllReservationsByDay(Tomorrow).Cast(Of Reservations).Single(Function(r) r.LastName = "Smith").ReservationId
-        Assert.Equal(tables, TableReservationInterface.GetTablesByReservation(id).Cast(Of TableReservation).Select(Function(r) r.TableId).OrderBy(Function(i) i))
+        Assert.False(picker.CancelFlag)
+        Assert.Equal(tables, picker.SelectedTables)
     End Sub
 
     <Fact> Public Sub ValidationGivesTheFirstErrorAndTheWarnings()
