@@ -123,34 +123,34 @@ Partial Public Class Main
                         intSelectedMinute = 0
 
                     Case 2
-                        If intSelectedMinute > 30 Then
+                        If intSelectedMinute >= 30 Then
                             intSelectedMinute = 30
                         Else
                             intSelectedMinute = 0
                         End If
 
                     Case 3
-                        If intSelectedMinute > 45 Then
+                        If intSelectedMinute >= 45 Then
                             intSelectedMinute = 45
-                        ElseIf intSelectedMinute > 30 Then
+                        ElseIf intSelectedMinute >= 30 Then
                             intSelectedMinute = 30
-                        ElseIf intSelectedMinute > 15 Then
+                        ElseIf intSelectedMinute >= 15 Then
                             intSelectedMinute = 15
                         Else
                             intSelectedMinute = 0
                         End If
 
                     Case 4
-                        If intSelectedMinute > 50 Then
+                        If intSelectedMinute >= 50 Then
                             intSelectedMinute = 50
-                        ElseIf intSelectedMinute > 40 Then
+                        ElseIf intSelectedMinute >= 40 Then
                             intSelectedMinute = 40
 
-                        ElseIf intSelectedMinute > 30 Then
+                        ElseIf intSelectedMinute >= 30 Then
                             intSelectedMinute = 30
-                        ElseIf intSelectedMinute > 20 Then
+                        ElseIf intSelectedMinute >= 20 Then
                             intSelectedMinute = 20
-                        ElseIf intSelectedMinute > 10 Then
+                        ElseIf intSelectedMinute >= 10 Then
                             intSelectedMinute = 10
                         Else
                             intSelectedMinute = 0

@@ -64,6 +64,8 @@ Public Class ReportTests
     Private Shared Function Create() As String
         Dim dir = TestDb.Create()
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "trends.xml"), Path.Combine(dir, "trends.xml"))
+        ' Mono's save dialog opens in the desktop folder when the folder it remembers is gone, and refuses to save while that is missing.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         Return dir
     End Function
 
@@ -427,5 +429,91 @@ Public Class ReportTests
         Assert.Equal("Registered to: Unregistered", about.lblRegistration.Text)
         about.Close()
         main.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Starts the web service stand-in, whose newest version is the one given, on the port that
+    ''' the tests' App.config names for the program's setting rcmsInterface.Url.
+    ''' </summary>
+    Private Shared Function StartService(ByVal dir As String, ByVal latest As String) As Process
+        Dim folder = Directory.CreateDirectory(Path.Combine(dir, "service" & latest)).FullName
+        Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/WebService/bin/Debug/rcmsWebService.exe")
+        File.Copy(exe, Path.Combine(folder, "rcmsWebService.exe"))
+        File.WriteAllText(Path.Combine(folder, "rcmsWebService.exe.config"), File.ReadAllText(exe & ".config").Replace("""LatestVersion"" value=""1.4.0""", """LatestVersion"" value=""" & latest & """"))
+        Dim service = Process.Start(New ProcessStartInfo("mono", "rcmsWebService.exe") With {.WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardOutput = True})
+        service.StandardOutput.ReadLine()
+        ' Mono's System.Web puts in its own configuration system when the first proxy is made; in
+        ' the test host that one reads the host's config file, so the client one, which reads the
+        ' tests' App.config as rmsMain.exe reads its own, is put back.
+        Dim proxy As New rmsMain.rcmsInterface.rcmsInterface
+        GetType(Configuration.ConfigurationManager).GetField("configSystem", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing,
+            Activator.CreateInstance(GetType(Configuration.ConfigurationManager).Assembly.GetType("System.Configuration.ClientConfigurationSystem"), True))
+        Return service
+    End Function
+
+    Private Shared Sub StopService(ByVal service As Process)
+        If Not service.HasExited Then service.Kill()
+        service.WaitForExit()
+    End Sub
+
+    <Fact> Public Sub CheckForUpdatesSaysWhetherANewerVersionExists()
+        Dim dir = TestDb.Create()
+        Dim main As New Main
+        For Each latest In {"1.4.0", "1.5.0"}
+            Dim service = StartService(dir, latest)
+            Try
+                ClickMenu(main, "mnuHelpCheckUpdates")
+                Dim frm = Application.OpenForms.OfType(Of CheckUpdates).Single()
+                Dim waited = Stopwatch.StartNew()
+                Do While frm.lblStatus.Text.StartsWith("Checking") OrElse frm.lblStatus.Text = ""
+                    Application.DoEvents()
+                    If waited.Elapsed.TotalSeconds > 20 Then Exit Do
+                Loop
+                If latest = "1.4.0" Then
+                    Assert.Equal("No update is available: version 1.4.0 is the latest.", frm.lblStatus.Text)
+                    Assert.False(frm.lnkUpdatePage.Visible)
+                Else
+                    Assert.Equal("A newer version than 1.4.0 is available. Its page is:", frm.lblStatus.Text)
+                    Assert.Equal("http://127.0.0.1:8731/updates.html", frm.lnkUpdatePage.Text)
+                End If
+                frm.Close()
+            Finally
+                StopService(service)
+            End Try
+        Next
+        main.Dispose()
+    End Sub
+
+    Private Shared Sub ShowCrash(ByVal text As String)
+        Dim frm As New FatalError
+        frm.ShowDialog(text)
+    End Sub
+
+    <Fact> Public Sub CrashReportIsSavedOrSent()
+        Dim dir = TestDb.Create()
+        Dim service = StartService(dir, "1.4.0")
+        Try
+            Drive(Sub() ShowCrash("Boom: database locked"), Sub(f As Form) CType(f, FatalError).btnClose.PerformClick())
+            Assert.Equal("Boom: database locked", File.ReadAllText(Directory.GetFiles(dir, "Err*.txt").Single()).Trim())
+            Dim send = Sub(f As Form)
+                           Dim fe = CType(f, FatalError)
+                           fe.txtEmail.Text = "anne@example.com"
+                           fe.txtComment.Text = "while saving"
+                           fe.btnSend.PerformClick()
+                           If fe.Visible Then fe.Close()
+                       End Sub
+            Dim shown = Drive(Sub() ShowCrash("Boom: disk full"), send)
+            Assert.EndsWith(Messages.GetString(920), shown(1))
+            Dim report = File.ReadAllText(Directory.GetFiles(Path.Combine(dir, "service1.4.0", "reports")).Single())
+            Assert.Contains("Email: anne@example.com", report)
+            Assert.Contains("Comment: while saving", report)
+            Assert.Contains("Boom: disk full", report)
+            service.Kill()
+            service.WaitForExit()
+            shown = Drive(Sub() ShowCrash("Boom: disk full"), send)
+            Assert.EndsWith(Messages.GetString(923), shown(1))
+        Finally
+            StopService(service)
+        End Try
     End Sub
 End Class

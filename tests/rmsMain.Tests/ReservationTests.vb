@@ -91,9 +91,9 @@ Public Class ReservationTests
         Assert.True(handled, GetType(T).Name & " was not shown")
     End Sub
 
-    ''' <summary>A press at (x1, y1), a move to (x2, y2) and the release there, as the mouse gives them.</summary>
+    ''' <summary>A press at (x1, y1), a move to (x2, y2) and the release there, as the mouse gives them (a click when they are the same).</summary>
     Private Shared Sub Drag(ByVal c As Control, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
-        For Each e In {("OnMouseDown", x1, y1), ("OnMouseMove", x2, y2), ("OnMouseUp", x2, y2)}
+        For Each e In {("OnMouseDown", x1, y1), ("OnMouseMove", x2, y2), ("OnMouseUp", x2, y2)}.Where(Function(m) m.Item1 <> "OnMouseMove" OrElse x1 <> x2 OrElse y1 <> y2)
             GetType(Control).GetMethod(e.Item1, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, e.Item2, e.Item3, 0)})
         Next
     End Sub
@@ -334,7 +334,7 @@ Public Class ReservationTests
         Assert.Equal(1, dbSQLBase.ExecuteScalar("SELECT COUNT(*) FROM TableOptions"))
     End Sub
 
-    <Fact> Public Sub TablesChosenOnTheMapAreSavedWithTheReservation()
+    <Fact> Public Sub TablesChosenOnTheMapAreColouredCheckedAndReturned()
         TestDb.Create()
         AddOptions(1700, 2200)
         TableOptionsInterface.Add(New rmsDefinitions.TableOptions With {.InUseLength = 120, .MovableColor = Color.White.ToArgb, .Within60Color = Color.Purple.ToArgb})

@@ -29,7 +29,7 @@ End Class
 Public Class Dialogs
     Public Shared Function Answer(ByVal action As Action, ByVal ParamArray answers() As DialogResult) As List(Of String)
         Dim seen As New List(Of String)
-        Dim done As New HashSet(Of Form)
+        Dim done As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
