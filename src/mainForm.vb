@@ -13,7 +13,7 @@ Partial Public Class Main
         Dim intReservationId As Integer
         Dim objReservation As New Reservations
 
-        If flxReservations.Row > 0 Then
+        If flxReservations.Row >= 0 Then
             intReservationId = CInt(flxReservations.Item(flxReservations.Row, 2))
             objReservation = ReservationsInterface.GetReservation(intReservationId)
 
@@ -472,7 +472,7 @@ Partial Public Class Main
         Dim objReservation As New PastReservations
         Dim intSelectedTime As Integer
 
-        If flxReservations.Rows.Count < 0 Then
+        If flxReservations.Rows.Count <= 0 Then
             FormUtils.SetDialogFormProperties(objReservation)
             objReservation.ShowDialog(mdatCurrentReservationDate, 1200)
         End If

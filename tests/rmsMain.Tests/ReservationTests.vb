@@ -358,6 +358,21 @@ Public Class ReservationTests
         Assert.Equal(tables, picker.SelectedTables)
     End Sub
 
+    <Fact> Public Sub ViewCustomerWorksOnTheFirstRowAndPastOnAClosedDay()
+        TestDb.Create()
+        AddOptions(1700, 2200, closed:=Now.DayOfWeek)
+        AddReservation("Early", Tomorrow, 1700, 3)
+        Dim frm = ShowMain()
+        Dim run = Function(name As String) Dialogs.Answer(Sub() GetType(Main).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing))
+        Assert.Equal(0, frm.flxReservations.Rows.Count)
+        Assert.StartsWith("Past Reservation:", run("DoPastReservation").Single())
+        frm.optTodayPlus1.Checked = True
+        frm.optDetail.Checked = True
+        frm.flxReservations.Row = 0
+        Assert.Equal({Question(819)}, run("EditCustomer"))
+        frm.Close()
+    End Sub
+
     <Fact> Public Sub ValidationGivesTheFirstErrorAndTheWarnings()
         TestDb.Create()
         Dim dayAfter = Tomorrow.AddDays(1)
