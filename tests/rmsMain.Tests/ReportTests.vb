@@ -8,34 +8,6 @@ Imports Xunit
 Public Class ReportTests
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
-    ''' <summary>
-    ''' Runs the action; each modal window it opens is handed in turn to the next step, which
-    ''' closes it (later ones are cancelled). Returns "caption: text" of each window seen.
-    ''' </summary>
-    Private Shared Function Drive(ByVal action As Action, ByVal ParamArray steps() As Action(Of Form)) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim done As New HashSet(Of Form)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If f.Modal AndAlso f.Visible AndAlso done.Add(f) Then
-                                           Dim msg = f.GetType().GetField("msgbox_text", Hidden)
-                                           seen.Add(f.Text & ": " & If(msg Is Nothing, "", CStr(msg.GetValue(f))))
-                                           Dim i As Integer = seen.Count - 1
-                                           f.BeginInvoke(Sub() If i < steps.Length Then steps(i)(f) Else f.DialogResult = DialogResult.Cancel)
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
-        Return seen
-    End Function
-
     ''' <summary>A report preview's step: Export once per file (each answered by a SaveAs step), then close.</summary>
     Private Shared Function ExportAndClose(ByVal exports As Integer) As Action(Of Form)
         Return Sub(f As Form)
@@ -111,7 +83,7 @@ Public Class ReportTests
         dlg.chkNumberOfVisits.Checked = True
         dlg.optSortVisits.Checked = True
         Dim csv = Path.Combine(dir, "list.csv")
-        Dim shown = Drive(Sub() dlg.btnGenerate.PerformClick(), ExportAndClose(1), SaveAs(csv))
+        Dim shown = Dialogs.Drive(Sub() dlg.btnGenerate.PerformClick(), ExportAndClose(1), SaveAs(csv))
         Assert.Equal(2, shown.Count)
         Assert.Equal({"First Name,Last Name,Area Code,Phone,# of Visits", "Carl,Brown,555,3333333,0", "Bob,Jones,555,2222222,1", "Anne,Smith,555,1111111,2"},
                      File.ReadAllLines(csv))
@@ -125,7 +97,7 @@ Public Class ReportTests
         Dim dlg As New CustomerReportDlg
         dlg.Show()
         Dim files = {"list.txt", "list.pdf", "list.csv"}.Select(Function(n) Path.Combine(dir, n)).ToArray()
-        Drive(Sub() dlg.btnGenerate.PerformClick(), ExportAndClose(3), SaveAs(files(0)), SaveAs(files(1)), SaveAs(files(2)))
+        Dialogs.Drive(Sub() dlg.btnGenerate.PerformClick(), ExportAndClose(3), SaveAs(files(0)), SaveAs(files(1)), SaveAs(files(2)))
         Dim text = File.ReadAllText(files(0))
         Assert.Contains("Customer", text)
         Assert.True(text.IndexOf("Jones") < text.IndexOf("Smith") AndAlso text.IndexOf("Jones") > text.IndexOf("Last Name"))
@@ -142,7 +114,7 @@ Public Class ReportTests
         For Each reportType In {1, 0}
             Dim dlg As New NewCustomerReportDlg
             Dim csv = Path.Combine(dir, reportType & ".csv")
-            Drive(Sub() dlg.Show(reportType),
+            Dialogs.Drive(Sub() dlg.Show(reportType),
                   Sub(f As Form)
                       dlg.cdteDatesFrom.Value = #2/15/2024#
                       dlg.chkAddress.Checked = False
@@ -189,7 +161,7 @@ Public Class ReportTests
         dlg.chkStatus.Checked = True
         dlg.chkArrivalTime.Checked = True
         Dim csv = Path.Combine(dir, "res.csv")
-        Drive(Sub() dlg.btnGenerate.PerformClick(), ExportAndClose(1), SaveAs(csv))
+        Dialogs.Drive(Sub() dlg.btnGenerate.PerformClick(), ExportAndClose(1), SaveAs(csv))
         Assert.Equal({"Date,Time,Last Name,Group Size,Table,Phone,Status,Arrival",
                       "Mon 04 Mar 2024,7:00 PM,Smith,4,""T1, T2"",(555) 1111111,Seated,6:55 PM",
                       "Tue 05 Mar 2024,6:30 PM,Jones,2,,(555) 2222222,Pending,"}, File.ReadAllLines(csv))
@@ -212,7 +184,7 @@ Public Class ReportTests
             dlg.optDetail.Checked = detail
             dlg.optSummary.Checked = Not detail
             Dim csv = Path.Combine(dir, detail & ".csv")
-            Drive(Sub() dlg.btnGenerate.PerformClick(), ExportAndClose(1), SaveAs(csv))
+            Dialogs.Drive(Sub() dlg.btnGenerate.PerformClick(), ExportAndClose(1), SaveAs(csv))
             If detail Then
                 Assert.Equal(5, File.ReadAllLines(csv).Length)
                 Assert.Equal("Date,Time,Phone,Caller ID Name,Customer,Status", File.ReadAllLines(csv)(0))
@@ -244,7 +216,7 @@ Public Class ReportTests
         dlg.optGroupDate.Checked = True
         dlg.chkLostCustomers.Checked = True
         Dim csv = Path.Combine(dir, "trends.csv")
-        Drive(Sub() dlg.btnGenerate.PerformClick(), ExportAndClose(1), SaveAs(csv))
+        Dialogs.Drive(Sub() dlg.btnGenerate.PerformClick(), ExportAndClose(1), SaveAs(csv))
         Dim lines = File.ReadAllLines(csv)
         Assert.Equal("Period,Total Reservations,Phone Reservations,Walk-in Reservations,Total Customers,Phone Customers,Walk-in Customers,Lost Customers", lines(0))
         Assert.Equal({"Mon 04 Mar,2,1,1,6,4,2,0", "Tue 05 Mar,0,0,0,0,0,0,6"}, lines.Skip(1).Take(2))
@@ -309,7 +281,7 @@ Public Class ReportTests
         dlg.cdteDatesFrom.Value = #3/4/2024#
         dlg.cdteDatesTo.Value = #3/5/2024#
         Dim marks As New List(Of String)
-        Dim shown = Drive(Sub() dlg.btnGenerate.PerformClick(),
+        Dim shown = Dialogs.Drive(Sub() dlg.btnGenerate.PerformClick(),
                           Sub(f As Form)
                               Dim rpt = CType(f, TableReport)
                               Dim grid = rpt.flxTableMap
@@ -493,7 +465,7 @@ Public Class ReportTests
         Dim dir = TestDb.Create()
         Dim service = StartService(dir, "1.4.0")
         Try
-            Drive(Sub() ShowCrash("Boom: database locked"), Sub(f As Form) CType(f, FatalError).btnClose.PerformClick())
+            Dialogs.Drive(Sub() ShowCrash("Boom: database locked"), Sub(f As Form) CType(f, FatalError).btnClose.PerformClick())
             Assert.Equal("Boom: database locked", File.ReadAllText(Directory.GetFiles(dir, "Err*.txt").Single()).Trim())
             Dim send = Sub(f As Form)
                            Dim fe = CType(f, FatalError)
@@ -502,7 +474,7 @@ Public Class ReportTests
                            fe.btnSend.PerformClick()
                            If fe.Visible Then fe.Close()
                        End Sub
-            Dim shown = Drive(Sub() ShowCrash("Boom: disk full"), send)
+            Dim shown = Dialogs.Drive(Sub() ShowCrash("Boom: disk full"), send)
             Assert.EndsWith(Messages.GetString(920), shown(1))
             Dim report = File.ReadAllText(Directory.GetFiles(Path.Combine(dir, "service1.4.0", "reports")).Single())
             Assert.Contains("Email: anne@example.com", report)
@@ -510,7 +482,7 @@ Public Class ReportTests
             Assert.Contains("Boom: disk full", report)
             service.Kill()
             service.WaitForExit()
-            shown = Drive(Sub() ShowCrash("Boom: disk full"), send)
+            shown = Dialogs.Drive(Sub() ShowCrash("Boom: disk full"), send)
             Assert.EndsWith(Messages.GetString(923), shown(1))
         Finally
             StopService(service)

@@ -28,15 +28,23 @@ End Class
 ''' </summary>
 Public Class Dialogs
     Public Shared Function Answer(ByVal action As Action, ByVal ParamArray answers() As DialogResult) As List(Of String)
+        Return Drive(action, answers.Select(Function(a) CType(Sub(f As Form) f.DialogResult = a, Action(Of Form))).ToArray())
+    End Function
+
+    ''' <summary>
+    ''' Runs the action; each modal window it opens is handed in turn to the next step, which
+    ''' closes it (later ones are cancelled). Returns "caption: text" of each window seen.
+    ''' </summary>
+    Public Shared Function Drive(ByVal action As Action, ByVal ParamArray steps() As Action(Of Form)) As List(Of String)
         Dim seen As New List(Of String)
         Dim done As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If f.Modal AndAlso Not done.Contains(f) Then
-                                           done.Add(f)
+                                       If f.Modal AndAlso f.Visible AndAlso done.Add(f) Then
                                            seen.Add(f.Text & ": " & TextOf(f))
-                                           f.DialogResult = If(seen.Count <= answers.Length, answers(seen.Count - 1), DialogResult.Cancel)
+                                           Dim i As Integer = seen.Count - 1
+                                           f.BeginInvoke(Sub() If i < steps.Length Then steps(i)(f) Else f.DialogResult = DialogResult.Cancel)
                                        End If
                                    Next
                                End Sub
