@@ -422,7 +422,7 @@ Public Class ReservationTests
         Assert.Equal({772, 1700, 2159, 772, 770}, {check(open, 1659), check(open, 1700), check(open, 2159), check(open, 2200), check(Tomorrow, 1900)})
         Dim before = Now
         Dim walkin = ReservationsInterface.CalculateWalkinTime()
-        Assert.Contains(walkin, {before, Now}.Select(Function(t) t.Hour * 100 + t.Minute \ 15 * 15))
+        Assert.Contains(walkin, {before, Now}.Select(Function(t) t.Hour * 100 + (t.Minute \ 15) * 15))
     End Sub
 
     <Fact> Public Sub TablesAreInUseOrNeededInsideTheFrameOfTheirStay()
