@@ -38,7 +38,7 @@ Public Module Messages
         {763, "The From date must be on or before the To date."},
         {764, "The top and bottom margins can be at most 5 inches."},
         {770, "The restaurant is not open on {0}."},
-        {772, "On {0} reservations can be taken during opening hours only, from {1}."},
+        {772, "On {0} reservations can be taken during opening hours only, from {1} to {2}."},
         {773, "The reservation can't be in the past."},
         {775, "A past reservation can't be later than today: {0}."},
         {776, "Please enter the reservation date."},

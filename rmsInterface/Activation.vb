@@ -119,9 +119,10 @@ Public Class Activation
         Return New LicenceServer.LicenceService().Confirm(GetValue("RegistrationName"), GetValue("SerialNumber"), GetValue("Licence"))
     End Function
 
-    ' Days from the first run to the later of today and the latest date seen.
+    ' Days from the first run to the later of today and the latest date seen; a first run after
+    ' today (the clock was set ahead) counts as over.
     Private Function GetDaysUsed() As Integer
-        If Not mblnIntact Then Return TrialDays + GraceDays
+        If Not mblnIntact OrElse ParseDate("FirstRun") > Today() Then Return TrialDays + GraceDays
         Return CInt((GetLatestDate() - ParseDate("FirstRun")).TotalDays)
     End Function
 

@@ -28,8 +28,8 @@ Public Class TableReservationInterface
 
     ''' <summary>
     ''' For every table of the map booked by another active reservation inside the frame: who has
-    ''' it, MinutesUntilFree (still in use at the reservation time) or MinutesUntilNeeded (booked at
-    ''' or after it). vintReservationId's own bookings are left out.
+    ''' it, MinutesUntilFree (booked at or before the reservation time) or MinutesUntilNeeded (booked
+    ''' after it). vintReservationId's own bookings are left out.
     ''' </summary>
     Public Shared Function GetTableStatus(ByVal vintTableMapId As Integer, ByVal vintReservationId As Integer, _
                                    ByVal vlngReservationTicks As Long, ByVal vlngFrameStopTicks As Long, _
@@ -58,7 +58,7 @@ Public Class TableReservationInterface
             objItem.FirstName = objReservation.FirstName
             objItem.LastName = objReservation.LastName
             objItem.ReservationTime = objReservation.ReservationTime
-            If lngTicks < vlngReservationTicks Then
+            If lngTicks <= vlngReservationTicks Then
                 objItem.MinutesUntilFree = CInt(intLength - TimeSpan.FromTicks(vlngReservationTicks - lngTicks).TotalMinutes)
             Else
                 objItem.MinutesUntilNeeded = CInt(TimeSpan.FromTicks(lngTicks - vlngReservationTicks).TotalMinutes)

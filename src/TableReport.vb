@@ -444,6 +444,7 @@ Partial Public Class TableReport
 
         objOptions = getOptions()
         objTableOptions = TableOptionsInterface.GetTableOptions
+        If objTableOptions Is Nothing Then objTableOptions = TableOptionsInterface.GetDefaults
 
         'Determine the proper number of cells that the table is in use
         'based on the granularity

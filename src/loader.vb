@@ -79,6 +79,8 @@ Public Class Loader
 
         'Fatal error
         Application.Exit()
+        ' From inside a dialog Application.Exit leaves the main window's loop running.
+        End
 
     End Sub
 
@@ -244,6 +246,8 @@ Public Class Loader
     End Sub
     Private Shared Sub ReplaceDatabaseWithUpgrade(ByVal vstrOriginalDbName As String, ByVal vstrLoadedFilename As String)
 
+        ' Logon opens the swapped file again.
+        rmsInterface.Database.CloseDatabase()
         rmsDataAccess.Log.LogWrite("Delete original")
         ' Delete first, because File.Move throws if the destination exists. The registry values
         ' are cleared only after the move, so a failure leaves them set for another try on the

@@ -674,6 +674,7 @@ Partial Public Class Main
                 flxReservations.Item(intRow, intCol) = lstRows(intRow)(intCol)
             Next
         Next
+        SetupButtons()
     End Sub
 
     ''' <summary>True when the reservation's time has passed: it is then corrected through PastReservations.</summary>

@@ -189,11 +189,6 @@ Public Class reservation
         If Not mblnLoading Then mblnDirty = True
     End Sub
 
-    Private Sub Digits_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles _
-            ctxtAreaCode.KeyPress, ctxtPhoneNumber.KeyPress, ctxtGroupSize.KeyPress
-        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Chr(8)) Then e.Handled = True
-    End Sub
-
 #Region "Private functions"
 
     ''' <summary>The occasions that are not disabled (kept in the configuration as OCCASIONS), with "none" (0) first.</summary>
@@ -310,6 +305,10 @@ Public Class reservation
     ''' <summary>770: closed that day; 772: outside its hours. Both name the weekday and the opening time.</summary>
     Private Sub ShowHoursError(ByVal intError As Integer, ByVal datDate As Date)
         Dim intStart, intEnd As Integer
+        If intError = 770 Then
+            Messages.ShowErrorMessage(770, datDate.DayOfWeek.ToString)
+            Return
+        End If
         ReservationsInterface.GetOpeningHours(datDate, intStart, intEnd)
         Messages.ShowErrorMessage(intError, datDate.DayOfWeek.ToString, CommonUtils.FormatReservationTime(Math.Max(intStart, 0)), _
                                   CommonUtils.FormatReservationTime(intEnd))

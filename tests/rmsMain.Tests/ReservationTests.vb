@@ -151,7 +151,7 @@ Public Class ReservationTests
                            End Sub)
                    End Sub
         book("Anne", 6, "4")
-        Assert.Equal({Question(772, Tomorrow.DayOfWeek.ToString, "5:00 PM"), Question(781)}, shown)
+        Assert.Equal({Question(772, Tomorrow.DayOfWeek.ToString, "5:00 PM", "10:00 PM"), Question(781)}, shown)
         Assert.Equal({"1800 1 reservation, 4 people"}, GridText(frm))
         shown.Clear()
         book("A", 7, "2")
@@ -435,12 +435,13 @@ Public Class ReservationTests
         Assert.Equal({day.AddHours(19), day.AddHours(17.5), day.AddHours(20.5)}, {New Date(atTicks), New Date(startTicks), New Date(stopTicks)})
         Dim own = AddReservation("Own", day, 1900, 2)
         For Each booking In {("Seated", 1800, t(0), 3), ("Next", 1945, t(1), 1), ("Late", 2030, t(2), 1), ("Early", 1730, t(2), 1),
-                             ("Gone", 1900, t(2), 5), ("Own", 1900, t(0), 1)}
+                             ("Gone", 1900, t(2), 5), ("Same", 1900, t(2), 1), ("Own", 1900, t(0), 1)}
             Dim id = If(booking.Item1 = "Own", own, AddReservation(booking.Item1, day, booking.Item2, 2, booking.Item4))
             dbSQLBase.ExecuteNonQuery("INSERT INTO TableReservation (TableMapId, TableId, ReservationId) VALUES (1, @p0, @p1)", booking.Item3, id)
         Next
         Dim status = TableReservationInterface.GetTableStatus(1, own, atTicks, stopTicks, startTicks).Cast(Of NonDbTableReservations)
-        Assert.Equal({$"{t(0)} Seated 30 0", $"{t(1)} Next 0 45"},
+        ' A table booked at the very same time is in use for the whole stay.
+        Assert.Equal({$"{t(0)} Seated 30 0", $"{t(2)} Same 90 0", $"{t(1)} Next 0 45"},
                      status.Select(Function(s) $"{s.TableId} {s.LastName} {s.MinutesUntilFree} {s.MinutesUntilNeeded}"))
     End Sub
 End Class

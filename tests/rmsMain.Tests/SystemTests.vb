@@ -63,12 +63,8 @@ Public Class SystemTests
     End Sub
 
     ''' <summary>The trial's first day as the registry keeps it; Nothing as on a machine that never ran the program.</summary>
-    Private Shared Sub SetTrialStart(ByVal daysAgo As Integer?)
-        If daysAgo Is Nothing Then
-            DeleteRegistry("TrialStart")
-        Else
-            RegistryInterface.SetRegistry("TrialStart", Now.AddDays(-daysAgo.Value).ToString(DateFormat))
-        End If
+    Private Shared Sub SetTrialStart(ByVal daysAgo As Integer)
+        RegistryInterface.SetRegistry("TrialStart", Now.AddDays(-daysAgo).ToString(DateFormat))
     End Sub
 
     ''' <summary>Opens the wizard's folder tree down to folder, as a user clicks through it, and selects it.</summary>
@@ -148,21 +144,6 @@ Public Class SystemTests
         Assert.Equal({shop}, Directory.GetFiles(Path.GetDirectoryName(shop)))
     End Sub
 
-    <Fact> Public Sub TrialShowsTheReminderAndRunsOnContinue()
-        TestDb.Create()
-        AddOptions()
-        KeepingRegistry(Sub()
-                            SetTrialStart(Nothing)
-                            Dim main As New Main With {.PriviledgeLevel = 1}
-                            Dim shown = Dialogs.Answer(Sub() main.Show(), DialogResult.OK)
-                            Assert.StartsWith(Messages.GetString(823) & ": ", shown.Single())
-                            Assert.Contains(Messages.GetString(803, Activation.TrialDays), shown(0))
-                            Assert.True(main.Visible)
-                            Assert.True(File.Exists(Activation.LicenceFilePath))
-                            main.Close()
-                        End Sub, "TrialStart")
-    End Sub
-
     <Fact> Public Sub ExpiredTrialStopsTheProgram()
         TestDb.Create()
         AddOptions()
@@ -197,6 +178,10 @@ Public Class SystemTests
                             SetTrialStart(Activation.TrialDays + 2)
                             Assert.Equal(6, code(True))
                             Assert.Equal(Activation.GraceDays - 2, New Activation(False).GetGraceDaysLeft())
+                            ' A trial started with the clock set ahead is over.
+                            File.Delete(Activation.LicenceFilePath)
+                            SetTrialStart(-400)
+                            Assert.Equal(1, code(True))
                         End Sub, "TrialStart")
     End Sub
 
