@@ -38,8 +38,6 @@ End Class
     Public Property Walkin As Boolean
     Public Property Occasion As Integer               ' OccasionId from the OCCASIONS list, 0 = none
     Public Property Notes As String = ""              ' 500
-    ''' <summary>Tables assigned to the reservation (not a column: kept in TableReservation).</summary>
-    Public Property TableIds As New ArrayList
     Public Sub New()
     End Sub
 End Class

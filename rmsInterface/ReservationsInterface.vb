@@ -9,7 +9,6 @@ Public Class ReservationsInterface
 
     ''' <summary>Pending reservations this many hours past their time become No Show.</summary>
     Private Const NoShowHours As Integer = 4
-    ''' <summary>The status No Show, after the five of constants.eReservationStatus.</summary>
 
     Public Shared Function GetReservation(ByVal vintReservationId As Integer) As Reservations
         Dim dt As DataTable = dbSQLBase.GetDataTable("SELECT * FROM Reservations WHERE ReservationId = @p0", vintReservationId)
@@ -121,7 +120,7 @@ Public Class ReservationsInterface
     ''' in the past). Returns False with the message id of the first error in rintError; warnings
     ''' (MessagesBase.Reservation ids) are added to ralstWarnings. Errors: 776 no date; 780 no party
     ''' size; 783 no name; 784 a booking (not a walk-in) with neither a customer nor a phone number; 773 a booking in
-    ''' the past; 775 (the date) a past reservation dated in the future; 770 (weekday, opening time)
+    ''' the past; 775 (the date) a past reservation dated in the future; 770 (weekday)
     ''' closed that day; 772 (weekday, opening time, closing time) outside the opening hours.
     ''' Warnings: 778 the covers at that time would pass the maximum occupancy; 790 a past
     ''' reservation still Pending; 782 and 794 an area code or phone number of another length.

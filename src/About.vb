@@ -2,9 +2,8 @@
 Public Class About
 
     Private Sub About_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim strName As String = New rmsInterface.Activation(True).GetRegistrationName()
         lblVersion.Text = "Version 1.4.0"
-        lblRegistration.Text = "Registered to: " & If(String.IsNullOrEmpty(strName), "(not registered)", strName)
+        lblRegistration.Text = "Registered to: " & New rmsInterface.Activation(True).GetRegistrationName()
     End Sub
 
     Private Sub FormHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested

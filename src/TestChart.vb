@@ -42,21 +42,21 @@ Public Class TestChart
 
     Private Sub pnlChart_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles pnlChart.Paint
         If mdtData Is Nothing Then Exit Sub
-        Dim g As Graphics = e.Graphics
-        Dim lstSeries = Series()
+        Dim gr As Graphics = e.Graphics
+        Dim lstSeries As List(Of String()) = Series()
         Dim intCount As Integer = mdtData.Rows.Count
         Dim rcPlot As New Rectangle(60, 40 + 18 * ((lstSeries.Count + 2) \ 3), pnlChart.ClientSize.Width - 90, 0)
         rcPlot.Height = pnlChart.ClientSize.Height - rcPlot.Top - 70
-        g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-        g.Clear(Color.White)
+        gr.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        gr.Clear(Color.White)
         If rcPlot.Width < 50 OrElse rcPlot.Height < 50 OrElse intCount = 0 Then Exit Sub
 
         ' The value axis runs from 0 to a round number above the largest value.
         Dim dblMax As Double = 1
-        For Each s In lstSeries
-            For Each dr As DataRow In mdtData.Rows
-                dblMax = Math.Max(dblMax, Number(dr(s(0))))
-                If s(3) IsNot Nothing Then dblMax = Math.Max(dblMax, Number(dr(s(3))))
+        For Each strSeries() As String In lstSeries
+            For Each drRow As DataRow In mdtData.Rows
+                dblMax = Math.Max(dblMax, Number(drRow(strSeries(0))))
+                If strSeries(3) IsNot Nothing Then dblMax = Math.Max(dblMax, Number(drRow(strSeries(3))))
             Next
         Next
         Dim dblStep As Double = Math.Pow(10, Math.Floor(Math.Log10(dblMax)))
@@ -64,36 +64,36 @@ Public Class TestChart
         dblMax = Math.Ceiling(dblMax / dblStep) * dblStep
 
         Using fnt As New Font("Arial", 8), penGrid As New Pen(Color.Gainsboro), penAxis As New Pen(Color.Black)
-            Dim yOf = Function(v As Double) CSng(rcPlot.Bottom - v / dblMax * rcPlot.Height)
-            Dim xOf = Function(i As Integer) CSng(rcPlot.Left + (i + 0.5) * rcPlot.Width / intCount)
+            Dim yOf = Function(dblAmount As Double) CSng(rcPlot.Bottom - dblAmount / dblMax * rcPlot.Height)
+            Dim xOf = Function(intIndex As Integer) CSng(rcPlot.Left + (intIndex + 0.5) * rcPlot.Width / intCount)
             Dim dblValue As Double = 0
             Do While dblValue <= dblMax + dblStep / 2
-                g.DrawLine(penGrid, rcPlot.Left, yOf(dblValue), rcPlot.Right, yOf(dblValue))
-                g.DrawString(dblValue.ToString("0.##"), fnt, Brushes.Black, rcPlot.Left - 5 - g.MeasureString(dblValue.ToString("0.##"), fnt).Width, yOf(dblValue) - 7)
+                gr.DrawLine(penGrid, rcPlot.Left, yOf(dblValue), rcPlot.Right, yOf(dblValue))
+                gr.DrawString(dblValue.ToString("0.##"), fnt, Brushes.Black, rcPlot.Left - 5 - gr.MeasureString(dblValue.ToString("0.##"), fnt).Width, yOf(dblValue) - 7)
                 dblValue += dblStep
             Loop
-            g.DrawRectangle(penAxis, rcPlot)
+            gr.DrawRectangle(penAxis, rcPlot)
             ' Period labels, thinned out so that they do not overlap.
             Dim intEvery As Integer = Math.Max(1, CInt(Math.Ceiling(intCount * 90.0 / rcPlot.Width)))
             For i As Integer = 0 To intCount - 1 Step intEvery
                 Dim strLabel As String = mdtData.Rows(i)("Period").ToString()
-                g.DrawString(strLabel, fnt, Brushes.Black, New RectangleF(xOf(i) - 45 * intEvery, rcPlot.Bottom + 4, 90 * intEvery, 40), New StringFormat With {.Alignment = StringAlignment.Center})
+                gr.DrawString(strLabel, fnt, Brushes.Black, New RectangleF(xOf(i) - 45 * intEvery, rcPlot.Bottom + 4, 90 * intEvery, 40), New StringFormat With {.Alignment = StringAlignment.Center})
             Next
-            For k As Integer = 0 To lstSeries.Count - 1
-                Dim s = lstSeries(k)
-                Using pen As New Pen(mcolColors(k Mod mcolColors.Length), 2), br As New SolidBrush(mcolColors(k Mod mcolColors.Length))
+            For intSeries As Integer = 0 To lstSeries.Count - 1
+                Dim strSeries() As String = lstSeries(intSeries)
+                Using pen As New Pen(mcolColors(intSeries Mod mcolColors.Length), 2), br As New SolidBrush(mcolColors(intSeries Mod mcolColors.Length))
                     Dim pts(intCount - 1) As PointF
                     For i As Integer = 0 To intCount - 1
-                        pts(i) = New PointF(xOf(i), yOf(Number(mdtData.Rows(i)(s(0)))))
-                        If s(2) IsNot Nothing Then g.DrawLine(pen, xOf(i) + k, yOf(Number(mdtData.Rows(i)(s(2)))), xOf(i) + k, yOf(Number(mdtData.Rows(i)(s(3)))))
-                        g.FillEllipse(br, pts(i).X - 3, pts(i).Y - 3, 6, 6)
+                        pts(i) = New PointF(xOf(i), yOf(Number(mdtData.Rows(i)(strSeries(0)))))
+                        If strSeries(2) IsNot Nothing Then gr.DrawLine(pen, xOf(i) + intSeries, yOf(Number(mdtData.Rows(i)(strSeries(2)))), xOf(i) + intSeries, yOf(Number(mdtData.Rows(i)(strSeries(3)))))
+                        gr.FillEllipse(br, pts(i).X - 3, pts(i).Y - 3, 6, 6)
                     Next
-                    If intCount > 1 Then g.DrawLines(pen, pts)
+                    If intCount > 1 Then gr.DrawLines(pen, pts)
                     ' Legend, three to a line above the plot.
-                    Dim x As Single = 60 + (k Mod 3) * 220
-                    Dim y As Single = 10 + (k \ 3) * 18
-                    g.FillRectangle(br, x, y + 3, 14, 8)
-                    g.DrawString(s(1), fnt, Brushes.Black, x + 18, y)
+                    Dim sngX As Single = 60 + (intSeries Mod 3) * 220
+                    Dim sngY As Single = 10 + (intSeries \ 3) * 18
+                    gr.FillRectangle(br, sngX, sngY + 3, 14, 8)
+                    gr.DrawString(strSeries(1), fnt, Brushes.Black, sngX + 18, sngY)
                 End Using
             Next
         End Using

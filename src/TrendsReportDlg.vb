@@ -761,21 +761,20 @@ Public Class TrendsReportDlg
         rintCode = 0
         rstrMessage = ""
         With objOptions
-            If Not .ShowReport AndAlso Not .ShowChart Then
+            If Not .ShowReport And Not .ShowChart Then
                 rintCode = 824
             ElseIf .DatesFrom.Date > .DatesTo.Date Then
                 rintCode = 763
-            ElseIf Not ReportCommonUtils.IncludedDays(objOptions).Contains(True) Then
+            ElseIf Array.IndexOf(ReportCommonUtils.IncludedDays(objOptions), True) < 0 Then
                 rintCode = 887
-            ElseIf .ShowReport AndAlso Not (.IncludeTotalRes OrElse .IncludePhoneRes OrElse .IncludeWalkinRes OrElse .IncludeTotalCust OrElse .IncludePhoneCust OrElse
-                                            .IncludeWalkinCust OrElse .IncludeGroupSize OrElse .IncludeWaitTimes OrElse .IncludeStayLengths OrElse .IncludeLostCust) Then
+            ElseIf .ShowReport And GetReportMeasures(objOptions).Rows.Count = 0 Then
                 rintCode = 862
                 rstrMessage = "report"
-            ElseIf .ShowChart AndAlso Not (.ChartIncludeTotalRes OrElse .ChartIncludePhoneRes OrElse .ChartIncludeWalkinRes OrElse .ChartIncludeTotalCust OrElse .ChartIncludePhoneCust OrElse
-                                           .ChartIncludeWalkinCust OrElse .ChartIncludeGroupSize OrElse .ChartIncludeWaitTimes OrElse .ChartIncludeStayLengths OrElse .ChartIncludeLostCust) Then
+            ElseIf .ShowChart And Not (.ChartIncludeTotalRes Or .ChartIncludePhoneRes Or .ChartIncludeWalkinRes Or .ChartIncludeTotalCust Or .ChartIncludePhoneCust Or _
+                                       .ChartIncludeWalkinCust Or .ChartIncludeGroupSize Or .ChartIncludeWaitTimes Or .ChartIncludeStayLengths Or .ChartIncludeLostCust) Then
                 rintCode = 862
                 rstrMessage = "chart"
-            ElseIf .StartTime >= .EndTime OrElse (CDec(.SumBy) > 0 AndAlso CDec(.SumBy) < 1 AndAlso ToMinutes(.StartTime) + CDec(.SumBy) * 6000 > ToMinutes(.EndTime)) Then
+            ElseIf .StartTime >= .EndTime Or (.SumBy > 0 And .SumBy < 1 And ToMinutes(.StartTime) + .SumBy * 6000 > ToMinutes(.EndTime)) Then
                 rintCode = 749
                 rstrMessage = FormatTime(.StartTime) & " - " & FormatTime(.EndTime)
             End If
@@ -783,12 +782,12 @@ Public Class TrendsReportDlg
         Return rintCode = 0
     End Function
 
-    Private Shared Function ToMinutes(ByVal intTime As Integer) As Integer
+    Private Function ToMinutes(ByVal intTime As Integer) As Integer
         Return (intTime \ 100) * 60 + intTime Mod 100
     End Function
 
     ''' <summary>An hhmm time as "HH:mm" (2400 gives "24:00").</summary>
-    Private Shared Function FormatTime(ByVal intTime As Integer) As String
+    Private Function FormatTime(ByVal intTime As Integer) As String
         Return (intTime \ 100).ToString("00") & ":" & (intTime Mod 100).ToString("00")
     End Function
 
@@ -801,8 +800,10 @@ Public Class TrendsReportDlg
     ''' </summary>
     Private Function GenerateDataTable(ByVal dtData As DataTable, ByVal objOptions As rmsDefinitions.TrendsReport) As Boolean
         Dim dtReservations As DataTable = TrendsReportInterface.GetTrendsData(objOptions.DatesFrom, objOptions.DatesTo)
-        Dim decSumBy As Decimal = CDec(objOptions.SumBy)
+        Dim drRow As DataRow
         Dim blnDays() As Boolean = ReportCommonUtils.IncludedDays(objOptions)
+        Dim datFrom, datTo As Date
+        Dim intFrom, intTo As Integer
 
         dtData.TableName = "data"
         dtData.Columns.Add("FromDate", GetType(Date))
@@ -813,33 +814,38 @@ Public Class TrendsReportDlg
         AddMeasureColumns(dtData)
 
         If dtReservations Is Nothing Then Return False
-        For Each objPeriod In GetPeriods(objOptions, objOptions.GroupBy = EnumGroupBy.GroupByNone)
-            Dim datFrom As Date = objPeriod.Item1
-            Dim datTo As Date = objPeriod.Item2
-            Dim intFrom As Integer = objPeriod.Item3
-            Dim intTo As Integer = objPeriod.Item4
+        For Each drPeriod As DataRow In GetPeriods(objOptions, objOptions.GroupBy = EnumGroupBy.GroupByNone).Rows
+            datFrom = CDate(drPeriod("FromDate"))
+            datTo = CDate(drPeriod("ToDate"))
+            intFrom = CInt(drPeriod("FromTime"))
+            intTo = CInt(drPeriod("ToTime"))
             ' A period of one day on an unticked weekday is left out.
-            If datFrom = datTo AndAlso objOptions.GroupBy <> EnumGroupBy.GroupByNone AndAlso Not blnDays(datFrom.DayOfWeek) Then Continue For
-            Dim drRow As DataRow = dtData.NewRow()
-            drRow("FromDate") = datFrom
-            drRow("ToDate") = datTo
-            If objOptions.GroupBy = EnumGroupBy.GroupByNone Then
-                drRow("FromTime") = FormatTime(intFrom)
-                drRow("ToTime") = FormatTime(intTo)
-                drRow("Period") = FormatTime(intFrom) & " - " & FormatTime(intTo)
-                datFrom = objOptions.DatesFrom.Date
-                datTo = objOptions.DatesTo.Date
-            ElseIf decSumBy < 1 Then
-                drRow("FromTime") = datFrom.ToString("dd/MM ") & FormatTime(intFrom)
-                drRow("ToTime") = datTo.ToString("dd/MM ") & FormatTime(intTo)
-                drRow("Period") = datFrom.ToString("dd MMM ") & FormatTime(intFrom)
-            Else
-                drRow("FromTime") = datFrom.ToString("dd MMM yyyy")
-                drRow("ToTime") = datTo.ToString("dd MMM yyyy")
-                drRow("Period") = If(datFrom = datTo, datFrom.ToString("ddd dd MMM"), datFrom.ToString("dd MMM") & " - " & datTo.ToString("dd MMM"))
+            If datFrom <> datTo Or objOptions.GroupBy = EnumGroupBy.GroupByNone Or blnDays(datFrom.DayOfWeek) Then
+                drRow = dtData.NewRow()
+                drRow("FromDate") = datFrom
+                drRow("ToDate") = datTo
+                If objOptions.GroupBy = EnumGroupBy.GroupByNone Then
+                    drRow("FromTime") = FormatTime(intFrom)
+                    drRow("ToTime") = FormatTime(intTo)
+                    drRow("Period") = FormatTime(intFrom) & " - " & FormatTime(intTo)
+                    datFrom = objOptions.DatesFrom.Date
+                    datTo = objOptions.DatesTo.Date
+                ElseIf objOptions.SumBy < 1 Then
+                    drRow("FromTime") = datFrom.ToString("dd/MM ") & FormatTime(intFrom)
+                    drRow("ToTime") = datTo.ToString("dd/MM ") & FormatTime(intTo)
+                    drRow("Period") = datFrom.ToString("dd MMM ") & FormatTime(intFrom)
+                Else
+                    drRow("FromTime") = datFrom.ToString("dd MMM yyyy")
+                    drRow("ToTime") = datTo.ToString("dd MMM yyyy")
+                    If datFrom = datTo Then
+                        drRow("Period") = datFrom.ToString("ddd dd MMM")
+                    Else
+                        drRow("Period") = datFrom.ToString("dd MMM") & " - " & datTo.ToString("dd MMM")
+                    End If
+                End If
+                SumPeriod(SelectReservations(dtReservations, blnDays, datFrom, datTo, intFrom, intTo, objOptions.EndTime), drRow)
+                dtData.Rows.Add(drRow)
             End If
-            SumPeriod(SelectReservations(dtReservations, blnDays, datFrom, datTo, intFrom, intTo, objOptions.EndTime), drRow)
-            dtData.Rows.Add(drRow)
         Next
         Return True
     End Function
@@ -851,48 +857,40 @@ Public Class TrendsReportDlg
     ''' </summary>
     Private Function GenerateDataTableByFunction(ByVal dtData As DataTable, ByVal objOptions As rmsDefinitions.TrendsReport) As Boolean
         Dim dtReservations As DataTable = TrendsReportInterface.GetTrendsData(objOptions.DatesFrom, objOptions.DatesTo)
+        Dim dtSlots As DataTable = GetPeriods(objOptions, True)
+        Dim dtSums As New DataTable
+        Dim drRow, drSum, drSlot As DataRow
         Dim blnDays() As Boolean = ReportCommonUtils.IncludedDays(objOptions)
-        Dim lstSlots = GetPeriods(objOptions, True)
-        Dim lstMeasures As New List(Of String())
+        Dim datDay As Date
+        Dim intSlot As Integer
 
         If dtReservations Is Nothing Then Return False
-        With objOptions
-            If .IncludeTotalRes Then lstMeasures.Add({"TotalReservations", "Total Reservations"})
-            If .IncludePhoneRes Then lstMeasures.Add({"PhoneReservations", "Phone Reservations"})
-            If .IncludeWalkinRes Then lstMeasures.Add({"WalkinReservations", "Walk-in Reservations"})
-            If .IncludeTotalCust Then lstMeasures.Add({"TotalCustomers", "Total Customers"})
-            If .IncludePhoneCust Then lstMeasures.Add({"PhoneCustomers", "Phone Customers"})
-            If .IncludeWalkinCust Then lstMeasures.Add({"WalkinCustomers", "Walk-in Customers"})
-            If .IncludeGroupSize Then lstMeasures.Add({"AvgGroupSize", "Average Group Size"})
-            If .IncludeWaitTimes Then lstMeasures.Add({"AvgWaitLength", "Average Wait (minutes)"})
-            If .IncludeStayLengths Then lstMeasures.Add({"AveStayLength", "Average Stay (minutes)"})
-            If .IncludeLostCust Then lstMeasures.Add({"LostCustomers", "Lost Customers"})
-        End With
 
         dtData.TableName = "data"
         dtData.Columns.Add("TypeDesc", GetType(String))
         dtData.Columns.Add("Date", GetType(String))
         dtData.Columns.Add("Weekend", GetType(String)).Caption = "Sat/Sun"
         dtData.Columns.Add("DayOfWeek", GetType(String)).Caption = "Day"
-        For k As Integer = 0 To lstSlots.Count - 1
-            dtData.Columns.Add("Column" & (k + 1), GetType(Double)).Caption = FormatTime(lstSlots(k).Item3)
+        For intSlot = 0 To dtSlots.Rows.Count - 1
+            dtData.Columns.Add("Column" & (intSlot + 1), GetType(Double)).Caption = FormatTime(CInt(dtSlots.Rows(intSlot)("FromTime")))
         Next
 
-        Dim drTemplate As New DataTable
-        AddMeasureColumns(drTemplate)
-        For Each strMeasure() As String In lstMeasures
-            Dim datDay As Date = objOptions.DatesFrom.Date
+        AddMeasureColumns(dtSums)
+        For Each drMeasure As DataRow In GetReportMeasures(objOptions).Rows
+            datDay = objOptions.DatesFrom.Date
             Do While datDay <= objOptions.DatesTo.Date
                 If blnDays(datDay.DayOfWeek) Then
-                    Dim drRow As DataRow = dtData.NewRow()
-                    drRow("TypeDesc") = strMeasure(1)
+                    drRow = dtData.NewRow()
+                    drRow("TypeDesc") = drMeasure("Caption")
                     drRow("Date") = datDay.ToString("dd MMM")
-                    drRow("Weekend") = If(datDay.DayOfWeek = DayOfWeek.Saturday OrElse datDay.DayOfWeek = DayOfWeek.Sunday, "Yes", "")
+                    drRow("Weekend") = ""
+                    If datDay.DayOfWeek = DayOfWeek.Saturday Or datDay.DayOfWeek = DayOfWeek.Sunday Then drRow("Weekend") = "Yes"
                     drRow("DayOfWeek") = datDay.ToString("ddd")
-                    For k As Integer = 0 To lstSlots.Count - 1
-                        Dim drSum As DataRow = drTemplate.NewRow()
-                        SumPeriod(SelectReservations(dtReservations, blnDays, datDay, datDay, lstSlots(k).Item3, lstSlots(k).Item4, objOptions.EndTime), drSum)
-                        drRow("Column" & (k + 1)) = drSum(strMeasure(0))
+                    For intSlot = 0 To dtSlots.Rows.Count - 1
+                        drSlot = dtSlots.Rows(intSlot)
+                        drSum = dtSums.NewRow()
+                        SumPeriod(SelectReservations(dtReservations, blnDays, datDay, datDay, CInt(drSlot("FromTime")), CInt(drSlot("ToTime")), objOptions.EndTime), drSum)
+                        drRow("Column" & (intSlot + 1)) = drSum(drMeasure("Measure"))
                     Next
                     dtData.Rows.Add(drRow)
                 End If
@@ -902,53 +900,90 @@ Public Class TrendsReportDlg
         Return True
     End Function
 
-    ''' <summary>The columns of the measures, named as the trends layouts bind them.</summary>
-    Private Shared Sub AddMeasureColumns(ByVal dtData As DataTable)
-        For Each strColumn As String In {"TotalReservations", "PhoneReservations", "WalkinReservations", "TotalCustomers", "PhoneCustomers", "WalkinCustomers",
-                                         "MaxGroupSize", "MinGroupSize", "AvgGroupSize", "MaxWaitLength", "MinWaitLength", "AvgWaitLength",
-                                         "MaxStayLength", "MinStayLength", "AveStayLength", "LostCustomers"}
-            dtData.Columns.Add(strColumn, If(strColumn.StartsWith("Av"), GetType(Double), GetType(Integer)))
+    ''' <summary>The measures of the report by function: column and caption.</summary>
+    Private Function GetReportMeasures(ByVal objOptions As rmsDefinitions.TrendsReport) As DataTable
+        Dim dtMeasures As New DataTable
+
+        dtMeasures.Columns.Add("Measure", GetType(String))
+        dtMeasures.Columns.Add("Caption", GetType(String))
+        With objOptions
+            If .IncludeTotalRes Then dtMeasures.Rows.Add("TotalReservations", "Total Reservations")
+            If .IncludePhoneRes Then dtMeasures.Rows.Add("PhoneReservations", "Phone Reservations")
+            If .IncludeWalkinRes Then dtMeasures.Rows.Add("WalkinReservations", "Walk-in Reservations")
+            If .IncludeTotalCust Then dtMeasures.Rows.Add("TotalCustomers", "Total Customers")
+            If .IncludePhoneCust Then dtMeasures.Rows.Add("PhoneCustomers", "Phone Customers")
+            If .IncludeWalkinCust Then dtMeasures.Rows.Add("WalkinCustomers", "Walk-in Customers")
+            If .IncludeGroupSize Then dtMeasures.Rows.Add("AvgGroupSize", "Average Group Size")
+            If .IncludeWaitTimes Then dtMeasures.Rows.Add("AvgWaitLength", "Average Wait (minutes)")
+            If .IncludeStayLengths Then dtMeasures.Rows.Add("AveStayLength", "Average Stay (minutes)")
+            If .IncludeLostCust Then dtMeasures.Rows.Add("LostCustomers", "Lost Customers")
+        End With
+        Return dtMeasures
+    End Function
+
+    ''' <summary>The columns of the measures, named as the trends layouts bind them; the averages are Double.</summary>
+    Private Sub AddMeasureColumns(ByVal dtData As DataTable)
+        Dim strColumns() As String = Split("TotalReservations,PhoneReservations,WalkinReservations,TotalCustomers,PhoneCustomers,WalkinCustomers," & _
+                                           "MaxGroupSize,MinGroupSize,AvgGroupSize,MaxWaitLength,MinWaitLength,AvgWaitLength," & _
+                                           "MaxStayLength,MinStayLength,AveStayLength,LostCustomers", ",")
+
+        For Each strColumn As String In strColumns
+            If strColumn.StartsWith("Av") Then
+                dtData.Columns.Add(strColumn, GetType(Double))
+            Else
+                dtData.Columns.Add(strColumn, GetType(Integer))
+            End If
         Next
     End Sub
 
     ''' <summary>
-    ''' The periods (from date, to date, from time, to time) that CalculateNextStartTime steps
-    ''' through from DatesFrom and StartTime; with blnOneDay only those of the first day, which are
-    ''' the time slots of any day.
+    ''' The periods (FromDate, ToDate, FromTime, ToTime) that CalculateNextStartTime steps through
+    ''' from DatesFrom and StartTime; with blnOneDay only those of the first day, which are the
+    ''' time slots of any day.
     ''' </summary>
-    Private Function GetPeriods(ByVal objOptions As rmsDefinitions.TrendsReport, ByVal blnOneDay As Boolean) As List(Of Tuple(Of Date, Date, Integer, Integer))
-        Dim lstPeriods As New List(Of Tuple(Of Date, Date, Integer, Integer))
+    Private Function GetPeriods(ByVal objOptions As rmsDefinitions.TrendsReport, ByVal blnOneDay As Boolean) As DataTable
+        Dim dtPeriods As New DataTable
+        Dim decSumBy As Decimal = objOptions.SumBy
         Dim datStart As Date = objOptions.DatesFrom.Date
-        Dim datLast As Date = If(blnOneDay, datStart, objOptions.DatesTo.Date)
-        Dim intStart As Integer = objOptions.StartTime
+        Dim datLast As Date = objOptions.DatesTo.Date
         Dim datEnd, datNext As Date
+        Dim intStart As Integer = objOptions.StartTime
         Dim intEnd, intNext As Integer
-        Dim blnLast As Boolean = False
+        Dim blnLast As Boolean
+
+        dtPeriods.Columns.Add("FromDate", GetType(Date))
+        dtPeriods.Columns.Add("ToDate", GetType(Date))
+        dtPeriods.Columns.Add("FromTime", GetType(Integer))
+        dtPeriods.Columns.Add("ToTime", GetType(Integer))
+        If blnOneDay Then datLast = datStart
 
         Do While Not blnLast
-            blnLast = CalculateNextStartTime(datStart, datEnd, intStart, intEnd, CDec(objOptions.SumBy), objOptions.StartTime, objOptions.EndTime, datLast, datNext, intNext)
-            If blnOneDay AndAlso CDec(objOptions.SumBy) >= 1 Then datEnd = datStart
-            lstPeriods.Add(Tuple.Create(datStart, datEnd, intStart, intEnd))
+            blnLast = CalculateNextStartTime(datStart, datEnd, intStart, intEnd, decSumBy, objOptions.StartTime, objOptions.EndTime, datLast, datNext, intNext)
+            If blnOneDay And decSumBy >= 1 Then datEnd = datStart
+            dtPeriods.Rows.Add(datStart, datEnd, intStart, intEnd)
             ' A step that goes nowhere (an unknown SumBy) ends the list.
-            If datNext = datStart AndAlso intNext = intStart Then Exit Do
+            If datNext = datStart And intNext = intStart Then Exit Do
             datStart = datNext
             intStart = intNext
         Loop
-        Return lstPeriods
+        Return dtPeriods
     End Function
 
     ''' <summary>
     ''' The reservations from datFrom to datTo on the ticked weekdays whose time is from intFrom up
     ''' to intTo (up to and including it when intTo is the day's end time).
     ''' </summary>
-    Private Shared Function SelectReservations(ByVal dtReservations As DataTable, ByVal blnDays() As Boolean, ByVal datFrom As Date, ByVal datTo As Date,
-                                               ByVal intFrom As Integer, ByVal intTo As Integer, ByVal intEndTime As Integer) As List(Of DataRow)
-        Dim lstRows As New List(Of DataRow)
+    Private Function SelectReservations(ByVal dtReservations As DataTable, ByVal blnDays() As Boolean, ByVal datFrom As Date, ByVal datTo As Date, _
+                                        ByVal intFrom As Integer, ByVal intTo As Integer, ByVal intEndTime As Integer) As ArrayList
+        Dim lstRows As New ArrayList
+        Dim datRes As Date
+        Dim intTime As Integer
+
         For Each drRes As DataRow In dtReservations.Rows
-            Dim datRes As Date = CDate(drRes("ReservationDate")).Date
-            Dim intTime As Integer = CInt(drRes("ReservationTime"))
-            If datRes >= datFrom AndAlso datRes <= datTo AndAlso blnDays(datRes.DayOfWeek) AndAlso intTime >= intFrom AndAlso
-               (intTime < intTo OrElse (intTo = intEndTime AndAlso intTime = intTo)) Then lstRows.Add(drRes)
+            datRes = CDate(drRes("ReservationDate")).Date
+            intTime = CInt(drRes("ReservationTime"))
+            If datRes >= datFrom And datRes <= datTo And blnDays(datRes.DayOfWeek) And intTime >= intFrom And _
+               (intTime < intTo Or (intTo = intEndTime And intTime = intTo)) Then lstRows.Add(drRes)
         Next
         Return lstRows
     End Function
@@ -958,33 +993,34 @@ Public Class TrendsReportDlg
     ''' walk-in, group sizes, wait (arrival to seating) and stay (seating to departure) in minutes,
     ''' and the customers of cancelled reservations as lost customers.
     ''' </summary>
-    Private Shared Sub SumPeriod(ByVal lstRows As List(Of DataRow), ByVal drRow As DataRow)
-        Dim lstSizes As New List(Of Integer)
-        Dim lstWaits As New List(Of Integer)
-        Dim lstStays As New List(Of Integer)
+    Private Sub SumPeriod(ByVal lstRows As ArrayList, ByVal drRow As DataRow)
+        Dim lstSizes As New ArrayList
+        Dim lstWaits As New ArrayList
+        Dim lstStays As New ArrayList
         Dim intPhone, intWalkin, intPhoneCust, intWalkinCust, intLost As Integer
-        Dim minutesOf = Function(objTime As Object) If(IsDBNull(objTime), 0, ToMinutes(CInt(objTime)))
+        Dim intSize, intArrival, intSeating, intDeparture As Integer
 
         For Each drRes As DataRow In lstRows
-            Dim intSize As Integer = If(IsDBNull(drRes("GroupSize")), 0, CInt(drRes("GroupSize")))
-            If Not IsDBNull(drRes("Status")) AndAlso CInt(drRes("Status")) = Constants.eReservationStatus.Cancelled Then
+            intSize = IntegerOf(drRes("GroupSize"))
+            If IntegerOf(drRes("Status")) = Constants.eReservationStatus.Cancelled Then
                 intLost += intSize
-                Continue For
-            End If
-            lstSizes.Add(intSize)
-            If Not IsDBNull(drRes("Walkin")) AndAlso CBool(drRes("Walkin")) Then
-                intWalkin += 1
-                intWalkinCust += intSize
             Else
-                intPhone += 1
-                intPhoneCust += intSize
+                lstSizes.Add(intSize)
+                If IntegerOf(drRes("Walkin")) <> 0 Then
+                    intWalkin += 1
+                    intWalkinCust += intSize
+                Else
+                    intPhone += 1
+                    intPhoneCust += intSize
+                End If
+                intArrival = ToMinutes(IntegerOf(drRes("ArrivalTime")))
+                intSeating = ToMinutes(IntegerOf(drRes("SeatingTime")))
+                intDeparture = ToMinutes(IntegerOf(drRes("DepartureTime")))
+                If intArrival > 0 And intSeating >= intArrival Then lstWaits.Add(intSeating - intArrival)
+                If intSeating > 0 And intDeparture >= intSeating Then lstStays.Add(intDeparture - intSeating)
             End If
-            Dim intArrival As Integer = minutesOf(drRes("ArrivalTime"))
-            Dim intSeating As Integer = minutesOf(drRes("SeatingTime"))
-            Dim intDeparture As Integer = minutesOf(drRes("DepartureTime"))
-            If intArrival > 0 AndAlso intSeating >= intArrival Then lstWaits.Add(intSeating - intArrival)
-            If intSeating > 0 AndAlso intDeparture >= intSeating Then lstStays.Add(intDeparture - intSeating)
         Next
+
         drRow("TotalReservations") = intPhone + intWalkin
         drRow("PhoneReservations") = intPhone
         drRow("WalkinReservations") = intWalkin
@@ -992,16 +1028,30 @@ Public Class TrendsReportDlg
         drRow("PhoneCustomers") = intPhoneCust
         drRow("WalkinCustomers") = intWalkinCust
         drRow("LostCustomers") = intLost
-        For Each objSet In {Tuple.Create(lstSizes, "MaxGroupSize", "MinGroupSize", "AvgGroupSize"),
-                            Tuple.Create(lstWaits, "MaxWaitLength", "MinWaitLength", "AvgWaitLength"),
-                            Tuple.Create(lstStays, "MaxStayLength", "MinStayLength", "AveStayLength")}
-            If objSet.Item1.Count > 0 Then
-                drRow(objSet.Item2) = objSet.Item1.Max()
-                drRow(objSet.Item3) = objSet.Item1.Min()
-                drRow(objSet.Item4) = Math.Round(objSet.Item1.Average(), 1)
-            End If
-        Next
+        SetMaxMinAverage(drRow, lstSizes, "MaxGroupSize", "MinGroupSize", "AvgGroupSize")
+        SetMaxMinAverage(drRow, lstWaits, "MaxWaitLength", "MinWaitLength", "AvgWaitLength")
+        SetMaxMinAverage(drRow, lstStays, "MaxStayLength", "MinStayLength", "AveStayLength")
     End Sub
 
+    Private Function IntegerOf(ByVal objValue As Object) As Integer
+        If IsDBNull(objValue) Then Return 0
+        Return CInt(objValue)
+    End Function
+
+    Private Sub SetMaxMinAverage(ByVal drRow As DataRow, ByVal lstValues As ArrayList, ByVal strMaxColumn As String, ByVal strMinColumn As String, ByVal strAvgColumn As String)
+        Dim intMax, intMin, intTotal As Integer
+
+        If lstValues.Count = 0 Then Exit Sub
+        intMax = CInt(lstValues(0))
+        intMin = intMax
+        For Each intValue As Integer In lstValues
+            If intValue > intMax Then intMax = intValue
+            If intValue < intMin Then intMin = intValue
+            intTotal += intValue
+        Next
+        drRow(strMaxColumn) = intMax
+        drRow(strMinColumn) = intMin
+        drRow(strAvgColumn) = Math.Round(intTotal / lstValues.Count, 1)
+    End Sub
 
 End Class

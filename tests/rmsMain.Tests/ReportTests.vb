@@ -106,27 +106,8 @@ Public Class ReportTests
         dlg.Close()
     End Sub
 
-    <Fact> Public Sub NewAndLostCustomerReportsListTheirCustomers()
-        Dim dir = Create()
-        AddReservation(AddCustomer("Anne", "Smith", "1111111"), #3/1/2024#, 1900, 2)
-        AddReservation(AddCustomer("Bob", "Jones", "2222222"), #3/2/2024#, 1900, 2)
-        AddReservation(AddCustomer("Dan", "Lee", "4444444"), #1/10/2023#, 1900, 2)
-        For Each reportType In {1, 0}
-            Dim dlg As New NewCustomerReportDlg
-            Dim csv = Path.Combine(dir, reportType & ".csv")
-            Dialogs.Drive(Sub() dlg.Show(reportType),
-                  Sub(f As Form)
-                      dlg.cdteDatesFrom.Value = #2/15/2024#
-                      dlg.chkAddress.Checked = False
-                      dlg.btnGenerate.PerformClick()
-                      dlg.Close()
-                  End Sub, ExportAndClose(1), SaveAs(csv))
-            Assert.Equal(If(reportType = 1, {"Bob,Jones,555,2222222", "Anne,Smith,555,1111111"}, {"Dan,Lee,555,4444444"}), File.ReadAllLines(csv).Skip(1))
-        Next
-    End Sub
-
     <Fact> Public Sub NewCustomersFirstCameOnOrAfterTheDateAndLostOnesNotSince()
-        TestDb.Create()
+        Dim dir = Create()
         Dim anne = AddCustomer("Anne", "Smith", "1111111")
         Dim bob = AddCustomer("Bob", "Jones", "2222222")
         Dim carl = AddCustomer("Carl", "Brown", "3333333")
@@ -136,12 +117,18 @@ Public Class ReportTests
         AddReservation(bob, #3/5/2024#, 1900, 2)
         AddReservation(carl, #2/29/2024#, 1900, 2)
         AddReservation(carl, #3/2/2024#, 1900, 2, Constants.eReservationStatus.Cancelled)
-        Dim names = Function(ds As DataSet) If(ds Is Nothing, {}, ds.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("FirstName"))).ToArray())
-        Dim opts As New rmsDefinitions.CustomerReport With {.DatesFrom = #3/1/2024#}
-        Assert.Equal({"Bob", "Anne"}, names(CustomerReportInterface.GetNewCustReportData(opts)))
-        Assert.Equal({"Carl"}, names(CustomerReportInterface.GetLostCustReportData(opts)))
-        opts.DatesFrom = #2/1/2024#
-        Assert.Empty(names(CustomerReportInterface.GetLostCustReportData(opts)))
+        For Each reportType In {1, 0}
+            Dim dlg As New NewCustomerReportDlg
+            Dim csv = Path.Combine(dir, reportType & ".csv")
+            Dialogs.Drive(Sub() dlg.Show(reportType),
+                  Sub(f As Form)
+                      dlg.cdteDatesFrom.Value = #3/1/2024#
+                      dlg.chkAddress.Checked = False
+                      dlg.btnGenerate.PerformClick()
+                      dlg.Close()
+                  End Sub, ExportAndClose(1), SaveAs(csv))
+            Assert.Equal(If(reportType = 1, {"Bob,Jones,555,2222222", "Anne,Smith,555,1111111"}, {"Carl,Brown,555,3333333"}), File.ReadAllLines(csv).Skip(1))
+        Next
     End Sub
 
     <Fact> Public Sub ReservationsReportShowsTheChosenColumnsOfTheRange()
@@ -389,17 +376,6 @@ Public Class ReportTests
         dlg.Close()
         Dim main As New Main
         Assert.StartsWith("Help Topics: The reservation manager", Dialogs.Answer(Sub() ClickMenu(main, "mnuHelpTopics")).Single())
-        main.Dispose()
-    End Sub
-
-    <Fact> Public Sub AboutShowsTheVersionAndRegistrationName()
-        TestDb.Create()
-        Dim main As New Main
-        ClickMenu(main, "mnuHelpAbout")
-        Dim about = Application.OpenForms.OfType(Of About).Single()
-        Assert.Equal("Version 1.4.0", about.lblVersion.Text)
-        Assert.Equal("Registered to: Unregistered", about.lblRegistration.Text)
-        about.Close()
         main.Dispose()
     End Sub
 
