@@ -221,6 +221,13 @@ Public Class TableMapDesign
         mblnDirty = True
         picCanvas.Invalidate()
     End Sub
+
+    ' Under Mono a typed number becomes the box's Value only once the box is validated.
+    Private Sub Capacity_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _
+            nudMaxCapacity.TextChanged, nudJoinOne.TextChanged, nudJoinTwo.TextChanged, nudJoinThree.TextChanged
+        Dim nud As NumericUpDown = CType(sender, NumericUpDown)
+        If Not mblnLoading AndAlso IsNumeric(nud.Text) Then nud.Value = Math.Min(nud.Maximum, Math.Max(nud.Minimum, CDec(nud.Text)))
+    End Sub
 #End Region
 
 #Region "Saving"
