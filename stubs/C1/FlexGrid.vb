@@ -369,7 +369,7 @@ Namespace C1.Win.C1FlexGrid
                 If mPrint Is Nothing Then
                     mPrint = New GridPrinter
                     AddHandler mPrint.PrintDocument.BeginPrint, Sub() mPrintRow = mRows.Fixed
-                    AddHandler mPrint.PrintDocument.PrintPage, AddressOf PrintPage
+                    AddHandler mPrint.PrintDocument.PrintPage, AddressOf PrintPageAsPreview
                 End If
                 Return mPrint
             End Get
@@ -948,7 +948,7 @@ Namespace C1.Win.C1FlexGrid
         Private Sub ShowPreview(doc As PrintDocument)
             Dim page As New Rectangle(0, 0, 850, 1100), m As New Margins(100, 100, 100, 100)
             Try
-                page = doc.DefaultPageSettings.Bounds
+                page = PaperBounds(doc.DefaultPageSettings)
                 m = doc.DefaultPageSettings.Margins
             Catch ex As InvalidPrinterException
             End Try
@@ -998,6 +998,29 @@ Namespace C1.Win.C1FlexGrid
                 b.Dispose()
             Next
         End Sub
+
+        ''' <summary>Prints a page as the preview shows it: drawn on a bitmap, at three times the preview's resolution, that
+        ''' is printed whole (text drawn straight on a printer's surface lands misplaced and clipped away under Mono).</summary>
+        Private Sub PrintPageAsPreview(sender As Object, e As PrintPageEventArgs)
+            Dim page As Rectangle = PaperBounds(e.PageSettings), m As Margins = e.PageSettings.Margins
+            Using bmp As New Bitmap(page.Width * 3, page.Height * 3)
+                bmp.SetResolution(100, 100)
+                Using g As Graphics = Graphics.FromImage(bmp)
+                    g.Clear(Color.White)
+                    g.ScaleTransform(3, 3)
+                    Dim pe As New PrintPageEventArgs(g, New Rectangle(m.Left, m.Top, page.Width - m.Left - m.Right, page.Height - m.Top - m.Bottom), page, e.PageSettings)
+                    PrintPage(sender, pe)
+                    e.HasMorePages = pe.HasMorePages
+                End Using
+                e.Graphics.DrawImage(bmp, page)
+            End Using
+        End Sub
+
+        ''' <summary>The whole paper, turned for landscape (under Mono a page's Bounds are its margins' bounds, and a printed
+        ''' page's PageBounds are not turned).</summary>
+        Private Shared Function PaperBounds(ps As PageSettings) As Rectangle
+            Return If(ps.Landscape, New Rectangle(0, 0, ps.PaperSize.Height, ps.PaperSize.Width), New Rectangle(0, 0, ps.PaperSize.Width, ps.PaperSize.Height))
+        End Function
 
         ''' <summary>Prints one page: the header, the fixed rows and as many rows as fit, then the footer.</summary>
         Private Sub PrintPage(sender As Object, e As PrintPageEventArgs)

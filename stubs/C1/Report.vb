@@ -210,17 +210,18 @@ Namespace C1.Win.C1Report
         End Sub
 
         Protected Overrides Sub OnPrintPage(e As PrintPageEventArgs)
-            DrawPage(e.Graphics, mPages(mPage))
+            DrawPage(e.Graphics, mPages(mPage), GraphicsUnit.Point)
             mPage += 1
             e.HasMorePages = mPage < mPages.Count
             MyBase.OnPrintPage(e)
         End Sub
 
         ' Draws one page in points from the page's top left corner (a twip is 1/20 point).
-        Friend Shared Sub DrawPage(g As Graphics, page As List(Of PageItem))
-            ' Points through a transform, with fonts sized in the same units (drawing in the Point page unit misplaces text under Mono).
-            g.PageUnit = GraphicsUnit.Pixel
-            g.ScaleTransform(g.DpiX / 72.0F, g.DpiY / 72.0F)
+        Friend Shared Sub DrawPage(g As Graphics, page As List(Of PageItem), Optional unit As GraphicsUnit = GraphicsUnit.Pixel)
+            ' On the screen points through a transform, with fonts sized in the same units (drawing in the Point page unit misplaces
+            ' text there under Mono); a printer's surface is laid out in points, so there the Point unit is drawn as it is.
+            g.PageUnit = unit
+            If unit = GraphicsUnit.Pixel Then g.ScaleTransform(g.DpiX / 72.0F, g.DpiY / 72.0F)
             For Each it In page
                 Dim f = it.Field
                 Dim r As New RectangleF(it.X / 20.0F, it.Y / 20.0F, f.Width / 20.0F, f.Height / 20.0F)
