@@ -30,6 +30,17 @@ Namespace C1.Win.C1Sizer
             Next
         End Sub
 
+        ''' <summary>Scaling the form to its font scales the layout's base too; the children are then laid out from it again.</summary>
+        Protected Overrides Sub ScaleCore(dx As Single, dy As Single)
+            MyBase.ScaleCore(dx, dy)
+            mDesign = New Size(CInt(mDesign.Width * dx), CInt(mDesign.Height * dy))
+            For Each c As Control In New List(Of Control)(mBounds.Keys)
+                Dim b As Rectangle = mBounds(c)
+                mBounds(c) = Rectangle.FromLTRB(CInt(b.Left * dx), CInt(b.Top * dy), CInt(b.Right * dx), CInt(b.Bottom * dy))
+            Next
+            OnResize(EventArgs.Empty)
+        End Sub
+
         Protected Overrides Sub OnResize(e As EventArgs)
             MyBase.OnResize(e)
             If mDesign.Width <= 0 OrElse mDesign.Height <= 0 Then Return
