@@ -480,7 +480,7 @@ Partial Public Class Main
         Me.btnEdit.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnEdit.Location = New System.Drawing.Point(12, 60)
         Me.btnEdit.Name = "btnEdit"
-        Me.btnEdit.Size = New System.Drawing.Size(144, 23)
+        Me.btnEdit.Size = New System.Drawing.Size(144, 25)
         Me.btnEdit.TabIndex = 52
         Me.btnEdit.Text = "&Change Reservation"
         '
