@@ -257,7 +257,7 @@ Public Class ReportTests
     <Fact> Public Sub TableReportMarksTablesInUseDayByDayAndPrints()
         TestDb.Create()
         optionsInterface.Add(New rmsDefinitions.Options With {.Granularity = 2, .StartMonday = 1800, .EndMonday = 2130, .StartTuesday = 1800, .EndTuesday = 2130})
-        TableOptionsInterface.Add(New rmsDefinitions.TableOptions With {.InUseLength = 90})
+        ' No table options stored: the report takes the defaults (two hours in use).
         Sql("INSERT INTO TableMapName (TableMapName, IsDefault) VALUES ('Main', 1)")
         Sql("INSERT INTO TableMap (TableMapId, TableIdentifier, ObjectType) VALUES (1, 'T1', 4), (1, 'T2', 4), (1, 'T3', 5), (1, 'T4', 4)")
         For Each t In {Tuple.Create(1900, 1), Tuple.Create(2000, 3)}
@@ -280,7 +280,7 @@ Public Class ReportTests
                               rpt.btnPrintSelected.PerformClick()
                               rpt.Close()
                           End Sub)
-        Assert.Equal({"T1=7:00 PM,7:30 PM,8:00 PM T2= T3=8:00 PM,8:30 PM,9:00 PM T4=", "T1= T2= T3= T4="}, marks)
+        Assert.Equal({"T1=7:00 PM,7:30 PM,8:00 PM,8:30 PM T2= T3=8:00 PM,8:30 PM,9:00 PM,9:30 PM T4=", "T1= T2= T3= T4="}, marks)
         Assert.Equal(2, shown.Count)
         dlg.Close()
     End Sub
