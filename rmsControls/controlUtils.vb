@@ -7,24 +7,20 @@ Imports C1.Win.C1Input
 ''' </summary>
 Public Class controlUtils
 
-    ''' <summary>A plain text box holding at most intMaxLength characters.</summary>
     Public Shared Sub FormatC1TextPlain(ByVal ctxt As C1TextBox, ByVal intMaxLength As Integer)
         ctxt.MaxLength = intMaxLength
     End Sub
 
-    ''' <summary>A text box that takes digits only (and the editing keys).</summary>
     Public Shared Sub FormatC1TextOnlyNumbers(ByVal ctxt As C1TextBox, ByVal intMaxLength As Integer)
         ctxt.MaxLength = intMaxLength
         AddHandler ctxt.KeyPress, AddressOf OnlyDigits
     End Sub
 
-    ''' <summary>A text box that hides what is typed.</summary>
     Public Shared Sub FormatC1TextPassword(ByVal ctxt As C1TextBox, ByVal intMaxLength As Integer)
         ctxt.MaxLength = intMaxLength
         ctxt.PasswordChar = "*"c
     End Sub
 
-    ''' <summary>A margin in inches, shown with two decimals, starting at one inch.</summary>
     Public Shared Sub FormatC1NumericEditMargin(ByVal cned As C1NumericEdit)
         cned.DecimalPlaces = 2
         cned.Increment = 0.1D
@@ -46,13 +42,11 @@ Public Class controlUtils
         SetupGrid(flx, intCols, 1, True)
     End Sub
 
-    ''' <summary>Sets column intCol's heading, width, visibility and alignment; the user can't edit it.</summary>
     Public Shared Sub FormatC1FlexGridAddColumn(ByVal flx As C1FlexGrid, ByVal intCol As Integer, ByVal strCaption As String, _
             ByVal intWidth As Integer, Optional ByVal blnVisible As Boolean = True, Optional ByVal enmAlign As TextAlignEnum = TextAlignEnum.LeftCenter)
         SetupColumn(flx, intCol, strCaption, intWidth, blnVisible, enmAlign, False)
     End Sub
 
-    ''' <summary>As FormatC1FlexGridAddColumn, for a column the user can edit.</summary>
     Public Shared Sub FormatC1FlexGridAddColumnEditable(ByVal flx As C1FlexGrid, ByVal intCol As Integer, ByVal strCaption As String, _
             ByVal intWidth As Integer, Optional ByVal blnVisible As Boolean = True, Optional ByVal enmAlign As TextAlignEnum = TextAlignEnum.LeftCenter)
         SetupColumn(flx, intCol, strCaption, intWidth, blnVisible, enmAlign, True)

@@ -22,7 +22,6 @@ Public Class ConfigInfo
         Return objDoc
     End Function
 
-    ' The child element of vobjParent named vstrName, made when absent.
     Private Shared Function Child(ByVal vobjParent As XmlNode, ByVal vstrName As String) As XmlNode
         Dim objNode As XmlNode = vobjParent.SelectSingleNode(vstrName)
         If objNode Is Nothing Then objNode = vobjParent.AppendChild(vobjParent.OwnerDocument.CreateElement(vstrName))

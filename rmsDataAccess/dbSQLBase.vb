@@ -28,7 +28,6 @@ Public Class dbSQLBase
         End Get
     End Property
 
-    ''' <summary>Turns the Windows separators the program writes into this system's.</summary>
     Public Shared Function NormalisePath(ByVal vstrPath As String) As String
         Return vstrPath.Replace("\"c, Path.DirectorySeparatorChar)
     End Function

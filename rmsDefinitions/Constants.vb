@@ -1,5 +1,3 @@
-' Shared constants and enumerations of the program.
-
 Public Class Constants
     Public Enum eReservationStatus
         Pending = 1

@@ -7,7 +7,6 @@ Imports rmsDefinitions
 ''' </summary>
 Public Class AccountsInterface
 
-    ''' <summary>The entries must be there: 760 no account ID, 761 no password.</summary>
     Public Shared Function ValidateLogonData(ByVal vstrLoginId As String, ByVal vstrPassword As String, ByRef intPrivilegeLevel As Integer, ByRef intErrorCode As Integer) As Boolean
         intErrorCode = 0
         If vstrLoginId.Length = 0 Then
@@ -39,7 +38,6 @@ Public Class AccountsInterface
         Return RecordMapper.ToObject(Of Accounts)(dt.Rows(0))
     End Function
 
-    ''' <summary>Every account, by name.</summary>
     Public Shared Function GetAccounts() As ArrayList
         Return RecordMapper.ToList(Of Accounts)(dbSQLBase.GetDataTable("SELECT * FROM Accounts ORDER BY AccountName COLLATE NOCASE"))
     End Function
@@ -53,11 +51,6 @@ Public Class AccountsInterface
         Return RecordMapper.UpdateRecord("Accounts", "AccountId", objAccount)
     End Function
 
-    ''' <summary>
-    ''' The account's rules; on failure intMessage says which: 735 no name, 736 no password, 737
-    ''' password and confirmation differ, 738 the name is another account's, 739 no privilege,
-    ''' 827 the change would leave no enabled administrator.
-    ''' </summary>
     Public Shared Function Validate(ByVal objAccount As Accounts, ByVal vstrConfirmPassword As String, ByRef intMessage As Integer) As Boolean
         Dim objOthers As DataTable
 
@@ -81,7 +74,6 @@ Public Class AccountsInterface
         Return intMessage = 0
     End Function
 
-    ''' <summary>The stored form of a password.</summary>
     Private Shared Function EncryptedText(ByVal vstrPassword As String) As String
         Return Text.Encoding.Unicode.GetString(New Crypto().EncryptPassword(vstrPassword))
     End Function

@@ -16,14 +16,10 @@ End Enum
 ''' <summary>
 ''' The licence check. The licence file (rms.lic beside the program) is written the first time
 ''' the main window asks (New Activation(True)); its first date starts a timed trial. It also
-''' keeps the latest date the program saw, so a clock turned back gains nothing, and a check
-''' value over its lines, so an edited file is not accepted. A licence is had only from the
-''' licence server (Activate) and is confirmed by it on each check.
-''' IsProgramActive codes, as Main.IsOkToRun and Remind treat them: 2 licensed; 4 in the trial
-''' (reminder with the days left, Continue runs); 6 in the grace days after the trial (reminder
-''' with the grace days left); 1 trial and grace over (reminder with Continue disabled: only a
-''' licence lets the program run); 3 not licensed for this program; 5 no licence file, or an
-''' edited one.
+''' keeps the latest date seen and a check value over its lines. A licence is had only from the
+''' licence server (Activate), which confirms it on each check.
+''' IsProgramActive: 2 licensed; 4 in the trial; 6 in the grace days; 1 over; 3 not licensed
+''' for this program; 5 no licence file, or an edited one.
 ''' </summary>
 Public Class Activation
 

@@ -7,7 +7,6 @@ Imports rmsDefinitions
 ''' </summary>
 Public Class CallLogReportInterface
 
-    ''' <summary>Both dates are needed and From may not be after To (code 846).</summary>
     Public Function ValidateOptions(ByVal objOptions As CallLogReport, ByRef rintCode As Integer, ByRef rstrMessage As String) As Boolean
         rintCode = 0
         rstrMessage = ""

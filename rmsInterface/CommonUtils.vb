@@ -14,7 +14,6 @@ Public Module CommonUtils
     Private Const mintBlankAmPm As Integer = -1002
     Private Const mintClosed As Integer = -1
 
-    ''' <summary>True when the database file that Config.xml names is there.</summary>
     Public Function ValidateDatabaseExists() As Boolean
         Dim strPath As String = dbSQLBase.CurrentDatabasePath
         If strPath = "" OrElse Not File.Exists(strPath) Then
@@ -44,7 +43,6 @@ Public Module CommonUtils
         Return ""
     End Function
 
-    ''' <summary>Minutes in one reservation period of the granularity.</summary>
     Public Function GetPeriodMinutes(ByVal intGranularity As Integer) As Integer
         Select Case intGranularity
             Case 2

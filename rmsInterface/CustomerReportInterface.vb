@@ -15,12 +15,10 @@ Public Class CustomerReportInterface
         "GROUP BY c.CustomerId "
     Private Const mstrOrder As String = " ORDER BY c.LastName, c.FirstName"
 
-    ''' <summary>The listing's options: at least one column to show (else code 747).</summary>
     Public Function ValidateOptions(ByVal objOptions As CustomerReport, ByRef rintCode As Integer, ByRef rstrMessage As String) As Boolean
         Return ValidateOptionsNew(objOptions, rintCode, rstrMessage)
     End Function
 
-    ''' <summary>The new/lost customer options: at least one column to show (else code 747).</summary>
     Public Function ValidateOptionsNew(ByVal objOptions As CustomerReport, ByRef rintCode As Integer, ByRef rstrMessage As String) As Boolean
         rintCode = 0
         rstrMessage = ""

@@ -1,9 +1,6 @@
 Imports rmsDataAccess
 Imports rmsDefinitions
 
-''' <summary>
-''' Business rules and storage for customers (table Customers).
-''' </summary>
 Public Class CustomersInterface
 
     Private Const mstrColumns As String = "CustomerId, FirstName, LastName, Address1, Address2, Town, PostalZip, AreaCode, PhoneNumber, Notes"

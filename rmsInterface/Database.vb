@@ -19,7 +19,6 @@ Public Class Database
         dbSQLBase.CloseDatabase()
     End Sub
 
-    ''' <summary>Full path of the open .rms file (or of the one Config.xml names).</summary>
     Public Shared Function GetCurrentDatabaseName() As String
         Return dbSQLBase.CurrentDatabasePath
     End Function

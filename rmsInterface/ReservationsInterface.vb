@@ -7,7 +7,6 @@ Imports rmsDefinitions
 ''' </summary>
 Public Class ReservationsInterface
 
-    ''' <summary>Pending reservations this many hours past their time become No Show.</summary>
     Private Const NoShowHours As Integer = 4
 
     Public Shared Function GetReservation(ByVal vintReservationId As Integer) As Reservations
@@ -16,7 +15,6 @@ Public Class ReservationsInterface
         Return ToObject(Of Reservations)(dt.Rows(0))
     End Function
 
-    ''' <summary>All reservations of one day, in time order.</summary>
     Public Shared Function GetAllReservationsByDay(ByVal vdatDate As Date) As ArrayList
         Return ToList(Of Reservations)(dbSQLBase.GetDataTable( _
             "SELECT * FROM Reservations WHERE ReservationDate >= @p0 AND ReservationDate < @p1 ORDER BY ReservationTime, ReservationId", _
@@ -28,7 +26,6 @@ Public Class ReservationsInterface
             "SELECT * FROM Reservations WHERE CustomerId = @p0 ORDER BY ReservationDate DESC, ReservationTime DESC", vintCustomerId))
     End Function
 
-    ''' <summary>The reservations of every customer in the list (Customers objects).</summary>
     Public Shared Function GetAllReservationsByCustomer(ByVal valstCustomers As ArrayList) As ArrayList
         Dim list As New ArrayList
         If valstCustomers Is Nothing Then Return list
@@ -49,9 +46,6 @@ Public Class ReservationsInterface
         Return UpdateRecord("Reservations", "ReservationId", objReservation)
     End Function
 
-    ''' <summary>
-    ''' Sets the status and stamps the moment of an arrival, seating, completion or cancellation.
-    ''' </summary>
     Public Shared Function UpdateReservationStatus(ByVal vintReservationId As Integer, ByVal vintNewStatus As Integer) As Boolean
         Dim objReservation As Reservations = GetReservation(vintReservationId)
         Dim intNow As Integer = Now.Hour * 100 + Now.Minute
@@ -74,7 +68,6 @@ Public Class ReservationsInterface
         Return Update(objReservation)
     End Function
 
-    ''' <summary>Pending reservations more than four hours overdue become No Show.</summary>
     Public Shared Function UpdateToNoShowStatus() As Boolean
         Dim datLimit As Date = Now.AddHours(-NoShowHours)
         Try
@@ -93,7 +86,6 @@ Public Class ReservationsInterface
         End Try
     End Function
 
-    ''' <summary>The date and time of day a reservation is for.</summary>
     Public Shared Function TimeOfReservation(ByVal objReservation As Reservations) As Date
         Return objReservation.ReservationDate.Date.AddHours(objReservation.ReservationTime \ 100).AddMinutes(objReservation.ReservationTime Mod 100)
     End Function
@@ -115,15 +107,8 @@ Public Class ReservationsInterface
     End Sub
 
     ''' <summary>
-    ''' Checks a reservation before it is saved. vblnPastReservation is True for a reservation that
-    ''' has already happened (it may not lie in the future) and False for a booking (it may not lie
-    ''' in the past). Returns False with the message id of the first error in rintError; warnings
-    ''' (MessagesBase.Reservation ids) are added to ralstWarnings. Errors: 776 no date; 780 no party
-    ''' size; 783 no name; 784 a booking (not a walk-in) with neither a customer nor a phone number; 773 a booking in
-    ''' the past; 775 (the date) a past reservation dated in the future; 770 (weekday)
-    ''' closed that day; 772 (weekday, opening time, closing time) outside the opening hours.
-    ''' Warnings: 778 the covers at that time would pass the maximum occupancy; 790 a past
-    ''' reservation still Pending; 782 and 794 an area code or phone number of another length.
+    ''' vblnPastReservation is True for a reservation that has already happened. Returns False with
+    ''' the message id of the first error in rintError; warnings are added to ralstWarnings.
     ''' </summary>
     Public Shared Function Validate(ByVal objReservation As Reservations, ByVal vblnPastReservation As Boolean, _
                              ByRef rintError As Integer, ByVal ralstWarnings As ArrayList) As Boolean
@@ -181,11 +166,7 @@ Public Class ReservationsInterface
         Return True
     End Function
 
-    ''' <summary>
-    ''' Covers already booked (not cancelled, completed or no-show) whose stay, the average
-    ''' reservation length of the options, overlaps the reservation's time, the reservation itself
-    ''' left out.
-    ''' </summary>
+    ''' <summary>Covers of the other active reservations within one reservation length of its time.</summary>
     Public Shared Function GetOccupancy(ByVal objReservation As Reservations) As Integer
         Dim intLength As Integer = optionsInterface.GetOptions().ReservationLength
         Dim datWhen As Date = TimeOfReservation(objReservation)
@@ -206,14 +187,7 @@ Public Class ReservationsInterface
             OrElse vintStatus = constants.eReservationStatus.Seated
     End Function
 
-    ''' <summary>
-    ''' Checks the hour, minute and AM/PM choices of a past reservation (-1000, -1001, -1002 =
-    ''' not chosen). The reservation time is needed; each other time is all chosen or all blank, and
-    ''' arrival, seating and departure follow in that order. Errors: 814 no reservation time; 786,
-    ''' 787, 785 an arrival, seating or departure time only partly chosen; 885 seated without an
-    ''' arrival; 875 departed without a seating; 873 seated before arriving; 793 departed before
-    ''' being seated.
-    ''' </summary>
+    ''' <summary>The hour, minute and AM/PM choices of a past reservation (-1000, -1001, -1002 = not chosen).</summary>
     Public Shared Function ValidatePastReservationHours(ByVal objTimes As PastReservationTimes, ByRef rintError As Integer, _
                                                  ByVal ralstWarnings As ArrayList) As Boolean
         Dim intArrival, intSeated, intDeparture As Integer
@@ -259,16 +233,11 @@ Public Class ReservationsInterface
         Return (vintHour Mod 12 + If(vintAmPm = 2, 12, 0)) * 100 + vintMinute
     End Function
 
-    ''' <summary>The time slot (hhmm) a walk-in arriving now falls in, rounded down to the granularity.</summary>
     Public Shared Function CalculateWalkinTime() As Integer
         Dim intStep As Integer = CommonUtils.GetPeriodMinutes(optionsInterface.GetOptions().Granularity)
         Return Now.Hour * 100 + (Now.Minute \ intStep) * intStep
     End Function
 
-    ''' <summary>
-    ''' A walk-in is booked for today while the restaurant is open: 770 when it is closed today,
-    ''' 772 outside the opening hours. rintNewWalkinTime gets the time of the slot to book.
-    ''' </summary>
     Public Shared Function ValidateWalkinTime(ByVal vdatReservationDate As Date, ByVal vintWalkinTime As Integer, _
                                        ByRef rintNewWalkinTime As Integer, ByRef intError As Integer) As Boolean
         Dim intStart, intEnd As Integer
