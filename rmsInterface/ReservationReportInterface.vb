@@ -9,10 +9,6 @@ Public Class ReservationReportInterface
 
     Private Const mstrWhere As String = " WHERE r.ReservationDate >= @p0 AND r.ReservationDate < @p1 AND r.ReservationTime >= @p2 AND r.ReservationTime <= @p3 "
 
-    ''' <summary>
-    ''' At least one column (code 851), From not after To (846), and the start hour before the end
-    ''' hour (852).
-    ''' </summary>
     Public Function ValidateOptions(ByVal objOptions As ReservationsReport, ByRef rintCode As Integer, ByRef rstrMessage As String) As Boolean
         rintCode = 0
         rstrMessage = ""
@@ -29,7 +25,6 @@ Public Class ReservationReportInterface
         Return rintCode = 0
     End Function
 
-    ''' <summary>The reservations of the range in date and time order.</summary>
     Public Shared Function GetReportReservationData(ByVal objOptions As ReservationsReport) As DataSet
         Return Query("SELECT r.* FROM Reservations r" & mstrWhere & "ORDER BY r.ReservationDate, r.ReservationTime, r.LastName", objOptions, "Reservations")
     End Function

@@ -7,7 +7,6 @@ Imports rmsDefinitions
 ''' </summary>
 Public Class TableMapInterface
 
-    ''' <summary>Every shape of every map.</summary>
     Public Shared Function GetArrayList() As ArrayList
         Return ToList(Of TableMap)(dbSQLBase.GetDataTable("SELECT * FROM TableMap ORDER BY TableMapId, TableId"))
     End Function

@@ -26,7 +26,6 @@ Public Class TableMapNameInterface
         Return CInt(objId)
     End Function
 
-    ''' <summary>Makes one map the default.</summary>
     Public Shared Function SetDefaultMapId(ByVal vintTableMapId As Integer) As Boolean
         Try
             dbSQLBase.ExecuteNonQuery("UPDATE TableMapName SET IsDefault = CASE WHEN TableMapId = @p0 THEN 1 ELSE 0 END", vintTableMapId)

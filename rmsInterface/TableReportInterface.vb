@@ -7,7 +7,6 @@ Imports rmsDefinitions
 ''' </summary>
 Public Class TableReportInterface
 
-    ''' <summary>From not after To (code 846), and the start hour before the end hour (852).</summary>
     Public Function ValidateOptions(ByVal objOptions As TableReport, ByRef rintCode As Integer, ByRef rstrMessage As String) As Boolean
         rintCode = 0
         rstrMessage = ""

@@ -68,7 +68,6 @@ Public Class TableReservationInterface
         Return alstStatus
     End Function
 
-    ''' <summary>The TableReservation rows of a reservation.</summary>
     Public Shared Function GetTablesByReservation(ByVal vintReservationId As Integer) As ArrayList
         Return ToList(Of TableReservation)(dbSQLBase.GetDataTable( _
             "SELECT * FROM TableReservation WHERE ReservationId = @p0", vintReservationId))
@@ -101,7 +100,6 @@ Public Class TableReservationInterface
         Return True
     End Function
 
-    ''' <summary>Frees every table held by a reservation.</summary>
     Public Shared Function ReleaseTableByReservation(ByVal vintReservationId As Integer) As Boolean
         Try
             dbSQLBase.ExecuteNonQuery("DELETE FROM TableReservation WHERE ReservationId = @p0", vintReservationId)

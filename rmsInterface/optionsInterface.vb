@@ -40,12 +40,7 @@ Public Class optionsInterface
         cbo.DataSource = dt
     End Sub
 
-    ''' <summary>
-    ''' Checks the hours of each weekday, Sunday first. On failure intErrorCode says why and
-    ''' strWhichDay names the day: 732 an opening time with the day closed at the end, 733 a
-    ''' closing time with no opening time, 734 closing before opening, 868 closing at the opening
-    ''' time, 869 the reservation length longer than the day's hours.
-    ''' </summary>
+    ''' <summary>Checks the hours of each weekday, Sunday first; on failure intErrorCode says why and strWhichDay names the day.</summary>
     Public Shared Function ValidateSetupWizardHours(ByVal objOptions As Options, ByRef intErrorCode As Integer, ByRef strWhichDay As String) As Boolean
         Dim intHours(,) As Integer = {
             {objOptions.StartSunday, objOptions.EndSunday}, {objOptions.StartMonday, objOptions.EndMonday},

@@ -55,7 +55,6 @@
     Public MustOverride Sub NewPoint(ByVal x As Integer, ByVal y As Integer)
     Public MustOverride Function IsEmpty() As Boolean
 
-    ''' <summary>Moves the whole shape by dx, dy.</summary>
     Public Sub Offset(ByVal dx As Integer, ByVal dy As Integer)
         X1 += dx : X2 += dx
         Y1 += dy : Y2 += dy

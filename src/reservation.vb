@@ -219,7 +219,6 @@ Public Class reservation
         End If
     End Sub
 
-    ''' <summary>Shows the identifiers of the chosen tables.</summary>
     Private Sub ShowTables()
         Dim names As New List(Of String)
         If Not mintTableIds Is Nothing Then
@@ -275,7 +274,6 @@ Public Class reservation
         Return CDate(cdteReservation.Value).Date
     End Function
 
-    ''' <summary>The chosen time as hhmm on the 24-hour clock.</summary>
     Private Function FormTime() As Integer
         Dim intHour As Integer = CInt(cboReservationHour.SelectedValue) Mod 12
         If CInt(cboReservationAmPm.SelectedValue) = 2 Then intHour += 12

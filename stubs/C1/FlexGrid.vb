@@ -135,7 +135,6 @@ Namespace C1.Win.C1FlexGrid
                 Next
             Next
         End Sub
-        ''' <summary>Returns the style of that name, made new when there is none yet.</summary>
         Public Function Add(name As String) As CellStyle
             If Not mStyles.ContainsKey(name) Then mStyles(name) = New CellStyle(name)
             Return mStyles(name)
@@ -225,7 +224,6 @@ Namespace C1.Win.C1FlexGrid
                 mWidth = value : mGrid.LayoutChanged()
             End Set
         End Property
-        ''' <summary>The column's heading, shown in the first fixed row.</summary>
         Public Property Caption As String
             Get
                 Return mCaption
@@ -457,7 +455,6 @@ Namespace C1.Win.C1FlexGrid
             End Set
         End Property
 
-        ''' <summary>The selected block, top-left corner first.</summary>
         Public ReadOnly Property Selection As CellRange
             Get
                 Return New CellRange With {.r1 = Math.Min(mRow, mRowSel), .c1 = Math.Min(mCol, mColSel), .r2 = Math.Max(mRow, mRowSel), .c2 = Math.Max(mCol, mColSel)}
