@@ -300,7 +300,7 @@ Public Class reservation
         End If
     End Sub
 
-    ''' <summary>770: closed that day; 772: outside its hours. Both name the weekday and the opening time.</summary>
+    ''' <summary>770: closed that day (names the weekday); 772: outside its hours (the weekday, opening and closing times).</summary>
     Private Sub ShowHoursError(ByVal intError As Integer, ByVal datDate As Date)
         Dim intStart, intEnd As Integer
         If intError = 770 Then
