@@ -38,8 +38,11 @@ Partial Public Class CustomerReport
         frmMessage.ShowInTaskbar = False
         ' Lets the message form paint before the load blocks the UI thread.
         System.Windows.Forms.Application.DoEvents()
-        LoadTheReport()
-        frmMessage.Hide()
+        Try
+            LoadTheReport()
+        Finally
+            frmMessage.Close()
+        End Try
         frmMessage = Nothing
 
     End Sub
@@ -81,8 +84,8 @@ Partial Public Class CustomerReport
         ' call.
         SetRegistrationName()
 
-        ' If assigning the document to the preview throws, only the report's printer name is
-        ' changed. The preview document is not assigned again.
+        ' If assigning the document to the preview throws, the report's printer is set to
+        ' "Screen" and the document is assigned again.
         Try
             'Set the report to the preview pane
             Me.C1PrintPreview1.Document = Me.C1Report1.Document
@@ -90,6 +93,7 @@ Partial Public Class CustomerReport
             Dim prn As New System.Drawing.Printing.PrinterSettings
             prn.PrinterName = "Screen"
             Me.C1Report1.Document.PrinterSettings.PrinterName = "Screen"
+            Me.C1PrintPreview1.Document = Me.C1Report1.Document
         End Try
 
 

@@ -44,7 +44,7 @@ Partial Public Class TrendsReport
         LoadTheReport()
 
         'Remove info message
-        objInfo.Hide()
+        objInfo.Close()
         objInfo = Nothing
     End Sub
 

@@ -140,6 +140,8 @@ Public Class TrendsReportDlg
             chkChartStayLengths.Enabled = True
             chkChartStayLengthsHiLo.Enabled = True
             chkChartLostCustomers.Enabled = True
+            ' The Hi-Lo boxes then follow the candle rule of the checked series.
+            SetCandleCheckboxes()
         End If
     End Sub
 
