@@ -34,8 +34,8 @@ Public Class PastReservations
     Private mobjReservation As rmsDefinitions.Reservations
     Private mintReservationId As Integer
     ''' <summary>
-    ''' 0 means no customer is linked. It is set by Find, Release and ValidateCustomer, and copied
-    ''' into the reservation by FormToObject.
+    ''' 0 means no customer is linked. It is set by Find, Release, New, ValidateCustomer and, in edit
+    ''' mode, from the stored reservation, and copied into the reservation by FormToObject.
     ''' </summary>
     Private mintCustomerId As Integer
 
@@ -122,6 +122,10 @@ Public Class PastReservations
     Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
         ' Give them a chance to save unsaved changes first
         If SaveIfDirty() Then
+            ' The next save adds a new reservation, with no customer linked yet.
+            mblnAddNewMode = True
+            mobjReservation = New rmsDefinitions.Reservations
+            mintCustomerId = 0
             setupScreenNewButton()
         End If
     End Sub
@@ -170,6 +174,7 @@ Public Class PastReservations
         frmSearchResults.FoundCustomers = colRecords
         frmSearchResults.ShowDialog()
         mintCustomerId = frmSearchResults.SelectedCustomer
+        frmSearchResults.Dispose()
         ' 0 means the user closed the results without choosing, so the fields stay editable.
         If mintCustomerId <> 0 Then
             objCustomer = CustomersInterface.GetCustomer(mintCustomerId)
@@ -281,6 +286,14 @@ Public Class PastReservations
 
             ' Set up the state of the screen to edit
             blnOK = SetupScreen()
+
+            ' The date and time passed to ShowDialog start the new entry.
+            Me.cdteReservation.Value = mdatReservationDate.Date
+            If mintReservationTime <> 0 Then
+                Me.cboReservationHour.SelectedValue = (ReturnHours(mintReservationTime) + 11) Mod 12 + 1
+                Me.cboReservationMinutes.SelectedValue = ReturnMinutes(mintReservationTime)
+                Me.cboReservationAmPm.SelectedValue = If(ReturnHours(mintReservationTime) < 12, 1, 2)
+            End If
         End If
     End Sub
 
@@ -293,6 +306,7 @@ Public Class PastReservations
 
         ' go and read the record
         mobjReservation = ReservationsInterface.GetReservation(mintReservationId)
+        If mobjReservation.CustomerId > 0 Then mintCustomerId = mobjReservation.CustomerId
 
         ' Display it
         ObjectToForm()
@@ -537,6 +551,7 @@ Public Class PastReservations
             frmSearch.FoundCustomers = colRecords
             objResults = frmSearch.ShowDialog(strLastName, strFirstName, _
                   strAreaCode, strPhone)
+            frmSearch.Dispose()
 
             Select Case objResults
                 Case DialogResult.OK
@@ -789,9 +804,9 @@ Public Class PastReservations
             End If
         Else
             ' Lookup runs only when no customer is held and both area code and phone are filled
-            ' in. In every other case the field becomes -1, and the object keeps the id
-            ' FormToObject already copied into it.
-            mintCustomerId = -1
+            ' in. A linked customer stays as FormToObject copied it; with none, the reservation
+            ' gets -1, and the field stays 0 so that the next save looks the phone up again.
+            If mintCustomerId = 0 Then mobjReservation.CustomerId = -1
         End If
 
         'Handle with warnings

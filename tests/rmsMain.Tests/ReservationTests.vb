@@ -245,20 +245,35 @@ Public Class ReservationTests
         past.cboSeatingHour.SelectedValue = 7 : past.cboSeatingMinutes.SelectedValue = 10 : past.cboSeatingAmPm.SelectedValue = 2
         Assert.Equal({Question(885)}, Dialogs.Answer(Sub() past.btnSave.PerformClick(), DialogResult.OK))
         past.cboArrivalHour.SelectedValue = 7 : past.cboArrivalMinutes.SelectedValue = 5 : past.cboArrivalAmPm.SelectedValue = 2
-        Assert.Empty(Dialogs.Answer(Sub() past.btnSave.PerformClick()))
+        past.ctxtPhoneNumber.Text = "1234567"
+        Assert.Equal({Question(781)}, Dialogs.Answer(Sub() past.btnSave.PerformClick(), DialogResult.Yes))
         Dim saved = ReservationsInterface.GetAllReservationsByDay(yesterday).Cast(Of Reservations).Single()
-        Assert.Equal({1900, 1905, 1910, 4, 4}, {saved.ReservationTime, saved.ArrivalTime, saved.SeatingTime, saved.Status, saved.GroupSize})
+        Assert.Equal({1900, 1905, 1910, 4, 4, 1}, {saved.ReservationTime, saved.ArrivalTime, saved.SeatingTime, saved.Status, saved.GroupSize, saved.CustomerId})
+        dbSQLBase.ExecuteNonQuery("UPDATE Customers SET PhoneNumber = '7654321'")
         Dim frm = ShowMain()
         frm.optDetail.Checked = True
         frm.cdteReservation.Value = yesterday
         SelectRow(frm, "1900 Late - 4 people Completed")
+        OnModal(Of PastReservations)(Sub() GetType(Main).GetMethod("DoPastReservation", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing),
+            Sub(p)
+                Assert.Equal({yesterday, 7, 0, 2}, {p.cdteReservation.Value, p.cboReservationHour.SelectedValue, p.cboReservationMinutes.SelectedValue, p.cboReservationAmPm.SelectedValue})
+                p.Close()
+            End Sub)
         OnModal(Of PastReservations)(Sub() frm.btnEdit.PerformClick(),
             Sub(p)
                 Assert.Equal("Late", p.ctxtLastName.Text)
                 p.ctxtGroupSize.Text = "5"
+                p.cboStatus.SelectedValue = "1"
+                Assert.Equal({Question(790)}, Dialogs.Answer(Sub() p.btnSave.PerformClick(), DialogResult.No))
+                p.cboStatus.SelectedValue = "4"
+                Assert.Equal({Question(807)}, Dialogs.Answer(Sub() p.btnNew.PerformClick(), DialogResult.Yes))
+                p.ctxtLastName.Text = "Next"
+                p.ctxtGroupSize.Text = "2"
+                p.cboStatus.SelectedValue = "4"
                 Assert.Empty(Dialogs.Answer(Sub() p.btnSave.PerformClick()))
             End Sub)
-        Assert.Equal({"1900 Late - 5 people Completed"}, GridText(frm))
+        Assert.Equal({"1900 Late - 5 people Completed", "1900 Next - 2 people Completed"}, GridText(frm))
+        Assert.Equal(1, ReservationsInterface.GetReservation(saved.ReservationId).CustomerId)
         frm.Close()
     End Sub
 
