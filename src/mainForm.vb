@@ -17,9 +17,9 @@ Partial Public Class Main
             intReservationId = CInt(flxReservations.Item(flxReservations.Row, 2))
             objReservation = ReservationsInterface.GetReservation(intReservationId)
 
-            ' A CustomerId of -1 means the booking has no linked customer, so there is no customer
-            ' record to edit.
-            If objReservation.CustomerId = -1 Then
+            ' A CustomerId of 0 or -1 means the booking has no linked customer, so there is no
+            ' customer record to edit.
+            If objReservation.CustomerId <= 0 Then
                 Messages.ShowInformation(819)
             Else
                 objCustomerForm = New customer
@@ -33,7 +33,8 @@ Partial Public Class Main
     Private Sub UpdateReservationStatus(ByVal intReservationId As Integer, ByVal intNewStatus As Integer)
 
         If Not ReservationsInterface.UpdateReservationStatus(intReservationId, intNewStatus) Then
-
+            ' The status was not stored, so the book is reloaded to show what is stored.
+            loadReservations()
         End If
     End Sub
 

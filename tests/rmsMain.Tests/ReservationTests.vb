@@ -228,6 +228,9 @@ Public Class ReservationTests
         Assert.Equal(5, ReservationsInterface.GetReservation(id).Status)
         Assert.Empty(TableReservationInterface.GetTablesByReservation(id))
         Assert.Equal({"1800 Smith - 4 people Cancelled"}, GridText(frm))
+        dbSQLBase.ExecuteNonQuery("DELETE FROM Reservations")
+        Dialogs.Answer(Sub() frm.optCompleted.Checked = True, DialogResult.Yes)
+        Assert.Empty(GridText(frm))
         frm.Close()
     End Sub
 
