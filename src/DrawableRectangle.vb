@@ -30,7 +30,7 @@ Imports System.Drawing.Drawing2D
     Public Overrides Sub Draw(ByVal gr As System.Drawing.Graphics)
         ' Fill the rectangle.
         Dim rect As Rectangle = GetBounds()
-        Dim brush As New SolidBrush(Me.FillColor)
+        Dim brush As Brush = New SolidBrush(Me.FillColor)
         gr.FillRectangle(brush, rect)
         brush.Dispose()
 
@@ -38,12 +38,14 @@ Imports System.Drawing.Drawing2D
         ' DrawingType 2 is painted in the control colour, and all others use NonSelectFillColor.
         If IsRunTime Then
             If SelectedRuntime And Me.DrawingType = 4 Then
-                gr.FillRectangle(New HatchBrush(HatchStyle.DiagonalCross, Me.FillColor, Color.DarkSalmon), rect)
+                brush = New HatchBrush(HatchStyle.DiagonalCross, Me.FillColor, Color.DarkSalmon)
             ElseIf Me.DrawingType = 2 Then
-                gr.FillRectangle(New SolidBrush(System.Drawing.SystemColors.Control), rect)
+                brush = New SolidBrush(System.Drawing.SystemColors.Control)
             Else
-                gr.FillRectangle(New SolidBrush(Me.NonSelectFillColor), rect)
+                brush = New SolidBrush(Me.NonSelectFillColor)
             End If
+            gr.FillRectangle(brush, rect)
+            brush.Dispose()
 
             ' The outline is drawn after the fills so they do not cover it.
             Dim pen As New Pen(Me.ForeColor, Me.LineWidth)
@@ -60,8 +62,22 @@ Imports System.Drawing.Drawing2D
             ' label sits by the top edge.
             gr.DrawString(Me.TableIdentifier, fontobj, brushfont, Me.X1 + CInt((Me.X2 - Me.X1) / 2), Me.Y2 + 7, strformatobj)
             pen.Dispose()
+            brushfont.Dispose()
+            fontobj.Dispose()
+            fontfamilyobj.Dispose()
+            strformatobj.Dispose()
         Else
             Dim pen As New Pen(Me.ForeColor, Me.LineWidth)
+            ' At design time, DrawingType 4 gets a gray and white hatch and other types get the
+            ' plain control colour, drawn first so the outline and grab handles stay on top.
+            If Me.DrawingType = 4 Then
+                brush = New HatchBrush(HatchStyle.BackwardDiagonal, Color.Gray, Color.White)
+            Else
+                brush = New SolidBrush(System.Drawing.SystemColors.Control)
+            End If
+            gr.FillRectangle(brush, rect)
+            brush.Dispose()
+
             ' Design-time drawing: a selected shape gets a yellow outline and a grab handle on
             ' each stored corner.
             If IsSelected Then
@@ -77,14 +93,6 @@ Imports System.Drawing.Drawing2D
                 gr.DrawRectangle(pen, rect)
             End If
 
-            ' At design time, DrawingType 4 gets a gray and white hatch and other types get the
-            ' plain control colour.
-            If Me.DrawingType = 4 Then
-                gr.FillRectangle(New HatchBrush(HatchStyle.BackwardDiagonal, Color.Gray, Color.White), rect)
-            Else
-                gr.FillRectangle(New SolidBrush(System.Drawing.SystemColors.Control), rect)
-            End If
-
             Dim brushfont As SolidBrush = New SolidBrush(Color.Black)
             Dim fontfamilyobj As FontFamily = New FontFamily("Times New Roman")
             Dim fontobj As Font = New Font(fontfamilyobj, 12, FontStyle.Regular, GraphicsUnit.Pixel)
@@ -94,6 +102,10 @@ Imports System.Drawing.Drawing2D
             strformatobj.LineAlignment = StringAlignment.Center
             gr.DrawString(Me.TableIdentifier, fontobj, brushfont, Me.X1 + CInt((Me.X2 - Me.X1) / 2), Me.Y2 + 7, strformatobj)
             pen.Dispose()
+            brushfont.Dispose()
+            fontobj.Dispose()
+            fontfamilyobj.Dispose()
+            strformatobj.Dispose()
         End If
     End Sub
 

@@ -306,6 +306,10 @@ Public Class ReservationTests
         frm.Show(mapId)
         Assert.Equal("Main room", frm.txtMapName.Text)
         Drag(frm.picCanvas, 50, 40, 50, 40)
+        ' The selected shape's yellow outline is drawn over its fill.
+        Dim shot As New Bitmap(100, 80)
+        CType(GetType(TableMapDesign).GetField("m_Picture", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), DrawablePicture).Draw(Graphics.FromImage(shot))
+        Assert.Equal(Color.Yellow.ToArgb, shot.GetPixel(20, 40).ToArgb)
         Assert.Equal({"T1", "4", "True"}, {frm.txtIdentifier.Text, frm.nudMaxCapacity.Value.ToString, frm.chkFixed.Checked.ToString})
         frm.txtIdentifier.Text = "A1"
         Assert.Equal({Question(807)}, Dialogs.Answer(Sub() frm.Close(), DialogResult.Yes))
@@ -356,6 +360,10 @@ Public Class ReservationTests
         Assert.Equal({Question(883), Question(908, "T2")}, shown)
         Assert.False(picker.CancelFlag)
         Assert.Equal(tables, picker.SelectedTables)
+        ' Closing the window is a cancel too.
+        Dim closed As New TablesSelect
+        OnModal(Of TablesSelect)(Sub() closed.Show(New ArrayList, Tomorrow, 1900, 6, "", "Smith"), Sub(t) t.Close())
+        Assert.True(closed.CancelFlag)
     End Sub
 
     <Fact> Public Sub ViewCustomerWorksOnTheFirstRowAndPastOnAClosedDay()
