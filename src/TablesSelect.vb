@@ -27,7 +27,7 @@ Public Class TablesSelect
     Private mstrFirstName As String
     Private mstrLastName As String
     Private malstTableReservations As ArrayList
-    Private mblnCancelFlag As Boolean
+    Private mblnCancelFlag As Boolean = True
     Private mintMapId As Integer
     Private mintSelectedTables() As Integer
     Private mintMaxCapacity As Integer
@@ -36,6 +36,7 @@ Public Class TablesSelect
     Private m_Picture As New DrawablePicture(BackColor)
     Private mblnLoading As Boolean
     Private mblnTooltipShowing As Boolean
+    Private mintTooltipTableId As Integer
 #End Region
 
 #Region "Properties"
@@ -234,6 +235,7 @@ Public Class TablesSelect
         ' dropped. If LoadPicture returns Nothing, the old picture stays.
         OpenMap(mintMapId)
         MarkTables(mintMapId)
+        FillCapacityLabels()
     End Sub
 
     Private Sub picCanvas_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles picCanvas.Paint
@@ -307,8 +309,9 @@ Public Class TablesSelect
             ' we are only allowing 1 tooltip to be displayed at a time.  
             ' otherwise the code is running all over the place, and 
             ' inefficiently
-        ElseIf Not mblnTooltipShowing Then
+        ElseIf Not mblnTooltipShowing Or drawMouseOver.TableId <> mintTooltipTableId Then
             mblnTooltipShowing = True
+            mintTooltipTableId = drawMouseOver.TableId
 
             ' 9/8/2004
             ' we will begin creating the tooltip text for each 
