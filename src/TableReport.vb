@@ -459,6 +459,8 @@ Partial Public Class TableReport
                 intInUseLen = CInt(objTableOptions.InUseLength / 10)
         End Select
 
+        ' A missing dataset leaves the grid without marks.
+        If mdsData Is Nothing Then Exit Sub
         dvTempEnp = New DataView
         With dvTempEnp
             .Table = mdsData.Tables(0)
@@ -503,8 +505,9 @@ Partial Public Class TableReport
                 ' d+2 through d+1+length.
                 For intColCnt = 1 To intInUseLen
                     ' Cells past the last time slot are skipped, so a reservation near the end is
-                    ' cut off and not wrapped.
-                    If intRowIndex + (mintRowOffset) + (intColCnt) <= flxTableMap.Rows.Count Then
+                    ' cut off and not wrapped, and so are cells before the first slot, so one that
+                    ' starts earlier shows only its time after the start.
+                    If intRowIndex + (mintRowOffset) + (intColCnt) <= flxTableMap.Rows.Count And intRowIndex + intColCnt > 0 Then
                         If intRowIndex + mintRowOffset + (intColCnt) < flxTableMap.Rows.Count Then
                             flxTableMap.Item(intRowIndex + mintRowOffset + (intColCnt), intColIndex) = "X"
                         End If
@@ -512,8 +515,8 @@ Partial Public Class TableReport
                 Next intColCnt
             Else
                 For intColCnt = 1 To intInUseLen
-                    'don't show anything if the column has been exceeded
-                    If intRowIndex + (mintColOffset) + (intColCnt) <= (flxTableMap.Cols.Count - 1) Then
+                    'don't show anything if the column has been exceeded, or is before the first time
+                    If intRowIndex + (mintColOffset) + (intColCnt) <= (flxTableMap.Cols.Count - 1) And intRowIndex + intColCnt > 0 Then
                         flxTableMap.Item(intColIndex, (intRowIndex + mintColOffset + intColCnt)) = "X"
                     End If
                 Next intColCnt

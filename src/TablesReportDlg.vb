@@ -186,7 +186,7 @@ Public Partial Class TablesReportDlg
         dsTableData = rmsInterface.TableReportInterface.GetReportTableData(objReportOptions)
 
         blnGennerate = True
-        If dsTableData Is Nothing Or dsTableData.Tables(0).Rows.Count = 0 Then
+        If dsTableData Is Nothing OrElse dsTableData.Tables(0).Rows.Count = 0 Then
             ' Only a No answer stops the report. Any other answer opens it with the empty
             ' data.
             intResult = rmsDefinitions.Messages.ShowQuestion(919)

@@ -260,7 +260,7 @@ Public Class ReportTests
         ' No table options stored: the report takes the defaults (two hours in use).
         Sql("INSERT INTO TableMapName (TableMapName, IsDefault) VALUES ('Main', 1)")
         Sql("INSERT INTO TableMap (TableMapId, TableIdentifier, ObjectType) VALUES (1, 'T1', 4), (1, 'T2', 4), (1, 'T3', 5), (1, 'T4', 4)")
-        For Each t In {Tuple.Create(1900, 1), Tuple.Create(2000, 3)}
+        For Each t In {Tuple.Create(1900, 1), Tuple.Create(2000, 3), Tuple.Create(1700, 2)}
             Sql("INSERT INTO TableReservation (TableMapId, TableId, ReservationId) VALUES (1, @p0, @p1)", t.Item2, AddReservation(0, #3/4/2024#, t.Item1, 2))
         Next
         Dim dlg As New TablesReportDlg
@@ -280,7 +280,7 @@ Public Class ReportTests
                               rpt.btnPrintSelected.PerformClick()
                               rpt.Close()
                           End Sub)
-        Assert.Equal({"T1=7:00 PM,7:30 PM,8:00 PM,8:30 PM T2= T3=8:00 PM,8:30 PM,9:00 PM,9:30 PM T4=", "T1= T2= T3= T4="}, marks)
+        Assert.Equal({"T1=7:00 PM,7:30 PM,8:00 PM,8:30 PM T2=6:00 PM,6:30 PM T3=8:00 PM,8:30 PM,9:00 PM,9:30 PM T4=", "T1= T2= T3= T4="}, marks)
         Assert.Equal(2, shown.Count)
         dlg.Close()
     End Sub
