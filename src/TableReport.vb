@@ -482,6 +482,7 @@ Partial Public Class TableReport
             'Set that cell plus the number of intervales in use - 1 cells to an X
             intRowIndex = GetDiffInPeriods(objOptions.Granularity, mintStartTime, CType(drvTempEnp.Item("ReservationTime"), Integer))
             'Enter the time into the first empty column cell
+            intColIndex = 0
             If mobjReportOptions.TablesAcrossTop Then
                 'Get the appropriate column for the first empty cell
                 For intColCnt = 0 To flxTableMap.Cols.Count - 1
@@ -499,6 +500,8 @@ Partial Public Class TableReport
                     End If
                 Next intColCnt
             End If
+            ' A booking on a drawable that has no table column (a bar or a wall) is not marked.
+            If intColIndex = 0 Then Continue For
 
             If mobjReportOptions.TablesAcrossTop Then
                 ' The first time sits at row 2. A reservation d slots after the start covers rows
