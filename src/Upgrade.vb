@@ -38,7 +38,11 @@ Public Class Upgrade
         ' title bar.
         Me.ControlBox = False
 
-        blnResult = UpgradeDatabase(mstrDbToUpgrade)
+        Try
+            blnResult = UpgradeDatabase(mstrDbToUpgrade)
+        Catch Exp As Exception
+            Messages.ShowMessage(Exp.Message)
+        End Try
 
         If blnResult = False Then
             mblnCancelFlag = True
@@ -146,12 +150,12 @@ Public Class Upgrade
                     lblStatus.Text = Messages.GetString(898)
                     Me.Refresh()
 
-                    blnResult = objUpgrade.UpgradeOptions()
+                    blnResult = blnResult AndAlso objUpgrade.UpgradeOptions()
 
                     lblStatus.Text = Messages.GetString(898)
                     Me.Refresh()
 
-                    blnResult = objUpgrade.UpgradeCallOptions()
+                    blnResult = blnResult AndAlso objUpgrade.UpgradeCallOptions()
 
                     ' Ticks show progress counters during the long customer and reservation steps,
                     ' but they run only when messages are pumped.
@@ -165,24 +169,25 @@ Public Class Upgrade
                     Me.Refresh()
                     Application.DoEvents()
 
-                    blnResult = objUpgrade.UpgradeCustomers()
+                    blnResult = blnResult AndAlso objUpgrade.UpgradeCustomers()
 
                     mstrStatusText = Messages.GetString(900)
                     Me.Refresh()
                     Application.DoEvents()
 
-                    blnResult = objUpgrade.UpgradeReservations()
+                    blnResult = blnResult AndAlso objUpgrade.UpgradeReservations()
 
                     lblStatus.Text = Messages.GetString(950)
                     Me.Refresh()
 
-                    blnResult = objUpgrade.UpgradeTables()
+                    blnResult = blnResult AndAlso objUpgrade.UpgradeTables()
 
                     tmrUpdateStatus.Stop()
                     tmrUpdateStatus.Enabled = False
 
                     ' The version number is written to the new .ldr file, not to the original.
-                    blnResult = Database.SetDbVersionNumber(strTempFile, "1.4.0")
+                    blnResult = blnResult AndAlso Database.SetDbVersionNumber(strTempFile, "1.4.0")
+                    If Not blnResult Then Return False
 
                     Log.LogWrite("Close: Call rmsInterface.Database.CloseDatabase()")
                     Database.CloseDatabase()
@@ -209,16 +214,24 @@ Public Class Upgrade
         Catch Exp As Exception
             ' Any failure clears the Upgrade value and passes the exception on to the caller.
             RegistryInterface.SetRegistry("Upgrade", "")
+            blnResult = False
             Throw Exp
         Finally
             ' The .tmp copy is deleted whether or not the upgrade succeeded.
             If Not strBackup = "" Then IO.File.Delete(strBackup)
+            ' A failed upgrade reopens the database named in the config and deletes the .ldr file.
+            If Not blnResult AndAlso Not strTempFile = "" Then
+                Database.CloseUpgradeDatabase()
+                Database.CloseDatabase()
+                Database.OpenDatabase()
+                IO.File.Delete(strTempFile)
+            End If
             btnCancel.Enabled = True
             btnOk.Enabled = True
             Cursor.Current = Cursors.Default
         End Try
 
-        Return True
+        Return blnResult
 
     End Function
 

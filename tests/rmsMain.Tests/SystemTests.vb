@@ -347,7 +347,25 @@ Public Class SystemTests
         ReservationsInterface.Add(New Reservations With {.LastName = "Smith", .ReservationDate = Today, .ReservationTime = 1900, .GroupSize = 4})
         Dim db = dbSQLBase.CurrentDatabasePath
         Assert.True(Database.SetDbVersionNumber(db, "1.3.0"))
+        Dim older = Path.Combine(dir, "older.rms"), junk = Path.Combine(dir, "junk.rms")
+        File.Copy(db, older)
+        File.WriteAllText(junk, "not a database")
+        Assert.True(Database.OpenDatabase(older))
+        dbSQLBase.ExecuteNonQuery("DROP TABLE TableOptions")
+        Assert.True(Database.OpenDatabase(db))
         KeepingRegistry(Sub()
+                            ' An older file without a table, or no database at all, is not upgraded and leaves the open one open.
+                            For Each bad In {older, junk}
+                                Dim failed As New Upgrade
+                                AddHandler failed.Shown, Sub()
+                                                             failed.btnOk.PerformClick()
+                                                             failed.Close()
+                                                         End Sub
+                                Dialogs.Answer(Sub() failed.ShowDialog(bad))
+                                Assert.True(failed.CancelFlag)
+                                Assert.Empty(Directory.GetFiles(dir, "*.ldr"))
+                                Assert.Equal(db, Database.GetCurrentDatabaseName())
+                            Next
                             Dim frm As New Upgrade
                             AddHandler frm.Shown, Sub()
                                                       frm.btnOk.PerformClick()
