@@ -240,6 +240,7 @@ Public Class Loader
             objReg.SetValue("Location", itme)
             'Write version number
             objReg.SetValue("Version", "1.4.0")
+            objReg.Close()
         End If
 
 
@@ -248,14 +249,12 @@ Public Class Loader
 
         ' Logon opens the swapped file again.
         rmsInterface.Database.CloseDatabase()
-        rmsDataAccess.Log.LogWrite("Delete original")
-        ' Delete first, because File.Move throws if the destination exists. The registry values
-        ' are cleared only after the move, so a failure leaves them set for another try on the
-        ' next start.
-        File.Delete(vstrOriginalDbName)
-        rmsDataAccess.Log.LogWrite("Past Delete original")
-        File.Move(vstrLoadedFilename, vstrOriginalDbName)
-        rmsDataAccess.Log.LogWrite("Past Move copy")
+        rmsDataAccess.Log.LogWrite("Copy over original")
+        ' Copied over the original, not deleted and moved, so a failure to read the new file leaves
+        ' the original in place. The registry values are cleared only after the copy, so a failure
+        ' leaves them set for another try on the next start.
+        File.Copy(vstrLoadedFilename, vstrOriginalDbName, True)
+        rmsDataAccess.Log.LogWrite("Past copy")
         File.Delete(vstrLoadedFilename)
 
         rmsInterface.RegistryInterface.SetRegistry("Upgrade", "")

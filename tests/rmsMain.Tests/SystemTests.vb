@@ -377,8 +377,11 @@ Public Class SystemTests
                             Assert.True(RegistryInterface.GetRegistry("Upgrade", upgraded))
                             Assert.True(RegistryInterface.GetRegistry("Upgrading", original))
                             Assert.Equal(db, dbSQLBase.NormalisePath(original))
-                            ' The Loader swaps the new file in at the next start.
-                            GetType(Loader).GetMethod("ReplaceDatabaseWithUpgrade", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {original, upgraded})
+                            ' The Loader swaps the new file in at the next start; a missing new file leaves the original.
+                            Dim swap = GetType(Loader).GetMethod("ReplaceDatabaseWithUpgrade", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+                            Assert.Throws(Of Reflection.TargetInvocationException)(Function() swap.Invoke(Nothing, {original, upgraded & ".gone"}))
+                            Assert.True(File.Exists(db))
+                            swap.Invoke(Nothing, {original, upgraded})
                         End Sub, "Upgrade", "Upgrading")
         Assert.Equal("1.4.0", Database.GetDbVersionNumber(db))
         Assert.True(dbSQLBase.OpenDatabase())
