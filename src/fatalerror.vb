@@ -23,7 +23,7 @@ Public Class FatalError
     Public Overloads Function ShowDialog(ByVal strErrMessage As String) As System.Windows.Forms.DialogResult
 
         mstrErrMessage = strErrMessage
-        Me.ShowDialog()
+        Return Me.ShowDialog()
 
     End Function
 
@@ -59,8 +59,8 @@ Public Class FatalError
     Private Sub SaveText(ByVal sFileName As String)
         Dim sWrite As IO.StreamWriter
 
-        ' This constructor overwrites any existing file of the same name.
-        sWrite = New IO.StreamWriter(sFileName)
+        ' Appends, so a report saved earlier under the same name is kept.
+        sWrite = New IO.StreamWriter(sFileName, True)
 
         sWrite.WriteLine(ctxtErrorDesc.Text)
 
