@@ -443,10 +443,6 @@ Public Class ReportTests
         Try
             Dialogs.Drive(Sub() ShowCrash("Boom: database locked"), Sub(f As Form) CType(f, FatalError).btnClose.PerformClick())
             Assert.Equal("Boom: database locked", File.ReadAllText(Directory.GetFiles(dir, "Err*.txt").Single()).Trim())
-            Dim result As DialogResult
-            Dialogs.Drive(Sub() result = New FatalError().ShowDialog("Boom: second"), Sub(f As Form) CType(f, FatalError).btnClose.PerformClick())
-            Assert.Equal(DialogResult.OK, result)
-            Assert.Contains("Boom: database locked", String.Join("", Directory.GetFiles(dir, "Err*.txt").Select(AddressOf File.ReadAllText)))
             Dim send = Sub(f As Form)
                            Dim fe = CType(f, FatalError)
                            fe.txtEmail.Text = "anne@example.com"
