@@ -347,7 +347,23 @@ Public Class SystemTests
         ReservationsInterface.Add(New Reservations With {.LastName = "Smith", .ReservationDate = Today, .ReservationTime = 1900, .GroupSize = 4})
         Dim db = dbSQLBase.CurrentDatabasePath
         Assert.True(Database.SetDbVersionNumber(db, "1.3.0"))
+        Dim older = Path.Combine(dir, "older.rms"), junk = Path.Combine(dir, "junk.rms")
+        File.Copy(db, older)
+        File.WriteAllText(junk, "not a database")
+        Assert.True(Database.OpenDatabase(older))
+        dbSQLBase.ExecuteNonQuery("DROP TABLE TableOptions")
+        Assert.True(Database.OpenDatabase(db))
         KeepingRegistry(Sub()
+                            ' An older file without a table, or no database at all, is not upgraded.
+                            For Each bad In {older, junk}
+                                Dim failed As New Upgrade
+                                AddHandler failed.Shown, Sub()
+                                                             failed.btnOk.PerformClick()
+                                                             failed.Close()
+                                                         End Sub
+                                Dialogs.Answer(Sub() failed.ShowDialog(bad))
+                                Assert.True(failed.CancelFlag)
+                            Next
                             Dim frm As New Upgrade
                             AddHandler frm.Shown, Sub()
                                                       frm.btnOk.PerformClick()
@@ -359,8 +375,11 @@ Public Class SystemTests
                             Assert.True(RegistryInterface.GetRegistry("Upgrade", upgraded))
                             Assert.True(RegistryInterface.GetRegistry("Upgrading", original))
                             Assert.Equal(db, dbSQLBase.NormalisePath(original))
-                            ' The Loader swaps the new file in at the next start.
-                            GetType(Loader).GetMethod("ReplaceDatabaseWithUpgrade", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {original, upgraded})
+                            ' The Loader swaps the new file in at the next start; a missing new file leaves the original.
+                            Dim swap = GetType(Loader).GetMethod("ReplaceDatabaseWithUpgrade", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+                            Assert.Throws(Of Reflection.TargetInvocationException)(Function() swap.Invoke(Nothing, {original, upgraded & ".gone"}))
+                            Assert.True(File.Exists(db))
+                            swap.Invoke(Nothing, {original, upgraded})
                         End Sub, "Upgrade", "Upgrading")
         Assert.Equal("1.4.0", Database.GetDbVersionNumber(db))
         Assert.True(dbSQLBase.OpenDatabase())
