@@ -77,46 +77,48 @@ Public Class Restore
     ''' </summary>
     Private Function FindExistingDb(ByVal strInitialDir As String) As String
 
-        Dim dlg As New SaveFileDialog
+        Using dlg As New SaveFileDialog
 
-        dlg.Title = "Find Database"
+            dlg.Title = "Find Database"
 
-        If (strInitialDir.Length <> 0) Then
-            dlg.InitialDirectory = System.IO.Path.GetFullPath(strInitialDir)
-        Else
-            dlg.InitialDirectory = System.IO.Directory.GetCurrentDirectory()
-        End If
+            If (strInitialDir.Length <> 0) Then
+                dlg.InitialDirectory = System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(strInitialDir))
+            Else
+                dlg.InitialDirectory = System.IO.Directory.GetCurrentDirectory()
+            End If
 
-        dlg.Filter = "(*.rms) | *.rms"
-        dlg.FilterIndex = 2
-        dlg.RestoreDirectory = True
+            dlg.Filter = "(*.rms) | *.rms"
+            dlg.FilterIndex = 2
+            dlg.RestoreDirectory = True
 
-        dlg.FileName = ""     'Initially, "FileName" property is used as initial Filename in the Dialogbox
-        ' Lets the user type a new database name, as Label3 tells them to.
-        dlg.CheckFileExists = False
+            dlg.FileName = ""     'Initially, "FileName" property is used as initial Filename in the Dialogbox
+            ' Lets the user type a new database name, as Label3 tells them to.
+            dlg.CheckFileExists = False
 
-        Select Case dlg.ShowDialog()
-            Case DialogResult.OK
-                ' Only a name starting with a dot gets ".RBK" appended. Any other name is returned
-                ' as chosen.
-                If dlg.FileName.IndexOf("."c) = 0 Then
-                    If File.Exists(dlg.FileName & "." & "RBK") Then
-                        mblnSaveFileExists = True
+            Select Case dlg.ShowDialog()
+                Case DialogResult.OK
+                    ' Only a name starting with a dot gets ".RBK" appended. Any other name is returned
+                    ' as chosen.
+                    If dlg.FileName.IndexOf("."c) = 0 Then
+                        If File.Exists(dlg.FileName & "." & "RBK") Then
+                            mblnSaveFileExists = True
+                        Else
+                            mblnSaveFileExists = False
+                        End If
+                        Return dlg.FileName + "." + "RBK"
                     Else
-                        mblnSaveFileExists = False
+                        If File.Exists(dlg.FileName) Then
+                            mblnSaveFileExists = True
+                        Else
+                            mblnSaveFileExists = False
+                        End If
+                        Return dlg.FileName
                     End If
-                    Return dlg.FileName + "." + "RBK"
-                Else
-                    If File.Exists(dlg.FileName) Then
-                        mblnSaveFileExists = True
-                    Else
-                        mblnSaveFileExists = False
-                    End If
-                    Return dlg.FileName
-                End If
-            Case Else
-                Return ""
-        End Select
+                Case Else
+                    mblnSaveFileExists = False
+                    Return ""
+            End Select
+        End Using
 
     End Function
 
@@ -125,32 +127,33 @@ Public Class Restore
     ''' </summary>
     Private Function GetOpenFilePath(ByVal strInitialDir As String) As String
 
-        Dim dlg As New OpenFileDialog
+        Using dlg As New OpenFileDialog
 
-        dlg.Title = "Find Backup File"
+            dlg.Title = "Find Backup File"
 
-        If (strInitialDir.Length <> 0) Then
-            dlg.InitialDirectory = System.IO.Path.GetFullPath(strInitialDir)
-        Else
-            dlg.InitialDirectory = System.IO.Directory.GetCurrentDirectory()
-        End If
+            If (strInitialDir.Length <> 0) Then
+                dlg.InitialDirectory = System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(strInitialDir))
+            Else
+                dlg.InitialDirectory = System.IO.Directory.GetCurrentDirectory()
+            End If
 
-        dlg.Filter = "(*.RBK) | *.RBK"
-        dlg.FilterIndex = 2
-        dlg.RestoreDirectory = True
+            dlg.Filter = "(*.RBK) | *.RBK"
+            dlg.FilterIndex = 2
+            dlg.RestoreDirectory = True
 
-        dlg.FileName = ""     'Initially, "FileName" property is used as initial Filename in the Dialogbox
+            dlg.FileName = ""     'Initially, "FileName" property is used as initial Filename in the Dialogbox
 
-        Select Case dlg.ShowDialog()
-            Case DialogResult.OK
-                If dlg.FileName.IndexOf("."c) = 0 Then
-                    Return dlg.FileName + "." + "RBK"
-                Else
-                    Return dlg.FileName
-                End If
-            Case Else
-                Return ""
-        End Select
+            Select Case dlg.ShowDialog()
+                Case DialogResult.OK
+                    If dlg.FileName.IndexOf("."c) = 0 Then
+                        Return dlg.FileName + "." + "RBK"
+                    Else
+                        Return dlg.FileName
+                    End If
+                Case Else
+                    Return ""
+            End Select
+        End Using
 
     End Function
 
@@ -174,10 +177,6 @@ Public Class Restore
         Cursor.Current = Cursors.WaitCursor
         strZipFile = Me.lblSavePathFile.Text
         strDatabase = Me.lblDatabaseName.Text
-        ' The temporary file sits in the target's folder, so the later File.Move is a rename
-        ' within one directory, e.g. "TempDb-yyyy-MM-dd-HH-mm-ss.rms".
-        strTempDB = System.IO.Path.GetDirectoryName(Me.lblDatabaseName.Text) & "\" & "TempDb-"
-        strTempDB = strTempDB & Format(Now, "yyyy-MM-dd-HH-mm-ss") & "." & "rms"
 
         'Check valid inputs
         If Me.lblSavePathFile.Text.Length = 0 Then
@@ -191,6 +190,11 @@ Public Class Restore
             Me.btnBrowseDbSelect.Focus()
             Exit Sub
         End If
+
+        ' The temporary file sits in the target's folder, so the later File.Move is a rename
+        ' within one directory, e.g. "TempDb-yyyy-MM-dd-HH-mm-ss.rms".
+        strTempDB = System.IO.Path.GetDirectoryName(Me.lblDatabaseName.Text) & "\" & "TempDb-"
+        strTempDB = strTempDB & Format(Now, "yyyy-MM-dd-HH-mm-ss") & "." & "rms"
 
         Try
             rmsDataAccess.dbSQLBase.CloseDatabase()

@@ -254,6 +254,8 @@ Public Class SystemTests
         dbSQLBase.ExecuteNonQuery("DELETE FROM Customers WHERE LastName = 'Jones'")
         Dim restore As New Restore
         restore.Show()
+        restore.lblSavePathFile.Text = rbk
+        Assert.Equal({Msg(834)}, Dialogs.Answer(Sub() restore.btnRestore.PerformClick(), DialogResult.OK))
         restore.lblDatabaseName.Text = db
         restore.lblSavePathFile.Text = Path.Combine(dir, "Config.xml")
         Dim shown = Dialogs.Answer(Sub() restore.btnRestore.PerformClick(), DialogResult.Yes, DialogResult.OK)
