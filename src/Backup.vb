@@ -7,8 +7,8 @@ Imports rmsDataAccess
 Public Class Backup
 
     ''' <summary>
-    ''' Set by GetSaveFilePath when the user confirms a file, and used only to show the overwrite
-    ''' warning. DoBackup checks whether the file exists again on its own.
+    ''' Set by GetSaveFilePath (False when the dialog is cancelled), and used only to show the
+    ''' overwrite warning. DoBackup checks whether the file exists again on its own.
     ''' </summary>
     Private mblnSaveFileExists As Boolean
 
@@ -64,70 +64,73 @@ Public Class Backup
     End Sub
 
     Private Function FindExistingDb(ByVal strInitialDir As String) As String
-        Dim fdlgObject As New OpenFileDialog
+        Using fdlgObject As New OpenFileDialog
 
-        fdlgObject.Title = "Find Database"
+            fdlgObject.Title = "Find Database"
 
-        ' Any nonzero length counts as True and uses the label's path; zero falls back to the
-        ' current directory.
-        If strInitialDir.Length Then
-            fdlgObject.InitialDirectory = Path.GetFullPath(strInitialDir)
-        Else
-            fdlgObject.InitialDirectory = Directory.GetCurrentDirectory
-        End If
+            ' Any nonzero length counts as True and uses the folder of the label's path; zero falls
+            ' back to the current directory.
+            If strInitialDir.Length Then
+                fdlgObject.InitialDirectory = Path.GetDirectoryName(Path.GetFullPath(strInitialDir))
+            Else
+                fdlgObject.InitialDirectory = Directory.GetCurrentDirectory
+            End If
 
-        fdlgObject.Filter = "(*.rms) | *.rms"
-        fdlgObject.FilterIndex = 2
-        fdlgObject.RestoreDirectory = True
-        fdlgObject.Multiselect = False
-        fdlgObject.FileName = ""
-        fdlgObject.CheckFileExists = False
+            fdlgObject.Filter = "(*.rms) | *.rms"
+            fdlgObject.FilterIndex = 2
+            fdlgObject.RestoreDirectory = True
+            fdlgObject.Multiselect = False
+            fdlgObject.FileName = ""
+            fdlgObject.CheckFileExists = False
 
-        Select Case fdlgObject.ShowDialog
-            Case Windows.Forms.DialogResult.OK
-                Return fdlgObject.FileName
-            Case Else
-                Return ""
-        End Select
+            Select Case fdlgObject.ShowDialog
+                Case Windows.Forms.DialogResult.OK
+                    Return fdlgObject.FileName
+                Case Else
+                    Return ""
+            End Select
+        End Using
     End Function
 
     Private Function GetSaveFilePath(ByVal strInitialDir As String) As String
-        Dim fdlgObject As New SaveFileDialog
+        Using fdlgObject As New SaveFileDialog
 
-        fdlgObject.Title = "Save File"
+            fdlgObject.Title = "Save File"
 
-        If strInitialDir.Length Then
-            fdlgObject.InitialDirectory = Path.GetFullPath(strInitialDir)
-        Else
-            fdlgObject.InitialDirectory = Directory.GetCurrentDirectory
-        End If
+            If strInitialDir.Length Then
+                fdlgObject.InitialDirectory = Path.GetDirectoryName(Path.GetFullPath(strInitialDir))
+            Else
+                fdlgObject.InitialDirectory = Directory.GetCurrentDirectory
+            End If
 
-        fdlgObject.Filter = "(*.RBK) | *.RBK"
-        fdlgObject.FilterIndex = 2
-        fdlgObject.RestoreDirectory = True
-        fdlgObject.FileName = ""
-        fdlgObject.CheckFileExists = False
+            fdlgObject.Filter = "(*.RBK) | *.RBK"
+            fdlgObject.FilterIndex = 2
+            fdlgObject.RestoreDirectory = True
+            fdlgObject.FileName = ""
+            fdlgObject.CheckFileExists = False
 
-        Select Case fdlgObject.ShowDialog
-            Case Windows.Forms.DialogResult.OK
-                If fdlgObject.FileName.IndexOf("."c) = 0 Then
-                    If File.Exists(fdlgObject.FileName & "." & "RBK") Then
-                        mblnSaveFileExists = True
+            Select Case fdlgObject.ShowDialog
+                Case Windows.Forms.DialogResult.OK
+                    If Path.GetExtension(fdlgObject.FileName) = "" Then
+                        If File.Exists(fdlgObject.FileName & "." & "RBK") Then
+                            mblnSaveFileExists = True
+                        Else
+                            mblnSaveFileExists = False
+                        End If
+                        Return (fdlgObject.FileName & "." & "RBK")
                     Else
-                        mblnSaveFileExists = False
+                        If File.Exists(fdlgObject.FileName) Then
+                            mblnSaveFileExists = True
+                        Else
+                            mblnSaveFileExists = False
+                        End If
+                        Return fdlgObject.FileName
                     End If
-                    Return (fdlgObject.FileName & "." & "RBK")
-                Else
-                    If File.Exists(fdlgObject.FileName) Then
-                        mblnSaveFileExists = True
-                    Else
-                        mblnSaveFileExists = False
-                    End If
-                    Return fdlgObject.FileName
-                End If
-            Case Else
-                Return ""
-        End Select
+                Case Else
+                    mblnSaveFileExists = False
+                    Return ""
+            End Select
+        End Using
     End Function
 
     ''' <summary>
@@ -172,6 +175,7 @@ Public Class Backup
             StreamCopy(fs, zos)
 
             fs_out.Flush()
+            zos.Close()
 
             rmsDefinitions.Messages.ShowInformation(830)
             Close()

@@ -1,7 +1,7 @@
 ' Stand-in for the ComponentOne compression streams (C1.C1Zip), a bought library that can't be had here.
 ' Built on System.IO.Compression. The compressed stream is a run of blocks, each an Int32 length and a
 ' complete deflate stream, so that Flush leaves a file that reads back whole even if the writer is never
-' closed (the backup only flushes it).
+' closed.
 Imports System.IO
 Imports System.IO.Compression
 
