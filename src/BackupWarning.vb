@@ -53,7 +53,7 @@ Public Class BackupWarning
         End If
 
         'show confirmation message
-        Messages.ShowErrorMessage(BACKUP_ID.NEXTBACKUP, _
+        Messages.ShowInformation(BACKUP_ID.NEXTBACKUP, _
                 Format(objBackups.NextBackupTime, "MMM dd, yyyy hh:mm:ss"))
 
         'update global constants for the next backup time out of date,

@@ -65,28 +65,29 @@ Public Class Repair
 
     Private Function FindExistingDb(ByVal strInitialDir As String) As String
 
-        Dim objOpenDB As New OpenFileDialog
+        Using objOpenDB As New OpenFileDialog
 
-        objOpenDB.Title = "Find Database"
-        ' An empty label starts the dialog in the process's current directory.
-        If (strInitialDir.Length <> 0) Then
-            objOpenDB.InitialDirectory = Path.GetFullPath(strInitialDir)
-        Else
-            objOpenDB.InitialDirectory = Directory.GetCurrentDirectory
-        End If
-        objOpenDB.Filter = "(*.rms) | *.rms"
-        objOpenDB.FilterIndex = 2
-        objOpenDB.RestoreDirectory = True
-        objOpenDB.Multiselect = False
-        objOpenDB.FileName = ""
-        ' A name that does not exist can be returned; DoRepair checks existence before compacting.
-        objOpenDB.CheckFileExists = False
+            objOpenDB.Title = "Find Database"
+            ' An empty label starts the dialog in the process's current directory.
+            If (strInitialDir.Length <> 0) Then
+                objOpenDB.InitialDirectory = Path.GetDirectoryName(Path.GetFullPath(strInitialDir))
+            Else
+                objOpenDB.InitialDirectory = Directory.GetCurrentDirectory
+            End If
+            objOpenDB.Filter = "(*.rms) | *.rms"
+            objOpenDB.FilterIndex = 2
+            objOpenDB.RestoreDirectory = True
+            objOpenDB.Multiselect = False
+            objOpenDB.FileName = ""
+            ' A name that does not exist can be returned; DoRepair checks existence before compacting.
+            objOpenDB.CheckFileExists = False
 
-        If objOpenDB.ShowDialog() = DialogResult.OK Then
-            Return objOpenDB.FileName
-        Else
-            Return ""
-        End If
+            If objOpenDB.ShowDialog() = DialogResult.OK Then
+                Return objOpenDB.FileName
+            Else
+                Return ""
+            End If
+        End Using
 
     End Function
 
