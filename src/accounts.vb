@@ -95,15 +95,18 @@ Public Class accounts
                     ' raise dirty flags.
                     mblnLoading = True
                     ' The row being left is refreshed from the saved object before the newly
-                    ' selected account replaces it.
-                    flxAccounts(mintCurrentRow, 1) = mobjAccount.AccountName
-                    flxAccounts(mintCurrentRow, 2) = GetText("ACCOUNTPRIVILEGE", mobjAccount.Privilege.ToString)
-                    flxAccounts(mintCurrentRow, 3) = GetText("ACCOUNTSTATUS", mobjAccount.Status.ToString)
+                    ' selected account replaces it. A new account has no row of its own.
+                    If Not mblnAddNewMode Then
+                        flxAccounts(mintCurrentRow, 1) = mobjAccount.AccountName
+                        flxAccounts(mintCurrentRow, 2) = GetText("ACCOUNTPRIVILEGE", mobjAccount.Privilege.ToString)
+                        flxAccounts(mintCurrentRow, 3) = GetText("ACCOUNTSTATUS", mobjAccount.Status.ToString)
+                    End If
                     GetAccount(intAccountId)
                     ObjectToForm()
                     mintCurrentRow = flxAccounts.Row
                     mblnAddNewMode = False
                     mblnDirty = False
+                    mblnPasswordChanged = False
                     mblnLoading = False
                 End If
             End If

@@ -84,6 +84,14 @@ Public Class LogonTests
         Dim joe = AccountsInterface.GetAccounts().Cast(Of rmsDefinitions.Accounts).Single(Function(a) a.Privilege = 2)
         Assert.Equal({"Joseph", "2"}, {joe.AccountName, CStr(joe.Status)})
         Assert.Equal(System.Text.Encoding.Unicode.GetString(New Crypto().EncryptPassword("pw2")), joe.Password)
+        ' A password typed for Admin and not saved is not saved with the next account edited.
+        frm = New accounts
+        frm.Show()
+        frm.ctxtPassword.Text = "typo"
+        Assert.Single(Dialogs.Answer(Sub() frm.flxAccounts.Row = 2, DialogResult.No))
+        frm.chkDisabled.Checked = False
+        Assert.Empty(Dialogs.Answer(Sub() frm.btnSave.PerformClick()))
+        Assert.Equal(joe.Password, AccountsInterface.GetAccount(joe.AccountId).Password)
     End Sub
 
     <Fact> Public Sub AccountRulesNameTheFault()
