@@ -112,8 +112,7 @@ Partial Public Class SetupWizard
 		Dim strNewDbPath As String
 		'set the location of the existing database
 		strNewDbPath = ctxtDatabaseName.Text
-		' A cancelled dialog returns an empty string, which then replaces the text box
-		' contents.
+		' A cancelled dialog returns the text box contents unchanged.
 		strNewDbPath = FindExistingDb(strNewDbPath)
 		ctxtDatabaseName.Text = strNewDbPath
 
@@ -176,7 +175,7 @@ Partial Public Class SetupWizard
 	End Sub
 
 	Private Sub btnBackFrequency_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackFrequency.Click
-		tabSetup.SelectedTab = tabSetup.Tabs(mintCameFromTab)
+		tabSetup.SelectedTab = tabSetup.Tabs(3)
 		ctxtDbFilename.Focus()
 	End Sub
 
@@ -341,7 +340,7 @@ Partial Public Class SetupWizard
 			Return objOpen.FileName
 		Else
 			'the user cancelled do not change whe value in the text box
-			Return ""
+			Return strInitialDir
 		End If
 	End Function
 
@@ -374,7 +373,7 @@ Partial Public Class SetupWizard
 	End Function
 
 	Private Function VerifyDbLocation() As Boolean
-		If ctxtDbFilename.Text.Trim.Length = 0 Then
+		If ctxtDbFilename.Text.Trim.Length = 0 OrElse File.Exists(mstrNewDbPath & "\" & ctxtDbFilename.Text & ".rms") Then
 			Return False
 		Else
 			Return True
@@ -546,7 +545,7 @@ Partial Public Class SetupWizard
 			objSource = New FileInfo(strSourceFile)
 			strExtension = "rms"
 			strDestinationFile = mstrNewDbPath & "\" & ctxtDbFilename.Text & "." & strExtension
-			' Overwrite is True, so a file with the same name in that folder is replaced. For
+			' VerifyDbLocation refused a name whose file is already in that folder. For
 			' example, folder D:\Data and name Shop give D:\Data\Shop.rms.
 			objFileCopied = objSource.CopyTo(strDestinationFile, True)
 

@@ -90,6 +90,11 @@ Public Class SystemTests
         wiz.btnNextDbType.PerformClick()
         PickFolder(wiz.UltraTree1, folder)
         Assert.Equal({Msg(756)}, Dialogs.Answer(Sub() wiz.btnNextDbLocation.PerformClick(), DialogResult.OK))
+        ' A database already in the folder is not overwritten.
+        File.WriteAllText(Path.Combine(folder, "Cafe.rms"), "kept")
+        wiz.ctxtDbFilename.Text = "Cafe"
+        Assert.Equal({Msg(756)}, Dialogs.Answer(Sub() wiz.btnNextDbLocation.PerformClick(), DialogResult.OK))
+        Assert.Equal("kept", File.ReadAllText(Path.Combine(folder, "Cafe.rms")))
         wiz.ctxtDbFilename.Text = "Bistro"
         wiz.btnNextDbLocation.PerformClick()
         wiz.cboReservationGranularity.SelectedValue = 2
@@ -107,6 +112,12 @@ Public Class SystemTests
         wiz.btnNextOccupancy.PerformClick()
         wiz.ctxtDefaultAreaCode.Text = "613"
         wiz.btnNextAreaCode.PerformClick()
+        ' Back from the review leads step by step to the location step.
+        For Each back In {wiz.btnBackReview, wiz.btnBackAreaCode, wiz.btnBackOccupancy, wiz.btnBackLength, wiz.btnBackHours, wiz.btnBackFrequency}
+            back.PerformClick()
+        Next
+        Assert.Equal(3, wiz.tabSetup.SelectedTab.Index)
+        wiz.tabSetup.SelectedTab = wiz.tabSetup.Tabs(9)
         Assert.Equal({Msg(872)}, Dialogs.Answer(Sub() wiz.btnFinish.PerformClick(), DialogResult.OK))
         Assert.Equal(DialogResult.OK, wiz.DialogResult)
         dbSQLBase.CloseDatabase()
