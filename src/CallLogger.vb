@@ -119,6 +119,7 @@ Partial Public Class CallLogger
             End If
         Next
         dbSQLBase.CommitTransaction()
+        Return True
 
     End Function
 

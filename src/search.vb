@@ -127,6 +127,7 @@ Public Class search
         oCustomer.CustomerId = CType(flxCustomers(flxCustomers.Row, 0), Integer)
         SetDialogFormProperties(oCustomer)
         oCustomer.ShowDialog()
+        oCustomer.Dispose()
     End Sub
 
     Private Sub ctxtPhoneNumber_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ctxtPhoneNumber.KeyPress
