@@ -180,7 +180,9 @@ Public Class CustomerSearchResults
     End Sub
 
     Private Sub SelectCustomer()
-        ' The id comes from the hidden column 0 of the current row.
+        ' The id comes from the hidden column 0 of the current row. Row 0 is the header and -1
+        ' means no customer was found, so neither selects anything.
+        If flxCustomers.Row < 1 Then Exit Sub
         mintSelectedCustomerId = CInt(flxCustomers(flxCustomers.Row, 0))
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()

@@ -96,6 +96,12 @@ Public Class CustomerTests
         Assert.Equal(Messages.GetString(853), frm.lblCustomersFound.Text)
         Assert.False(frm.btnSelect.Enabled)
         frm.Close()
+        ' Select (or Enter) in search results that hold no customer selects nobody.
+        Dim results As New CustomerSearchResults With {.FoundCustomers = New ArrayList}
+        results.Show()
+        results.btnSelect.PerformClick()
+        Assert.Equal(0, results.SelectedCustomer)
+        results.Close()
     End Sub
 
     <Fact> Public Sub ImportAddsValidRowsAndNamesRefusedLines()
