@@ -98,10 +98,18 @@ Public Class CustomerTests
         frm.Close()
         ' Select (or Enter) in search results that hold no customer selects nobody.
         Dim results As New CustomerSearchResults With {.FoundCustomers = New ArrayList}
-        results.Show()
-        results.btnSelect.PerformClick()
+        Dim fault As Exception = Nothing
+        Dialogs.Drive(Sub() results.ShowDialog("Smith", "", "555", "1234567"),
+                      Sub(f)
+                          Try
+                              results.btnSelect.PerformClick()
+                          Catch ex As Exception
+                              fault = ex
+                          End Try
+                          f.DialogResult = DialogResult.Cancel
+                      End Sub)
+        Assert.Null(fault)
         Assert.Equal(0, results.SelectedCustomer)
-        results.Close()
     End Sub
 
     <Fact> Public Sub ImportAddsValidRowsAndNamesRefusedLines()
