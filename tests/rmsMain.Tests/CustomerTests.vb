@@ -96,6 +96,20 @@ Public Class CustomerTests
         Assert.Equal(Messages.GetString(853), frm.lblCustomersFound.Text)
         Assert.False(frm.btnSelect.Enabled)
         frm.Close()
+        ' Select (or Enter) in search results that hold no customer selects nobody.
+        Dim results As New CustomerSearchResults With {.FoundCustomers = New ArrayList}
+        Dim fault As Exception = Nothing
+        Dialogs.Drive(Sub() results.ShowDialog("Smith", "", "555", "1234567"),
+                      Sub(f)
+                          Try
+                              results.btnSelect.PerformClick()
+                          Catch ex As Exception
+                              fault = ex
+                          End Try
+                          f.DialogResult = DialogResult.Cancel
+                      End Sub)
+        Assert.Null(fault)
+        Assert.Equal(0, results.SelectedCustomer)
     End Sub
 
     <Fact> Public Sub ImportAddsValidRowsAndNamesRefusedLines()
