@@ -1,4 +1,0 @@
-Partial Class SetupWizard
-    Inherits System.Windows.Forms.Form
-
-End Class
