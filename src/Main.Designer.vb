@@ -1,18 +1,12 @@
 Option Strict Off
 Option Explicit On
 
-Imports rmsInterface.Interface
-Imports rmsDataAccess.DataAccess
-Imports rmsDefinitions.Definitions
-Imports C1.Win.C1Chart
 Imports C1.Win.C1FlexGrid
 Imports C1.Win.C1Input
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinToolbars
-Imports Infragistics.Win.UltraWinExplorerBar
 Imports Infragistics.Win.UltraWinTabControl
 Imports Infragistics.Win.UltraWinTree
-Imports Infragistics.Win.UltraWinChart
 
 Partial Public Class Main
     Inherits baseForm

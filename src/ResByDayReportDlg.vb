@@ -2,11 +2,9 @@ Imports rmsInterface.CommonUtils
 Imports rmsInterface.optionsInterface
 Imports rmsInterface.ReservationReportInterface
 Imports rmsInterface.TableReportInterface
-Imports rmsDataAccess.DBUtils
 Imports rmsDefinitions
 Imports rmsDefinitions.Constants
 Imports rmsDefinitions.Messages
-Imports rmsDefinitions.TypeDefinitions
 Imports rmsControls.controlUtils
 Imports rmsControls.FormUtils
 Public Class ResByDayReportDlg

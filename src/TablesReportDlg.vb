@@ -1,5 +1,4 @@
 Imports rmsDefinitions.Constants
-Imports rmsDataAccess.DatabaseAccess
 Imports rmsDefinitions.TableReport
 
 

@@ -5,7 +5,6 @@ Imports rmsDefinitions
 Imports rmsInterface
 Imports rmsControls
 
-Imports C1.C1PrintPreview
 Imports System.Globalization
 Imports System.Drawing.Printing
 

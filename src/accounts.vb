@@ -5,7 +5,6 @@ Imports rmsDefinitions
 Imports rmsControls.FormUtils
 Imports rmsControls.controlUtils
 Imports rmsDataAccess.staticInfo
-Imports rmsDefinitions.GroupMenuStructure
 Imports rmsInterface
 
 Public Class accounts

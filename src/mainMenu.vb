@@ -6,11 +6,8 @@ Imports C1.Win.C1FlexGrid
 Imports rmsDataAccess
 Imports rmsDefinitions.Messages
 Imports rmsDefinitions.Constants
-Imports rmsInterface.GlobalInterface
-Imports rmsInterface.DatabaseInterface
 Imports rmsInterface.ReservationsInterface
 Imports rmsInterface.BackupsInterface
-Imports rmsControls.FontUtils
 Imports rmsControls.FormUtils
 
 
