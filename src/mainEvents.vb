@@ -54,7 +54,7 @@ Partial Public Class Main
         Me.LoadItAll()
         Me.SetupCallDisplay()
 
-        FormUtils.GetPosition(CType(Me, Form))
+        FormUtils.GetPosition(Me)
         strValue = FormUtils.GetOption("MainDetSum")
         ' "0" means Detail. Any other value, including a missing option, selects Summary. When the
         ' checked state changes, the button's CheckedChanged handler reloads the grid in that
@@ -89,7 +89,7 @@ Partial Public Class Main
         End If
     End Sub
     Private Sub FormHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
-        FormUtils.ShowHelp(CType(Me, Form))
+        FormUtils.ShowHelp(Me)
         ' Marking the event handled stops it being passed on after the form's own help is shown.
         hlpevent.Handled = True
 
@@ -99,7 +99,7 @@ Partial Public Class Main
         ' form until the call window is closed.
         If e.error = 0 Then
             Dim frmCaller As New CallLogger
-            FormUtils.SetDialogFormProperties(CType(frmCaller, Form))
+            FormUtils.SetDialogFormProperties(frmCaller)
             frmCaller.StartPosition = FormStartPosition.WindowsDefaultLocation
             frmCaller.ShowDialog(e.number.ToString, e.name)
         End If
@@ -117,7 +117,7 @@ Partial Public Class Main
     Private Sub SetupCallDisplay()
         Dim strLine As String
         Dim intError As Integer
-        Dim lobjCallOptions As New CallOptions
+        Dim lobjCallOptions As CallOptions
         ' Seven parts, indexes 0 to 6, are joined into one message.
         Dim strText(6) As String
 
@@ -190,8 +190,8 @@ Partial Public Class Main
             Me.SetGridRow()
             ' Columns 6 and 7 appear only in Detail mode. The counter wraps the reload so date
             ' events raised by it skip the day-button sync.
-            flxReservations.Cols(6).Visible = False
-            flxReservations.Cols(7).Visible = False
+            flxReservations.Cols(mintGridDetailsStatusCol).Visible = False
+            flxReservations.Cols(mintGridTableCol).Visible = False
             mintLoading -= 1
         End If
     End Sub
@@ -201,8 +201,8 @@ Partial Public Class Main
             mintLoading += 1
             loadReservations()
             Me.SetGridRow()
-            flxReservations.Cols(6).Visible = True
-            flxReservations.Cols(7).Visible = True
+            flxReservations.Cols(mintGridDetailsStatusCol).Visible = True
+            flxReservations.Cols(mintGridTableCol).Visible = True
             mintLoading -= 1
         End If
     End Sub
@@ -221,7 +221,7 @@ Partial Public Class Main
             If mblnIgnoreEvents Then
                 Exit Sub
             End If
-            vStatus = flxReservations(flxReservations.Row, 3)
+            vStatus = flxReservations(flxReservations.Row, mintGridStatusCol)
             ' Column 3 holds the numeric status. Moving to Pending from any later status needs
             ' confirmation.
             If vStatus = constants.eReservationStatus.Arrived Then
@@ -235,11 +235,11 @@ Partial Public Class Main
             End If
             If blnShowPrompt Then
                 strNewText = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Pending)
-                ' 7 equals DialogResult.No. On No the row is untouched, so column 3 still holds
-                ' the old status, and its button is checked again under the ignore flag.
-                If Messages.ShowQuestion(795, strNewText) = 7 Then
+                ' On No the row is untouched, so column 3 still holds the old status, and its
+                ' button is checked again under the ignore flag.
+                If Messages.ShowQuestion(795, strNewText) = MsgBoxResult.No Then
                     mblnIgnoreEvents = True
-                    vStatus = flxReservations(flxReservations.Row, 3)
+                    vStatus = flxReservations(flxReservations.Row, mintGridStatusCol)
                     If vStatus = constants.eReservationStatus.Pending Then
                         optPending.Checked = True
                     ElseIf vStatus = constants.eReservationStatus.Arrived Then
@@ -257,12 +257,12 @@ Partial Public Class Main
             End If
             ' Column 4 is copied into column 5 before columns 3 and 6 are overwritten. Moving
             ' these lines after the status writes would lose the value being saved.
-            strOldText = flxReservations(flxReservations.Row, 4).ToString
-            flxReservations(flxReservations.Row, 5) = strOldText
-            flxReservations(flxReservations.Row, 3) = constants.eReservationStatus.Pending
-            flxReservations(flxReservations.Row, 6) = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Pending)
+            strOldText = flxReservations(flxReservations.Row, mintGridStaticDataCol).ToString
+            flxReservations(flxReservations.Row, mintGridDetailsCol) = strOldText
+            flxReservations(flxReservations.Row, mintGridStatusCol) = constants.eReservationStatus.Pending
+            flxReservations(flxReservations.Row, mintGridDetailsStatusCol) = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Pending)
             ' Column 2 holds the reservation number. It must convert to Integer or CType throws.
-            intReservationNumber = CType(flxReservations(flxReservations.Row, 2), Integer)
+            intReservationNumber = CType(flxReservations(flxReservations.Row, mintGridReservationIdCol), Integer)
             UpdateReservationStatus(intReservationNumber, constants.eReservationStatus.Pending)
         End If
     End Sub
@@ -277,7 +277,7 @@ Partial Public Class Main
             If mblnIgnoreEvents Then
                 Exit Sub
             End If
-            vStatus = flxReservations(flxReservations.Row, 3)
+            vStatus = flxReservations(flxReservations.Row, mintGridStatusCol)
             ' Only Seated, Completed and Cancelled rank after Arrived, so only these prompt.
             ' Coming from Pending moves forward without a question.
             If vStatus = constants.eReservationStatus.Seated Then
@@ -289,9 +289,9 @@ Partial Public Class Main
             End If
             If blnShowPrompt Then
                 strNewText = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Arrived)
-                If Messages.ShowQuestion(795, strNewText) = 7 Then
+                If Messages.ShowQuestion(795, strNewText) = MsgBoxResult.No Then
                     mblnIgnoreEvents = True
-                    vStatus = flxReservations(flxReservations.Row, 3)
+                    vStatus = flxReservations(flxReservations.Row, mintGridStatusCol)
                     ' Pending and Arrived are absent here because the prompt never appears for
                     ' them.
                     If vStatus = constants.eReservationStatus.Seated Then
@@ -305,11 +305,11 @@ Partial Public Class Main
                     Exit Sub
                 End If
             End If
-            strOldText = flxReservations(flxReservations.Row, 4).ToString
-            flxReservations(flxReservations.Row, 5) = strOldText
-            flxReservations(flxReservations.Row, 3) = constants.eReservationStatus.Arrived
-            flxReservations(flxReservations.Row, 6) = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Arrived)
-            intReservationNumber = CType(flxReservations(flxReservations.Row, 2), Integer)
+            strOldText = flxReservations(flxReservations.Row, mintGridStaticDataCol).ToString
+            flxReservations(flxReservations.Row, mintGridDetailsCol) = strOldText
+            flxReservations(flxReservations.Row, mintGridStatusCol) = constants.eReservationStatus.Arrived
+            flxReservations(flxReservations.Row, mintGridDetailsStatusCol) = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Arrived)
+            intReservationNumber = CType(flxReservations(flxReservations.Row, mintGridReservationIdCol), Integer)
             UpdateReservationStatus(intReservationNumber, constants.eReservationStatus.Arrived)
         End If
     End Sub
@@ -324,7 +324,7 @@ Partial Public Class Main
             If mblnIgnoreEvents Then
                 Exit Sub
             End If
-            vStatus = flxReservations(flxReservations.Row, 3)
+            vStatus = flxReservations(flxReservations.Row, mintGridStatusCol)
             ' Only Completed and Cancelled rank after Seated.
             If vStatus = constants.eReservationStatus.Completed Then
                 blnShowPrompt = True
@@ -333,9 +333,9 @@ Partial Public Class Main
             End If
             If blnShowPrompt Then
                 strNewText = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Seated)
-                If Messages.ShowQuestion(795, strNewText) = 7 Then
+                If Messages.ShowQuestion(795, strNewText) = MsgBoxResult.No Then
                     mblnIgnoreEvents = True
-                    vStatus = flxReservations(flxReservations.Row, 3)
+                    vStatus = flxReservations(flxReservations.Row, mintGridStatusCol)
                     If vStatus = constants.eReservationStatus.Completed Then
                         optCompleted.Checked = True
                     ElseIf vStatus = constants.eReservationStatus.Cancelled Then
@@ -345,11 +345,11 @@ Partial Public Class Main
                     Exit Sub
                 End If
             End If
-            strOldText = flxReservations(flxReservations.Row, 4).ToString
-            flxReservations(flxReservations.Row, 5) = strOldText
-            flxReservations(flxReservations.Row, 3) = constants.eReservationStatus.Seated
-            flxReservations(flxReservations.Row, 6) = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Seated)
-            intReservationNumber = CType(flxReservations(flxReservations.Row, 2), Integer)
+            strOldText = flxReservations(flxReservations.Row, mintGridStaticDataCol).ToString
+            flxReservations(flxReservations.Row, mintGridDetailsCol) = strOldText
+            flxReservations(flxReservations.Row, mintGridStatusCol) = constants.eReservationStatus.Seated
+            flxReservations(flxReservations.Row, mintGridDetailsStatusCol) = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Seated)
+            intReservationNumber = CType(flxReservations(flxReservations.Row, mintGridReservationIdCol), Integer)
             UpdateReservationStatus(intReservationNumber, constants.eReservationStatus.Seated)
         End If
     End Sub
@@ -364,16 +364,16 @@ Partial Public Class Main
             If mblnIgnoreEvents Then
                 Exit Sub
             End If
-            vStatus = flxReservations(flxReservations.Row, 3)
+            vStatus = flxReservations(flxReservations.Row, mintGridStatusCol)
             ' Only Cancelled ranks after Completed.
             If vStatus = constants.eReservationStatus.Cancelled Then
                 blnShowPrompt = True
             End If
             If blnShowPrompt Then
                 strNewText = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Completed)
-                If Messages.ShowQuestion(795, strNewText) = 7 Then
+                If Messages.ShowQuestion(795, strNewText) = MsgBoxResult.No Then
                     mblnIgnoreEvents = True
-                    vStatus = flxReservations(flxReservations.Row, 3)
+                    vStatus = flxReservations(flxReservations.Row, mintGridStatusCol)
                     If vStatus = constants.eReservationStatus.Cancelled Then
                         optCancelled.Checked = True
                     End If
@@ -381,19 +381,19 @@ Partial Public Class Main
                     Exit Sub
                 End If
             End If
-            strOldText = flxReservations(flxReservations.Row, 4).ToString
-            flxReservations(flxReservations.Row, 5) = strOldText
-            flxReservations(flxReservations.Row, 3) = constants.eReservationStatus.Completed
-            flxReservations(flxReservations.Row, 6) = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Completed)
+            strOldText = flxReservations(flxReservations.Row, mintGridStaticDataCol).ToString
+            flxReservations(flxReservations.Row, mintGridDetailsCol) = strOldText
+            flxReservations(flxReservations.Row, mintGridStatusCol) = constants.eReservationStatus.Completed
+            flxReservations(flxReservations.Row, mintGridDetailsStatusCol) = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Completed)
 
-            intReservationNumber = CType(flxReservations(flxReservations.Row, 2), Integer)
+            intReservationNumber = CType(flxReservations(flxReservations.Row, mintGridReservationIdCol), Integer)
             UpdateReservationStatus(intReservationNumber, constants.eReservationStatus.Completed)
         End If
     End Sub
 
     Private Sub optCancelled_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optCancelled.CheckedChanged
         Dim strOldText As String
-        Dim blnUpdateReservation, blnRelease As Boolean
+        Dim blnUpdateReservation As Boolean
         Dim intReservationNumber, intResponse As Integer
 
         If optCancelled.Checked Then
@@ -401,16 +401,16 @@ Partial Public Class Main
                 Exit Sub
             End If
             blnUpdateReservation = True
-            strOldText = flxReservations(flxReservations.Row, 7).ToString
+            strOldText = flxReservations(flxReservations.Row, mintGridTableCol).ToString
             ' A non-blank column 7 makes cancelling ask question 906 first. A blank one cancels
             ' straight away.
             If strOldText.Trim.Length > 0 Then
                 intResponse = Messages.ShowQuestion(906)
-                If intResponse = 7 Then
+                If intResponse = MsgBoxResult.No Then
                     mblnIgnoreEvents = True
                     ' Re-checks the button for the status still in column 3 and moves focus to it,
                     ' so Cancelled ends up unchecked.
-                    Select Case flxReservations(flxReservations.Row, 3)
+                    Select Case flxReservations(flxReservations.Row, mintGridStatusCol)
                         Case constants.eReservationStatus.Pending
                             optPending.Checked = True
                             optPending.Focus()
@@ -431,16 +431,16 @@ Partial Public Class Main
 
             If blnUpdateReservation Then
                 'save current status
-                strOldText = flxReservations(flxReservations.Row, 4).ToString
-                flxReservations(flxReservations.Row, 5) = strOldText
+                strOldText = flxReservations(flxReservations.Row, mintGridStaticDataCol).ToString
+                flxReservations(flxReservations.Row, mintGridDetailsCol) = strOldText
 
                 'update the current status
-                flxReservations(flxReservations.Row, 3) = constants.eReservationStatus.Cancelled
-                flxReservations(flxReservations.Row, 6) = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Cancelled)
-                intReservationNumber = CType(flxReservations(flxReservations.Row, 2), Integer)
+                flxReservations(flxReservations.Row, mintGridStatusCol) = constants.eReservationStatus.Cancelled
+                flxReservations(flxReservations.Row, mintGridDetailsStatusCol) = staticInfo.GetText("RESERVATIONSTATUS", constants.eReservationStatus.Cancelled)
+                intReservationNumber = CType(flxReservations(flxReservations.Row, mintGridReservationIdCol), Integer)
                 UpdateReservationStatus(intReservationNumber, constants.eReservationStatus.Cancelled)
                 'release the table that was reserved
-                blnRelease = TableReservationInterface.ReleaseTableByReservation(intReservationNumber)
+                TableReservationInterface.ReleaseTableByReservation(intReservationNumber)
 
                 'does not matter is release but need to update display
                 loadReservations()
@@ -645,13 +645,13 @@ Partial Public Class Main
 
         ' Row is negative when no row is selected.
         If flxReservations.Row < 0 Then Exit Sub
-        lintReservationNumber = CType(flxReservations(flxReservations.Row, 2), Integer)
+        lintReservationNumber = CType(flxReservations(flxReservations.Row, mintGridReservationIdCol), Integer)
         ' Past reservations open in PastReservations and others in reservation. Both receive the
         ' reservation number from column 2.
         lblnInPast = IsReservationInPast(lintReservationNumber)
         If lblnInPast Then
             lfrmPastReservation = New PastReservations
-            FormUtils.SetDialogFormProperties(CType(lfrmPastReservation, Form))
+            FormUtils.SetDialogFormProperties(lfrmPastReservation)
             lfrmPastReservation.ShowDialog(lintReservationNumber)
             ' The grid reloads only when the dialog's reservation date is the date on display.
             If lfrmPastReservation.ReservationDate.Date = mdatCurrentReservationDate.Date Then
@@ -659,7 +659,7 @@ Partial Public Class Main
             End If
         Else
             lfrmReservation = New reservation
-            FormUtils.SetDialogFormProperties(CType(lfrmReservation, Form))
+            FormUtils.SetDialogFormProperties(lfrmReservation)
             lfrmReservation.ShowDialog(lintReservationNumber)
             If lfrmReservation.ReservationDate.Date = mdatCurrentReservationDate.Date Then
                 loadReservations()
