@@ -11,10 +11,10 @@ Partial Public Class Main
 
         Dim objCustomerForm As customer
         Dim intReservationId As Integer
-        Dim objReservation As New Reservations
+        Dim objReservation As Reservations
 
         If flxReservations.Row >= 0 Then
-            intReservationId = CInt(flxReservations.Item(flxReservations.Row, 2))
+            intReservationId = CInt(flxReservations.Item(flxReservations.Row, mintGridReservationIdCol))
             objReservation = ReservationsInterface.GetReservation(intReservationId)
 
             ' A CustomerId of 0 or -1 means the booking has no linked customer, so there is no
@@ -108,7 +108,7 @@ Partial Public Class Main
 
         Dim objRange As C1.Win.C1FlexGrid.CellRange
         Dim intSelectedMinute As Integer
-        Dim objOptions As New Options
+        Dim objOptions As Options
 
         If mintLoading = 0 Then
             ' Zero means no time has been picked yet, so the current time is used, rounded down to
@@ -166,7 +166,7 @@ Partial Public Class Main
                 objRange = flxReservations.Selection
                 ' r1 is the top row of the selection, so a multi-row selection keeps the earliest
                 ' time.
-                mintSelectedTime = CInt(flxReservations.Item(objRange.r1, 1))
+                mintSelectedTime = CInt(flxReservations.Item(objRange.r1, mintGridTimeCol))
             End If
         End If
 
@@ -179,7 +179,7 @@ Partial Public Class Main
 
         mintLoading = mintLoading + 1
         For intLoop = 0 To flxReservations.Rows.Count - 1
-            If CInt(flxReservations.Item(intLoop, 1)) = mintSelectedTime Then
+            If CInt(flxReservations.Item(intLoop, mintGridTimeCol)) = mintSelectedTime Then
                 flxReservations.Row = intLoop
                 blnFound = True
                 Exit For
@@ -190,11 +190,11 @@ Partial Public Class Main
         ' slot, and the last row only when it is after the last slot. A time that falls between
         ' two rows leaves the current selection unchanged.
         If blnFound = False And flxReservations.Rows.Count > 0 Then
-            If mintSelectedTime < CInt(flxReservations.Item(0, 1)) Then
+            If mintSelectedTime < CInt(flxReservations.Item(0, mintGridTimeCol)) Then
                 ' Selects columns 0 to 5 of the row, the same span used for the last row below.
                 flxReservations.Select(0, 0, 0, 5)
             End If
-            If mintSelectedTime > CInt(flxReservations.Item(flxReservations.Rows.Count - 1, 1)) Then
+            If mintSelectedTime > CInt(flxReservations.Item(flxReservations.Rows.Count - 1, mintGridTimeCol)) Then
                 flxReservations.Select(flxReservations.Rows.Count - 1, 0, flxReservations.Rows.Count - 1, 5)
             End If
         End If
@@ -223,18 +223,18 @@ Partial Public Class Main
         flxReservations.Clear(C1.Win.C1FlexGrid.ClearFlags.All)
         controlUtils.FormatC1ReservationFlexGrid(flxReservations, 8)
 
-        controlUtils.FormatC1FlexGridAddColumn(flxReservations, 0, "Formatted Time", 50, True, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
-        controlUtils.FormatC1FlexGridAddColumn(flxReservations, 1, "Time", 50, False, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
-        controlUtils.FormatC1FlexGridAddColumn(flxReservations, 2, "ReservationId", 75, False, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
-        controlUtils.FormatC1FlexGridAddColumn(flxReservations, 3, "Status", 100, False, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
-        controlUtils.FormatC1FlexGridAddColumn(flxReservations, 4, "Static", 100, False, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
-        controlUtils.FormatC1FlexGridAddColumn(flxReservations, 5, "Details", 170, True, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
-        controlUtils.FormatC1FlexGridAddColumn(flxReservations, 6, "Display Status", 100, True, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
-        controlUtils.FormatC1FlexGridAddColumn(flxReservations, 7, "Table", 50, True, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
+        controlUtils.FormatC1FlexGridAddColumn(flxReservations, mintGridFormatTimeCol, "Formatted Time", 50, True, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
+        controlUtils.FormatC1FlexGridAddColumn(flxReservations, mintGridTimeCol, "Time", 50, False, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
+        controlUtils.FormatC1FlexGridAddColumn(flxReservations, mintGridReservationIdCol, "ReservationId", 75, False, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
+        controlUtils.FormatC1FlexGridAddColumn(flxReservations, mintGridStatusCol, "Status", 100, False, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
+        controlUtils.FormatC1FlexGridAddColumn(flxReservations, mintGridStaticDataCol, "Static", 100, False, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
+        controlUtils.FormatC1FlexGridAddColumn(flxReservations, mintGridDetailsCol, "Details", 170, True, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
+        controlUtils.FormatC1FlexGridAddColumn(flxReservations, mintGridDetailsStatusCol, "Display Status", 100, True, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
+        controlUtils.FormatC1FlexGridAddColumn(flxReservations, mintGridTableCol, "Table", 50, True, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
 
         flxReservations.AllowMerging = C1.Win.C1FlexGrid.AllowMergingEnum.Free
         ' Only column 0 merges, so adjacent rows with equal formatted times share one time cell.
-        flxReservations.Cols(0).AllowMerging = True
+        flxReservations.Cols(mintGridFormatTimeCol).AllowMerging = True
 
 
         optSummary.Checked = True
@@ -280,7 +280,7 @@ Partial Public Class Main
         ElseIf flxReservations.RowSel >= 0 Then
             ' Column 2 holds the reservation id. A value of 0 marks a time slot with no booking,
             ' so the status options and Edit are disabled.
-            If CInt(flxReservations.Item(flxReservations.Row, 2)) <> 0 Then
+            If CInt(flxReservations.Item(flxReservations.Row, mintGridReservationIdCol)) <> 0 Then
                 optPending.Enabled = True
                 optArrived.Enabled = True
                 optSeated.Enabled = True
@@ -293,16 +293,16 @@ Partial Public Class Main
                 mblnIgnoreEvents = True
                 ' Column 3 status codes are 1 Pending, 2 Arrived, 3 Seated, 4 Completed and 5
                 ' Cancelled. Any other value clears all five options.
-                Select Case CInt(flxReservations.Item(flxReservations.Row, 3))
-                    Case Is = 1
+                Select Case CInt(flxReservations.Item(flxReservations.Row, mintGridStatusCol))
+                    Case Is = Constants.eReservationStatus.Pending
                         optPending.Checked = True
-                    Case Is = 2
+                    Case Is = Constants.eReservationStatus.Arrived
                         optArrived.Checked = True
-                    Case Is = 3
+                    Case Is = Constants.eReservationStatus.Seated
                         optSeated.Checked = True
-                    Case Is = 4
+                    Case Is = Constants.eReservationStatus.Completed
                         optCompleted.Checked = True
-                    Case Is = 5
+                    Case Is = Constants.eReservationStatus.Cancelled
                         optCancelled.Checked = True
                     Case Else
                         optPending.Checked = False
@@ -326,7 +326,7 @@ Partial Public Class Main
     Private Sub SetupWalkinButton()
 
         Dim intTime As Integer
-        Dim objOptions As New Options
+        Dim objOptions As Options
 
         objOptions = optionsInterface.GetOptions()
         ' This uses today's weekday, not the viewed date, because a walk-in is always for today. A
@@ -407,7 +407,7 @@ Partial Public Class Main
 
             LoadItAll()
             optSummary.Checked = True
-            flxReservations.Cols(6).Visible = False
+            flxReservations.Cols(mintGridDetailsStatusCol).Visible = False
         Else
             Messages.ShowInformation(826)
         End If
@@ -454,7 +454,7 @@ Partial Public Class Main
 
         If flxReservations.Row >= 0 Then
             ' Find selected hour on grid 
-            intSelectedTime = CInt(flxReservations.Item(flxReservations.Row, 1))
+            intSelectedTime = CInt(flxReservations.Item(flxReservations.Row, mintGridTimeCol))
 
             FormUtils.SetDialogFormProperties(objReservation)
             objReservation.ShowDialog(mdatCurrentReservationDate, intSelectedTime)
@@ -480,7 +480,7 @@ Partial Public Class Main
 
         If flxReservations.Row >= 0 Then
             ' Find selected hour on grid 
-            intSelectedTime = CInt(flxReservations.Item(flxReservations.Row, 1))
+            intSelectedTime = CInt(flxReservations.Item(flxReservations.Row, mintGridTimeCol))
 
             FormUtils.SetDialogFormProperties(objReservation)
             objReservation.ShowDialog(mdatCurrentReservationDate, intSelectedTime)
@@ -495,9 +495,9 @@ Partial Public Class Main
 
     Private Sub DoTableMap()
 
-        Dim objNameArray As New ArrayList
+        Dim objNameArray As ArrayList
         Dim blnCancel As Boolean
-        Dim objTableMapName As New TableMapName
+        Dim objTableMapName As TableMapName
         Dim objSelectMap As New SelectMap
         Dim intMapToDisplay As Integer
         Dim objTableMap As New TableMapDesign
@@ -551,8 +551,6 @@ Partial Public Class Main
 
         Dim objBackups As Backups
         Dim blnResult As Boolean
-        Dim datNextTime As DateTime
-        Dim strCurrentDbName As String
 
         objBackups = BackupsInterface.GetBackups()
 
@@ -578,8 +576,7 @@ Partial Public Class Main
                     Cursor.Current = Cursors.WaitCursor
 
                     ' Perform backup.
-                    strCurrentDbName = Database.GetCurrentDatabaseName
-                    blnResult = BackupsInterface.PerformScheduledBackup(strCurrentDbName)
+                    blnResult = BackupsInterface.PerformScheduledBackup(Database.GetCurrentDatabaseName)
                     Cursor.Current = Cursors.Default
 
                     If Not blnResult Then
@@ -596,8 +593,7 @@ Partial Public Class Main
 
                 Else
                     'calculate the next scheduled backup time
-                    datNextTime = BackupsInterface.CalculateNextBackupTime(objBackups)
-                    objBackups.NextBackupTime = datNextTime
+                    objBackups.NextBackupTime = BackupsInterface.CalculateNextBackupTime(objBackups)
 
 
                     If Not BackupsInterface.Update(objBackups) Then
