@@ -169,9 +169,9 @@ Partial Public Class Main
 				ShowHelpTOC(Me)
 
 			Case "mnuHelpCheckUpdates"
-				Dim o As New CheckUpdates
-				SetDialogFormProperties(o)
-				o.Show()
+				Dim frmCheckUpdates As New CheckUpdates
+				SetDialogFormProperties(frmCheckUpdates)
+				frmCheckUpdates.Show()
 
 			Case "mnuHelpAbout"
 				Dim frmAbout As New About
@@ -205,20 +205,20 @@ Partial Public Class Main
 	''' "0". Adding a reservation is always allowed.
 	''' </summary>
 	Private Sub UltraToolbarsManager1_BeforeToolDropdown(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.BeforeToolDropdownEventArgs) Handles UltraToolbarsManager1.BeforeToolDropdown
-		Dim booViewActive As Boolean = True
+		Dim blnViewActive As Boolean = True
 
-		If optSummary.Checked Then booViewActive = False
+		If optSummary.Checked Then blnViewActive = False
 
 		If flxReservations.RowSel >= 0 Then
-			If CStr(flxReservations(flxReservations.Row, 2)) = "" Or CStr(flxReservations(flxReservations.Row, 2)) = "0" Then booViewActive = False
+			If CStr(flxReservations(flxReservations.Row, mintGridReservationIdCol)) = "" Or CStr(flxReservations(flxReservations.Row, mintGridReservationIdCol)) = "0" Then blnViewActive = False
 		Else
-			booViewActive = False
+			blnViewActive = False
 		End If
 
 		Dim btViewRes As Infragistics.Win.UltraWinToolbars.ButtonTool = UltraToolbarsManager1.Tools("mnuPopViewReservation")
-		btViewRes.SharedProps.Enabled = booViewActive
+		btViewRes.SharedProps.Enabled = blnViewActive
 		Dim btViewCust As Infragistics.Win.UltraWinToolbars.ButtonTool = UltraToolbarsManager1.Tools("mnuPopViewCustomer")
-		btViewCust.SharedProps.Enabled = booViewActive
+		btViewCust.SharedProps.Enabled = blnViewActive
 		Dim btAddRes As Infragistics.Win.UltraWinToolbars.ButtonTool = UltraToolbarsManager1.Tools("mnuPopAddReservation")
 		btAddRes.SharedProps.Enabled = True
 
@@ -256,10 +256,10 @@ Partial Public Class Main
 
 		'-- Check for a new Day		
 		If mdatCurrentDate.Date <> Now.Date Then
-			Dim d As Date
+			Dim datViewed As Date
 			' The reservation date in view is saved before the display dates are rebuilt, so the
 			' same date is shown again afterwards.
-			d = mdatCurrentReservationDate
+			datViewed = mdatCurrentReservationDate
 			' The timer is stopped while the day-change message is open so later ticks cannot show
 			' it again; it is restarted only after the display is rebuilt.
 			tmrNewDay.Enabled = False
@@ -270,9 +270,9 @@ Partial Public Class Main
 			setupDisplayDates()
 			SetupDateOptionButtons()
 			' Setting the date one day ahead and then back makes the control see a real change to
-			' d, so its change handling runs even though the date is the same as before.
-			cdteReservation.Value = DateAdd(DateInterval.Day, 1, d)
-			cdteReservation.Value = d
+			' datViewed, so its change handling runs even though the date is the same as before.
+			cdteReservation.Value = DateAdd(DateInterval.Day, 1, datViewed)
+			cdteReservation.Value = datViewed
 			tmrNewDay.Enabled = True
 
 		End If
