@@ -112,12 +112,9 @@ Partial Public Class SetupWizard
 	End Sub
 
 	Private Sub btnBrowseDbSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseDbSelect.Click
-		Dim strNewDbPath As String
 		'set the location of the existing database
-		strNewDbPath = ctxtDatabaseName.Text
 		' A cancelled dialog returns the text box contents unchanged.
-		strNewDbPath = FindExistingDb(strNewDbPath)
-		ctxtDatabaseName.Text = strNewDbPath
+		ctxtDatabaseName.Text = FindExistingDb(ctxtDatabaseName.Text)
 
 	End Sub
 
@@ -298,8 +295,7 @@ Partial Public Class SetupWizard
 	''' </summary>
 	Private Sub CancelSetup(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancelWelcome.Click, btnCancelDbType.Click, btnCancelDbSelect.Click, btnCancelDbLocation.Click, btnCancelFrequency.Click, btnCancelLength.Click, btnCancelOccupancy.Click, btnCancelReview.Click, btnCancelAreaCode.Click, btnCancelHours.Click
 		'handle the cancel click
-		Dim blnContinue As Boolean
-		blnContinue = HandleCancel()
+		HandleCancel()
 
 	End Sub
 
@@ -324,7 +320,6 @@ Partial Public Class SetupWizard
 	End Function
 	Private Function FindExistingDb(ByVal strInitialDir As String) As String
 		Dim objOpen As New OpenFileDialog
-		Dim intReturn As Integer
 
 		objOpen.Title = "Find Database"
 		If strInitialDir.Length <> 0 Then
@@ -338,8 +333,7 @@ Partial Public Class SetupWizard
 		objOpen.Multiselect = False
 		objOpen.FileName = ""
 		objOpen.CheckFileExists = False 'we will do this ourselves
-		intReturn = CInt(objOpen.ShowDialog)
-		If intReturn = DialogResult.OK Then
+		If objOpen.ShowDialog = DialogResult.OK Then
 			Return objOpen.FileName
 		Else
 			'the user cancelled do not change whe value in the text box
@@ -692,9 +686,9 @@ Partial Public Class SetupWizard
 						childNode.Override.NodeAppearance.Image = 3
 					Else
 						Select Case GetDriveTypeApi(node_name)
-							Case 2, 5
+							Case DRIVE_REMOVABLE, DRIVE_CDROM
 								childNode.Override.NodeAppearance.Image = 5
-							Case 3
+							Case DRIVE_FIXED
 								childNode.Override.NodeAppearance.Image = 4
 							Case Else
 								childNode.Override.ReserveImageSpace = Infragistics.Win.DefaultableBoolean.[True]
