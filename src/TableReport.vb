@@ -66,7 +66,7 @@ Partial Public Class TableReport
         'Subtract one day
         'Reset the button states
         'Reset the grid  headers and data
-        mdatCurrentDisplayDate = CDate(DateAdd(DateInterval.Day, -1, mdatCurrentDisplayDate))
+        mdatCurrentDisplayDate = DateAdd(DateInterval.Day, -1, mdatCurrentDisplayDate)
         ' The buttons are disabled at either end of the period, so stepping never leaves DatesFrom
         ' to DatesTo. The dates are compared for exact equality, so both bounds must be whole days
         ' apart.
@@ -78,7 +78,7 @@ Partial Public Class TableReport
 
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
         'Add one day
-        mdatCurrentDisplayDate = CDate(DateAdd(DateInterval.Day, 1, mdatCurrentDisplayDate))
+        mdatCurrentDisplayDate = DateAdd(DateInterval.Day, 1, mdatCurrentDisplayDate)
         'Reset the button states
         SetupDateButtons()
         'Reset the grid headers and data
@@ -216,7 +216,7 @@ Partial Public Class TableReport
         'Set the grid headers for the selected date from the tables that are available
         Dim objTableMap As TableMap
         Dim objDictEnum As IDictionaryEnumerator
-        Dim slstTableMaps As New SortedList
+        Dim slstTableMaps As SortedList
         Dim intRowIndex As Integer
         Dim intColIndex As Integer
         Dim intTimeIndex As Integer
@@ -430,7 +430,7 @@ Partial Public Class TableReport
     End Sub
     Private Sub FillData()
         'For that date fill in the confirmed and on hold reservations with an X
-        Dim dvTempEnp As DataView
+        Dim dvReservations As DataView
         Dim intCnt As Integer
         Dim intColCnt As Integer
         Dim intInUseLen As Integer
@@ -439,7 +439,7 @@ Partial Public Class TableReport
         Dim objOptions As rmsDefinitions.Options
         Dim objTableOptions As rmsDefinitions.TableOptions
         Dim strFilter As String
-        Dim drvTempEnp As DataRowView
+        Dim drvReservation As DataRowView
 
 
         objOptions = getOptions()
@@ -461,8 +461,8 @@ Partial Public Class TableReport
 
         ' A missing dataset leaves the grid without marks.
         If mdsData Is Nothing Then Exit Sub
-        dvTempEnp = New DataView
-        With dvTempEnp
+        dvReservations = New DataView
+        With dvReservations
             .Table = mdsData.Tables(0)
 
             'Apply a filter by the display date
@@ -471,22 +471,21 @@ Partial Public Class TableReport
             .RowFilter = strFilter
         End With
 
-        Dim vcsGrayed As CellStyle
-        vcsGrayed = flxTableMap.Styles.Add("Fifth")
-        For intCnt = 0 To dvTempEnp.Count - 1
+        flxTableMap.Styles.Add("Fifth")
+        For intCnt = 0 To dvReservations.Count - 1
 
-            drvTempEnp = dvTempEnp.Item(intCnt)
+            drvReservation = dvReservations.Item(intCnt)
 
             'look at the start time , calculate its position relative 
             'to the most early time of the grid
             'Set that cell plus the number of intervales in use - 1 cells to an X
-            intRowIndex = GetDiffInPeriods(objOptions.Granularity, mintStartTime, CType(drvTempEnp.Item("ReservationTime"), Integer))
+            intRowIndex = GetDiffInPeriods(objOptions.Granularity, mintStartTime, CType(drvReservation.Item("ReservationTime"), Integer))
             'Enter the time into the first empty column cell
             intColIndex = 0
             If mobjReportOptions.TablesAcrossTop Then
                 'Get the appropriate column for the first empty cell
                 For intColCnt = 0 To flxTableMap.Cols.Count - 1
-                    If CInt(flxTableMap.Item(0, intColCnt)) = CInt(drvTempEnp.Item("TableId")) Then
+                    If CInt(flxTableMap.Item(0, intColCnt)) = CInt(drvReservation.Item("TableId")) Then
                         intColIndex = intColCnt
                         Exit For
                     End If
@@ -494,7 +493,7 @@ Partial Public Class TableReport
             Else
                 'Get the appropriate row in which to enter the first empty cell
                 For intColCnt = 0 To flxTableMap.Rows.Count - 1
-                    If CInt(flxTableMap.Item(intColCnt, 0)) = CInt(drvTempEnp.Item("TableId")) Then
+                    If CInt(flxTableMap.Item(intColCnt, 0)) = CInt(drvReservation.Item("TableId")) Then
                         intColIndex = intColCnt
                         Exit For
                     End If
