@@ -90,8 +90,6 @@ Partial Public Class CustomerReport
             'Set the report to the preview pane
             Me.C1PrintPreview1.Document = Me.C1Report1.Document
         Catch ex As Exception
-            Dim prn As New System.Drawing.Printing.PrinterSettings
-            prn.PrinterName = "Screen"
             Me.C1Report1.Document.PrinterSettings.PrinterName = "Screen"
             Me.C1PrintPreview1.Document = Me.C1Report1.Document
         End Try
@@ -104,13 +102,13 @@ Partial Public Class CustomerReport
     Private Sub SetRegistrationName()
         ' The registration name comes from the activation data and is printed on the report.
         Dim Activation As rmsInterface.Activation
-        Dim strPharmacy As String
+        Dim strRegistrationName As String
 
         Activation = New rmsInterface.Activation(True)
 
-        strPharmacy = Activation.GetRegistrationName()
+        strRegistrationName = Activation.GetRegistrationName()
 
-        Me.C1Report1.Fields("registrationNameLbl").Text = strPharmacy
+        Me.C1Report1.Fields("registrationNameLbl").Text = strRegistrationName
     End Sub
 
     Private Sub C1PrintPreview1_PreviewButtonClick(ByVal sender As Object, ByVal e As C1.Win.C1PrintPreview.PreviewToolBarButtonClickEventArgs) Handles C1PrintPreview1.PreviewButtonClick
