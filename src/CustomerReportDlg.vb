@@ -64,9 +64,9 @@ Public Class CustomerReportDlg
         objReportOptions.ShowPhoneNumber = chkPhoneNumber.Checked
         objReportOptions.ShowNumberVisits = chkNumberOfVisits.Checked
         If optSortVisits.Checked Then
-            objReportOptions.SortType = 1
+            objReportOptions.SortType = rmsDefinitions.CustomerReport.eTrendSort.NumberVisits
         ElseIf optSortAreaCode.Checked Then
-            objReportOptions.SortType = 2
+            objReportOptions.SortType = rmsDefinitions.CustomerReport.eTrendSort.AreaCode
         ElseIf optSortPhoneNumber.Checked Then
             objReportOptions.SortType = 3
         Else
