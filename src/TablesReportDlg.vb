@@ -62,7 +62,7 @@ Public Partial Class TablesReportDlg
     'Set Controls with Default values from database.
     Private Sub SetDefaults()
 
-        Dim objOptions As New rmsDefinitions.Options
+        Dim objOptions As rmsDefinitions.Options
 
         ' Get the default options details
         objOptions = rmsInterface.optionsInterface.GetOptions()
@@ -179,7 +179,7 @@ Public Partial Class TablesReportDlg
 
     Private Sub GenerateReport(ByVal objReportOptions As rmsDefinitions.TableReport, ByRef objReportMargins As rmsDefinitions.ReportMargins)
 
-        Dim dsTableData As New DataSet
+        Dim dsTableData As DataSet
         Dim intResult As Integer
         Dim blnGennerate As Boolean
 
@@ -206,10 +206,8 @@ Public Partial Class TablesReportDlg
     Private Function BuildDataTable(ByVal dsTableData As DataSet) As DataTable
 
         Dim dtbReportData As New DataTable
-        Dim arlMapForms As New ArrayList
-        Dim tblMap As New rmsDefinitions.TableMap
 
-        arlMapForms = rmsInterface.TableMapInterface.GetArrayList()
+        rmsInterface.TableMapInterface.GetArrayList()
         dtbReportData.Columns.Add(New DataColumn("ReservationDate", GetType(System.DateTime))) 'Date
         dtbReportData.Columns.Add(New DataColumn("ReservationTime", GetType(Integer))) 'Time
         dtbReportData.Columns.Add(New DataColumn("ReservationTimeDisplay", GetType(String))) 'Time
