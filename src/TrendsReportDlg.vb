@@ -25,14 +25,14 @@ Public Class TrendsReportDlg
     End Sub
 
     Private Sub TrendsReportDlg_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim SysOPts As New Options
+        Dim SysOptions As Options
         Cursor.Current = Cursors.WaitCursor
 
-        SysOPts = optionsInterface.GetOptions
+        SysOptions = optionsInterface.GetOptions
 
         ' Granularity values 1 to 4 map to 60, 30, 15 and 10 minutes. Any other value leaves
         ' mintGranularityMinutes at 0.
-        Select Case SysOPts.Granularity
+        Select Case SysOptions.Granularity
             Case 1
                 mintGranularityMinutes = 60
             Case 2
@@ -256,10 +256,6 @@ Public Class TrendsReportDlg
     Private Sub btnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerate.Click
         Dim blnRetVal As Boolean
         Dim reportOptions As New rmsDefinitions.TrendsReport
-        Dim fromHour, ToHour As Integer
-
-        fromHour = cboFromHours.SelectedValue
-        ToHour = cboToHours.SelectedValue
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -554,7 +550,7 @@ Public Class TrendsReportDlg
 
     Private Sub GenerateReport(ByVal objReportOptions As rmsDefinitions.TrendsReport)
         Dim blnRetVal As Boolean
-        Dim objChartDataset As New DataSet
+        Dim objReportDataset As New DataSet
         Dim dtChartData As DataTable
         Dim dtTable As New DataTable
 
@@ -574,7 +570,7 @@ Public Class TrendsReportDlg
         ' this table is added to the report's DataSet next.
         dtChartData = dtTable.Copy
 
-        objChartDataset.Tables.Add(dtTable)
+        objReportDataset.Tables.Add(dtTable)
 
         If dtTable.Rows.Count > 0 Then
             If chkGenerateChart.Checked = True Then
@@ -584,13 +580,12 @@ Public Class TrendsReportDlg
 
             If chkGenerateReport.Checked = True Then
                 Dim frmReport As New TrendsReport
-                frmReport.Show(objChartDataset, objReportOptions)
+                frmReport.Show(objReportDataset, objReportOptions)
             End If
         End If
     End Sub
 
     Private Sub GenerateReportByFunction(ByVal objReportOptions As rmsDefinitions.TrendsReport)
-        Dim blnRetVal As Boolean
         Dim objReportDataset As New DataSet
         Dim dtTable As DataTable
         Dim dtChartData As DataTable
@@ -601,7 +596,7 @@ Public Class TrendsReportDlg
         ' by-function table.
         If chkGenerateChart.Checked = True Then
             dtChartData = New DataTable()
-            blnRetVal = GenerateDataTable(dtChartData, objReportOptions)
+            GenerateDataTable(dtChartData, objReportOptions)
             ' An empty chart or report table is skipped without any message.
             If dtChartData.Rows.Count > 0 Then
                 frmChart.Show(dtChartData, objReportOptions)
@@ -611,7 +606,7 @@ Public Class TrendsReportDlg
         If chkGenerateReport.Checked = True Then
             dtTable = New DataTable()
 
-            blnRetVal = GenerateDataTableByFunction(dtTable, objReportOptions)
+            GenerateDataTableByFunction(dtTable, objReportOptions)
 
             If dtTable.Rows.Count > 0 Then
                 objReportDataset.Tables.Add(dtTable)
@@ -620,7 +615,7 @@ Public Class TrendsReportDlg
         End If
     End Sub
 
-    Private Function CalculateNextStartTime(ByVal datPeriodStartDate As Date, ByRef datPeriodEndDate As Date, ByVal intPeriodStartTime As Integer, ByRef intPeriodEndTime As Integer, ByVal decSumBy As Decimal, ByVal vintAbsoluteStartTime As Integer, ByVal vintAbsoluteEndTime As Integer, ByRef vdatAbsoluteEndDate As Date, ByRef datNextStartDate As Date, ByRef intNextStartTime As Integer) As Boolean
+    Private Function CalculateNextStartTime(ByVal datPeriodStartDate As Date, ByRef datPeriodEndDate As Date, ByVal intPeriodStartTime As Integer, ByRef intPeriodEndTime As Integer, ByVal decSumBy As Decimal, ByVal vintAbsoluteStartTime As Integer, ByVal vintAbsoluteEndTime As Integer, ByRef rdatAbsoluteEndDate As Date, ByRef datNextStartDate As Date, ByRef intNextStartTime As Integer) As Boolean
         Dim blnLastPeriod As Boolean = False
         Dim intHours, intMinutes, intDaysInMonth As Integer
         Dim objCalendar As GregorianCalendar
@@ -650,7 +645,7 @@ Public Class TrendsReportDlg
                     intNextStartTime = vintAbsoluteStartTime
                     datPeriodEndDate = datPeriodStartDate
                     datNextStartDate = DateAdd(DateInterval.Day, 1, datPeriodStartDate)
-                    If datNextStartDate > vdatAbsoluteEndDate Then
+                    If datNextStartDate > rdatAbsoluteEndDate Then
                         blnLastPeriod = True
                     End If
                 Else
@@ -668,7 +663,7 @@ Public Class TrendsReportDlg
                     intNextStartTime = vintAbsoluteStartTime
                     datPeriodEndDate = datPeriodStartDate
                     datNextStartDate = DateAdd(DateInterval.Day, 1, datPeriodStartDate)
-                    If datNextStartDate > vdatAbsoluteEndDate Then
+                    If datNextStartDate > rdatAbsoluteEndDate Then
                         blnLastPeriod = True
                     End If
                 Else
@@ -683,7 +678,7 @@ Public Class TrendsReportDlg
                 intPeriodEndTime = vintAbsoluteEndTime
                 datNextStartDate = DateAdd(DateInterval.Day, 1, datPeriodStartDate)
                 datPeriodEndDate = datPeriodStartDate
-                If datNextStartDate > vdatAbsoluteEndDate Then
+                If datNextStartDate > rdatAbsoluteEndDate Then
                     blnLastPeriod = True
                 End If
             ' A week runs from the start date through the sixth day after it. The last week is cut
@@ -693,9 +688,9 @@ Public Class TrendsReportDlg
                 intPeriodEndTime = vintAbsoluteEndTime
                 datNextStartDate = DateAdd(DateInterval.Day, 7, datPeriodStartDate)
                 datPeriodEndDate = DateAdd(DateInterval.Day, 6, datPeriodStartDate)
-                If datNextStartDate > vdatAbsoluteEndDate Then
+                If datNextStartDate > rdatAbsoluteEndDate Then
                     blnLastPeriod = True
-                    datPeriodEndDate = vdatAbsoluteEndDate
+                    datPeriodEndDate = rdatAbsoluteEndDate
                 End If
             ' A "month" is the number of days in the start date's month, counted from the start
             ' date. For example, starting on 15 Jan adds 31 days, so the next start is 15 Feb and
@@ -707,9 +702,9 @@ Public Class TrendsReportDlg
                 intPeriodEndTime = vintAbsoluteEndTime
                 datNextStartDate = DateAdd(DateInterval.Day, intDaysInMonth, datPeriodStartDate)
                 datPeriodEndDate = DateAdd(DateInterval.Day, intDaysInMonth - 1, datPeriodStartDate)
-                If datNextStartDate > vdatAbsoluteEndDate Then
+                If datNextStartDate > rdatAbsoluteEndDate Then
                     blnLastPeriod = True
-                    datPeriodEndDate = vdatAbsoluteEndDate
+                    datPeriodEndDate = rdatAbsoluteEndDate
                 End If
         End Select
 
