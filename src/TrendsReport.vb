@@ -31,7 +31,7 @@ Partial Public Class TrendsReport
     '************************************************************************************************
     '       Desc:   Form load - The work gets done here
     '************************************************************************************************
-    Private Sub junk2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub TrendsReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Create/Display an info message
         Dim objInfo As New PreviewMessage
@@ -67,7 +67,7 @@ Partial Public Class TrendsReport
         Cursor.Current = Cursors.WaitCursor
 
         'Build the report
-        If mobjReportOptions.GroupBy = 3 Then
+        If mobjReportOptions.GroupBy = rmsDefinitions.TrendsReport.Grouping.GroupByFunction Then
             ' The function layout is built in code from the data columns, so its recordset is
             ' bound before BuildByFunctionReport reads the table.
             C1Report1.Load("trends.xml", "Trends By Function")
@@ -85,13 +85,13 @@ Partial Public Class TrendsReport
             'Load the report
             C1Report1.Load("trends.xml", "Trends")
             'The report is dependant on the number of columns
-            xyz()
+            BuildReport()
 
             'Add the registration name for the report
             SetRegistrationName()
 
-            ' The recordset is assigned after xyz, because xyz loads the report definition
-            ' again.
+            ' The recordset is assigned after BuildReport, because BuildReport loads the report
+            ' definition again.
             C1Report1.DataSource.Recordset = mdsData.Tables("data")
             C1PrintPreview1.Document = C1Report1.Document
         End If
@@ -131,7 +131,7 @@ Partial Public Class TrendsReport
                     Case ".csv"
                         ' The by-function layout has a variable set of columns, so it needs
                         ' its own CSV writer.
-                        If mobjReportOptions.GroupBy = 3 Then
+                        If mobjReportOptions.GroupBy = rmsDefinitions.TrendsReport.Grouping.GroupByFunction Then
                             bOK = WriteCsvFileByFunction(sFilename)
                         Else
                             bOK = WriteCsvFile(sFilename)
@@ -145,7 +145,7 @@ Partial Public Class TrendsReport
     '************************************************************************************
     'Description:   Hide unwanted bits and pieces
     '************************************************************************************
-    Private Sub xyz()
+    Private Sub BuildReport()
         Dim bMultipleCustomerTotals As Boolean
         Dim bMultipleSizeTotals As Boolean
         Dim bMultipleWaitTotals As Boolean
@@ -468,7 +468,7 @@ Partial Public Class TrendsReport
 
         'Add the grid column number for build purposes
         Dim iLeft As Integer
-        Dim sTcField As C1.Win.C1Report.Field
+        Dim oField As C1.Win.C1Report.Field
         Dim iColIndex As Integer
         Dim oSection As C1.Win.C1Report.Section
 
@@ -478,22 +478,22 @@ Partial Public Class TrendsReport
         oSection.Visible = True
 
         'Add the heading - type description
-        sTcField = oSection.Fields.Add("FldTypeDesc", "TypeDesc", 250, 100, 8000, 540)
+        oField = oSection.Fields.Add("FldTypeDesc", "TypeDesc", 250, 100, 8000, 540)
         ' Calculated makes "TypeDesc" an expression evaluated against the data, not literal
         ' text. The "Date" heading below is not calculated, so it prints as written.
-        sTcField.Calculated = True
-        sTcField.Font.Size = 12
-        sTcField.Font.Bold = True
-        sTcField.Font.Name = "Times New Roman"
-        sTcField.ForeColor = System.Drawing.Color.Black
+        oField.Calculated = True
+        oField.Font.Size = 12
+        oField.Font.Bold = True
+        oField.Font.Name = "Times New Roman"
+        oField.ForeColor = System.Drawing.Color.Black
 
         'Add the heading - Date
-        sTcField = oSection.Fields.Add("FldDate", "Date", 0, 570, 600, 840)
-        sTcField.Font.Size = 10
-        sTcField.Font.Bold = True
-        sTcField.Font.Name = "Times New Roman"
-        sTcField.ForeColor = System.Drawing.Color.Black
-        sTcField.Align = C1.Win.C1Report.FieldAlignEnum.LeftMiddle
+        oField = oSection.Fields.Add("FldDate", "Date", 0, 570, 600, 840)
+        oField.Font.Size = 10
+        oField.Font.Bold = True
+        oField.Font.Name = "Times New Roman"
+        oField.ForeColor = System.Drawing.Color.Black
+        oField.Align = C1.Win.C1Report.FieldAlignEnum.LeftMiddle
 
         iLeft = 850
         'Add the titles - start at column 4 since the first 3 are always Date, Sat/Sun, Day of week
@@ -502,12 +502,12 @@ Partial Public Class TrendsReport
             ' Each title uses the data column's caption as literal text, placed at the same
             ' left edge as its detail field below. The pitch is 770, giving 850, 1620, 2390
             ' and so on.
-            sTcField = oSection.Fields.Add("FldDate", mdsData.Tables("Data").Columns(iColIndex).Caption, iLeft, 570, 560, 840)
-            sTcField.Font.Size = 10
-            sTcField.Font.Bold = True
-            sTcField.Font.Name = "Times New Roman"
-            sTcField.ForeColor = System.Drawing.Color.Black
-            sTcField.Align = C1.Win.C1Report.FieldAlignEnum.LeftMiddle
+            oField = oSection.Fields.Add("FldDate", mdsData.Tables("Data").Columns(iColIndex).Caption, iLeft, 570, 560, 840)
+            oField.Font.Size = 10
+            oField.Font.Bold = True
+            oField.Font.Name = "Times New Roman"
+            oField.ForeColor = System.Drawing.Color.Black
+            oField.Align = C1.Win.C1Report.FieldAlignEnum.LeftMiddle
 
             iLeft = iLeft + 770
 
@@ -523,13 +523,13 @@ Partial Public Class TrendsReport
         For iColIndex = 4 To mdsData.Tables("Data").Columns.Count - 1
 
             'Add the control
-            sTcField = oSection.Fields.Add("FldDate", "Column" & (iColIndex - 3), iLeft, 0, 560, 285)
-            sTcField.Calculated = True
-            sTcField.Font.Size = 8
-            sTcField.Font.Bold = False
-            sTcField.Font.Name = "Arial"
-            sTcField.ForeColor = System.Drawing.Color.Black
-            sTcField.Align = C1.Win.C1Report.FieldAlignEnum.JustMiddle
+            oField = oSection.Fields.Add("FldDate", "Column" & (iColIndex - 3), iLeft, 0, 560, 285)
+            oField.Calculated = True
+            oField.Font.Size = 8
+            oField.Font.Bold = False
+            oField.Font.Name = "Arial"
+            oField.ForeColor = System.Drawing.Color.Black
+            oField.Align = C1.Win.C1Report.FieldAlignEnum.JustMiddle
 
             iLeft = iLeft + 770
 
