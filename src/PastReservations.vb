@@ -157,13 +157,9 @@ Public Class PastReservations
         Dim frmSearchResults As rmsMain.CustomerSearchResults
         Dim colRecords As ArrayList
         Dim objCustomer As rmsDefinitions.Customers
-        Dim strAreaCode As String
 
-        Dim strPhone As String
         frmSearchResults = New rmsMain.CustomerSearchResults()
-        strAreaCode = ctxtAreaCode.Text
-        strPhone = Me.ctxtPhoneNumber.Text
-        colRecords = CustomersInterface.GetCustomersBySearch(strAreaCode, strPhone)
+        colRecords = CustomersInterface.GetCustomersBySearch(ctxtAreaCode.Text, Me.ctxtPhoneNumber.Text)
 
         ' No match shows a message and leaves the form unchanged.
         If colRecords.Count = 0 Then
@@ -207,22 +203,22 @@ Public Class PastReservations
 
     Private Sub ctxtPhoneNumber_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
         Handles ctxtPhoneNumber.KeyPress
-        ' Chr(8) is Backspace; it is let through so digits can be deleted.
-        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Chr(8)) Then
+        ' Backspace is let through so digits can be deleted.
+        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back) Then
             e.Handled = True
         End If
     End Sub
 
     Private Sub ctxtAreaCode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
         Handles ctxtAreaCode.KeyPress
-        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Chr(8)) Then
+        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back) Then
             e.Handled = True
         End If
     End Sub
 
     Private Sub ctxtGroupSize_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
         Handles ctxtGroupSize.KeyPress
-        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Chr(8)) Then
+        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back) Then
             e.Handled = True
         End If
     End Sub
@@ -376,7 +372,7 @@ Public Class PastReservations
         Me.cboDepartureMinutes.SelectedValue = -1001
         Me.cboDepartureAmPm.SelectedValue = -1002
 
-        Me.cboStatus.SelectedValue = CStr(1)
+        Me.cboStatus.SelectedValue = CStr(Constants.eReservationStatus.Pending)
 
         ' The Value and Checked assignments above fire the dirty handlers because mblnLoading is
         ' not set here, so the flag is cleared last.
@@ -429,7 +425,7 @@ Public Class PastReservations
 
         ' Status values are set as strings throughout this form, while the time combos are set
         ' with integers. SelectedValue only selects an item whose value has the same type.
-        Me.cboStatus.SelectedValue = CStr(1)
+        Me.cboStatus.SelectedValue = CStr(Constants.eReservationStatus.Pending)
 
         ' A reservation that already has a customer locks the name and phone fields until Release
         ' is clicked.
@@ -1114,7 +1110,6 @@ Public Class PastReservations
 
     Private Function SaveIfDirty() As Boolean
         ' Save the record if the data has changed
-        Dim blnOK As Boolean
         Dim intResult As Integer
 
         If mblnDirty Then
@@ -1124,8 +1119,7 @@ Public Class PastReservations
             ' Only Yes saves. Any other answer discards the changes and lets the caller go ahead.
             If intResult = MsgBoxResult.Yes Then
                 ' Save it
-                blnOK = Save()
-                Return blnOK
+                Return Save()
             Else
                 ' Do not save 
                 Return True
