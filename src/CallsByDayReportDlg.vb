@@ -92,11 +92,11 @@ Public Class CallsByDayReportDlg
         Dim objInterface As New rmsInterface.CallLogReportInterface
         Dim intMessageNumber As Integer
         Dim strMessage As String
-        Dim blnTemp As Boolean
+        Dim blnValid As Boolean
 
-        blnTemp = objInterface.ValidateOptions(objReportOptions, intMessageNumber, strMessage)
+        blnValid = objInterface.ValidateOptions(objReportOptions, intMessageNumber, strMessage)
 
-        If blnTemp = False Then
+        If blnValid = False Then
             Select Case intMessageNumber
                 ' The interface reports 851, but the user sees message 747. The other codes are
                 ' shown under their own numbers.
@@ -113,7 +113,7 @@ Public Class CallsByDayReportDlg
         End If
 
         ' A failure code not listed above still returns False, but no message is shown.
-        Return blnTemp
+        Return blnValid
     End Function
 
     Private Sub SetDefaults()
@@ -143,26 +143,26 @@ Public Class CallsByDayReportDlg
     End Sub
 
     Private Sub GenerateReport(ByVal objReportOptions As rmsDefinitions.CallLogReport, ByRef objReportMargins As rmsDefinitions.ReportMargins)
-        Dim dstTemp As DataSet
+        Dim dstReportData As DataSet
         Dim dsReport As New DataSet
-        Dim dtbTemp As DataTable
+        Dim dtbReport As DataTable
 
         ' The same radio button decides ShowDetail in FormToObject, so the data query and the
         ' options agree.
         If optDetail.Checked = True Then
             'if detail, run the CallLogDetail report
-            dstTemp = rmsInterface.CallLogReportInterface.GetCallLogReportDetailData(objReportOptions)
+            dstReportData = rmsInterface.CallLogReportInterface.GetCallLogReportDetailData(objReportOptions)
 
             ' OrElse stops Tables(0) from being read when no DataSet comes back.
-            If dstTemp Is Nothing OrElse dstTemp.Tables(0).Rows.Count = 0 Then
+            If dstReportData Is Nothing OrElse dstReportData.Tables(0).Rows.Count = 0 Then
                 'Display No Records
                 rmsDefinitions.Messages.ShowErrorMessage(890)
             Else
                 'Set a new dataset
-                dtbTemp = BuildDetailDataTable(dstTemp)
+                dtbReport = BuildDetailDataTable(dstReportData)
 
                 dsReport.Tables.Clear()
-                dsReport.Tables.Add(dtbTemp)
+                dsReport.Tables.Add(dtbReport)
 
                 Dim dlg As New CallLogReport
 
@@ -170,16 +170,16 @@ Public Class CallsByDayReportDlg
             End If
         Else
             'else if summary run the CallLogSummary report
-            dstTemp = rmsInterface.CallLogReportInterface.GetCallLogReportSummaryData(objReportOptions)
+            dstReportData = rmsInterface.CallLogReportInterface.GetCallLogReportSummaryData(objReportOptions)
 
-            If dstTemp Is Nothing OrElse dstTemp.Tables(0).Rows.Count = 0 Then
+            If dstReportData Is Nothing OrElse dstReportData.Tables(0).Rows.Count = 0 Then
                 'Display No Records
                 rmsDefinitions.Messages.ShowErrorMessage(890)
             Else
                 'Set a new dataset
-                dtbTemp = BuildSummaryDataTable(dstTemp)
+                dtbReport = BuildSummaryDataTable(dstReportData)
                 dsReport.Tables.Clear()
-                dsReport.Tables.Add(dtbTemp)
+                dsReport.Tables.Add(dtbReport)
 
                 Dim dlg As New CallLogReport
 
