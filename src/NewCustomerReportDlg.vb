@@ -80,8 +80,6 @@ Public Class NewCustomerReportDlg
     End Sub
     Private Sub SetDefaults()
 
-        Dim objReportOptions As New rmsDefinitions.CustomerReport
-
         chkFirstName.Checked = True
         chkLastName.Checked = True
         chkAddress.Checked = True
@@ -130,9 +128,9 @@ Public Class NewCustomerReportDlg
         If optNoSort.Checked Then
             objReportOptions.SortType = 0
         ElseIf optSortVisits.Checked Then
-            objReportOptions.SortType = 1
+            objReportOptions.SortType = eTrendSort.NumberVisits
         ElseIf optSortAreaCode.Checked Then
-            objReportOptions.SortType = 2
+            objReportOptions.SortType = eTrendSort.AreaCode
         ElseIf optSortPhoneNumber.Checked Then
             objReportOptions.SortType = 3
         End If
@@ -193,15 +191,15 @@ Public Class NewCustomerReportDlg
 
         ' The sort is applied only to the first table's DefaultView. The rows stored in the table
         ' keep their order.
-        Dim tdv As DataView = dsData.Tables(0).DefaultView
+        Dim dvCustomers As DataView = dsData.Tables(0).DefaultView
 
         Select Case objReportOptions.SortType
-            Case 1
-                tdv.Sort = "VisitCount ASC"
-            Case 2
-                tdv.Sort = "AreaCode ASC"
+            Case eTrendSort.NumberVisits
+                dvCustomers.Sort = "VisitCount ASC"
+            Case eTrendSort.AreaCode
+                dvCustomers.Sort = "AreaCode ASC"
             Case 3
-                tdv.Sort = "PhoneNumber ASC"
+                dvCustomers.Sort = "PhoneNumber ASC"
         End Select
 
         'call report view screen
