@@ -54,7 +54,6 @@ Imports System.Drawing.Drawing2D
             Dim fontfamilyobj As FontFamily = New FontFamily("Times New Roman")
             Dim fontobj As Font = New Font(fontfamilyobj, 12, FontStyle.Regular, GraphicsUnit.Pixel)
             Dim strformatobj As StringFormat = New StringFormat()
-            Dim pointobj As PointF = New PointF(10, 20)
             strformatobj.Alignment = StringAlignment.Center
             strformatobj.LineAlignment = StringAlignment.Center
             ' The label is centred on the horizontal midpoint, 7 px below Y2. For X1=0 and X2=15
@@ -97,7 +96,6 @@ Imports System.Drawing.Drawing2D
             Dim fontfamilyobj As FontFamily = New FontFamily("Times New Roman")
             Dim fontobj As Font = New Font(fontfamilyobj, 12, FontStyle.Regular, GraphicsUnit.Pixel)
             Dim strformatobj As StringFormat = New StringFormat()
-            Dim pointobj As PointF = New PointF(10, 20)
             strformatobj.Alignment = StringAlignment.Center
             strformatobj.LineAlignment = StringAlignment.Center
             gr.DrawString(Me.TableIdentifier, fontobj, brushfont, Me.X1 + CInt((Me.X2 - Me.X1) / 2), Me.Y2 + 7, strformatobj)
