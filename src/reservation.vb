@@ -332,11 +332,11 @@ Public Class reservation
         For Each objMsg As Object In colInfo
             Select Case CInt(objMsg)
                 Case MessagesBase.Reservation.INVALID_AREA_CODE_LENGTH
-                    If Messages.ShowQuestion(782, objOptions.DefaultAreaCodeLength.ToString) = MsgBoxResult.No Then Return False
+                    If Messages.ShowQuestion(MessagesBase.Reservation.INVALID_AREA_CODE_LENGTH, objOptions.DefaultAreaCodeLength.ToString) = MsgBoxResult.No Then Return False
                 Case MessagesBase.Reservation.INVALID_PHONE_NUMBER_LENGTH
-                    If Messages.ShowQuestion(794, objOptions.DefaultTelephoneLength.ToString) = MsgBoxResult.No Then Return False
+                    If Messages.ShowQuestion(MessagesBase.Reservation.INVALID_PHONE_NUMBER_LENGTH, objOptions.DefaultTelephoneLength.ToString) = MsgBoxResult.No Then Return False
                 Case MessagesBase.Reservation.RESERVATION_WARNING_NOTIFY_ANYWAY
-                    If Messages.ShowQuestion(778) = MsgBoxResult.No Then Return False
+                    If Messages.ShowQuestion(MessagesBase.Reservation.RESERVATION_WARNING_NOTIFY_ANYWAY) = MsgBoxResult.No Then Return False
             End Select
         Next
 
@@ -345,7 +345,7 @@ Public Class reservation
             mobjReservation.CustomerId = If(mintCustomerId > 0, mintCustomerId, -1)
         End If
         If mobjReservation.CustomerId <= 0 AndAlso Not mblnWalkin Then
-            If Messages.ShowQuestion(789) = MsgBoxResult.No Then Return False
+            If Messages.ShowQuestion(MessagesBase.Reservation.MISSING_CUSTOMER) = MsgBoxResult.No Then Return False
         End If
         Return True
     End Function
