@@ -401,9 +401,9 @@ Public Class TablesSelect
         Dim lngFrameStopTicks As Long
 
         Dim alstStatus As New ArrayList
-        Dim vobjItem As New NonDbTableReservations
+        Dim objItem As New NonDbTableReservations
         Dim trItem As New TableReservation
-        Dim vobjColorOptions As rmsDefinitions.TableOptions = New rmsDefinitions.TableOptions
+        Dim objColorOptions As rmsDefinitions.TableOptions = New rmsDefinitions.TableOptions
 
         'Calculate the current time slot
         TableReservationInterface.CalculateFrameTicks(mdatReservationDate, mintReservationTime, lngFrameStopTicks, lngReservationTicks, lngFrameStartTicks)
@@ -422,7 +422,7 @@ Public Class TablesSelect
                                                                 lngFrameStopTicks, lngFrameStartTicks)
 
         'Get the table options data
-        vobjColorOptions = TableOptionsInterface.GetTableOptionsWithDefaults()
+        objColorOptions = TableOptionsInterface.GetTableOptionsWithDefaults()
 
         ' for each item in the list, find the corresponding table color
         ' button, and color it appropriately
@@ -431,47 +431,47 @@ Public Class TablesSelect
             Dim drawOld As Drawable = DirectCast(Me.m_Picture.Drawables(intIndex), Drawable)
 
             For i = 0 To alstStatus.Count - 1
-                vobjItem = CType(alstStatus.Item(i), NonDbTableReservations)
+                objItem = CType(alstStatus.Item(i), NonDbTableReservations)
                 ' 6/17/2005
                 ' Because the alstStatus array list now only contains those tables
                 '   that have overlapping reservation times with those passed in, then we will
                 '   stop coloring tables the user has clicked on.
-                If drawOld.TableId = vobjItem.TableId Then
+                If drawOld.TableId = objItem.TableId Then
 
                     ' 9/12/2005
                     ' if table is in use, then color it that way.  Do not
                     '    matter when the next reservation is booked for.
-                    drawOld.ResGroupSize = vobjItem.GroupSize
-                    drawOld.ResFirstName = vobjItem.FirstName
-                    drawOld.ResLastName = vobjItem.LastName
-                    drawOld.ResTime = vobjItem.ReservationTime
-                    drawOld.MinutesUntilNeeded = vobjItem.MinutesUntilNeeded
-                    drawOld.MinutesUntilFree = vobjItem.MinutesUntilFree
+                    drawOld.ResGroupSize = objItem.GroupSize
+                    drawOld.ResFirstName = objItem.FirstName
+                    drawOld.ResLastName = objItem.LastName
+                    drawOld.ResTime = objItem.ReservationTime
+                    drawOld.MinutesUntilNeeded = objItem.MinutesUntilNeeded
+                    drawOld.MinutesUntilFree = objItem.MinutesUntilFree
 
                     'Is the table currently in use?
-                    If vobjItem.MinutesUntilFree > 0 Then
-                        drawOld.NonSelectFillColor = Color.FromArgb(vobjColorOptions.InUseColor)
+                    If objItem.MinutesUntilFree > 0 Then
+                        drawOld.NonSelectFillColor = Color.FromArgb(objColorOptions.InUseColor)
 
                     Else
                         ' Bands are 0 in use, up to 30, 31 to 60, 61 to 90, 91 to 120, and above
                         ' that white. A table needed in 45 minutes gets Within60Color. Negative
                         ' values fall into the 30 band.
-                        Select Case vobjItem.MinutesUntilNeeded
+                        Select Case objItem.MinutesUntilNeeded
                             Case Is = 0
                                 'The table is in use right now
-                                drawOld.NonSelectFillColor = Color.FromArgb(vobjColorOptions.InUseColor)
+                                drawOld.NonSelectFillColor = Color.FromArgb(objColorOptions.InUseColor)
                             Case Is <= 30
                                 'under 30 minutes until needed
-                                drawOld.NonSelectFillColor = Color.FromArgb(vobjColorOptions.Within30Color)
+                                drawOld.NonSelectFillColor = Color.FromArgb(objColorOptions.Within30Color)
                             Case 31 To 60
                                 'under 60 minutes until needed
-                                drawOld.NonSelectFillColor = Color.FromArgb(vobjColorOptions.Within60Color)
+                                drawOld.NonSelectFillColor = Color.FromArgb(objColorOptions.Within60Color)
                             Case 61 To 90
                                 'under 90 minutes until needed
-                                drawOld.NonSelectFillColor = Color.FromArgb(vobjColorOptions.Within90Color)
+                                drawOld.NonSelectFillColor = Color.FromArgb(objColorOptions.Within90Color)
                             Case 91 To 120
                                 'under 120 minutes until needed
-                                drawOld.NonSelectFillColor = Color.FromArgb(vobjColorOptions.Within120Color)
+                                drawOld.NonSelectFillColor = Color.FromArgb(objColorOptions.Within120Color)
                             Case Else
                                 'The table is not needed anytime soon so white it out
                                 drawOld.NonSelectFillColor = System.Drawing.Color.White
@@ -672,19 +672,19 @@ Public Class TablesSelect
 
     End Sub
     Private Sub FillKey()
-        Dim vobjColorOptions As New rmsDefinitions.TableOptions
+        Dim objColorOptions As New rmsDefinitions.TableOptions
 
         'Get the table options data
-        vobjColorOptions = TableOptionsInterface.GetTableOptionsWithDefaults()
+        objColorOptions = TableOptionsInterface.GetTableOptionsWithDefaults()
 
         'Set the Default colors for the key sample positions at the left of each message
-        lblInUseColorKey.BackColor = Color.FromArgb(vobjColorOptions.InUseColor)
-        lblWithin30ColorKey.BackColor = Color.FromArgb(vobjColorOptions.Within30Color)
-        lblWithin60ColorKey.BackColor = Color.FromArgb(vobjColorOptions.Within60Color)
-        lblWithin90ColorKey.BackColor = Color.FromArgb(vobjColorOptions.Within90Color)
-        lblWithin120ColorKey.BackColor = Color.FromArgb(vobjColorOptions.Within120Color)
-        lblFixedColorKey.BackColor = Color.FromArgb(vobjColorOptions.FixedColor)
-        lblMovableColorKey.BackColor = Color.FromArgb(vobjColorOptions.MovableColor)
+        lblInUseColorKey.BackColor = Color.FromArgb(objColorOptions.InUseColor)
+        lblWithin30ColorKey.BackColor = Color.FromArgb(objColorOptions.Within30Color)
+        lblWithin60ColorKey.BackColor = Color.FromArgb(objColorOptions.Within60Color)
+        lblWithin90ColorKey.BackColor = Color.FromArgb(objColorOptions.Within90Color)
+        lblWithin120ColorKey.BackColor = Color.FromArgb(objColorOptions.Within120Color)
+        lblFixedColorKey.BackColor = Color.FromArgb(objColorOptions.FixedColor)
+        lblMovableColorKey.BackColor = Color.FromArgb(objColorOptions.MovableColor)
     End Sub
     ''' <summary>
     ''' Join capacity of the current selection, counting every selected drawable whatever its
