@@ -428,7 +428,7 @@ Public Class TablesSelect
         ' button, and color it appropriately
 
         For intIndex As Integer = 0 To Me.m_Picture.Drawables.Count - 1
-            Dim drawOld As Drawable = DirectCast(Me.m_Picture.Drawables(intIndex), Drawable)
+            Dim drawTable As Drawable = DirectCast(Me.m_Picture.Drawables(intIndex), Drawable)
 
             For i = 0 To alstStatus.Count - 1
                 objItem = CType(alstStatus.Item(i), NonDbTableReservations)
@@ -436,21 +436,21 @@ Public Class TablesSelect
                 ' Because the alstStatus array list now only contains those tables
                 '   that have overlapping reservation times with those passed in, then we will
                 '   stop coloring tables the user has clicked on.
-                If drawOld.TableId = objItem.TableId Then
+                If drawTable.TableId = objItem.TableId Then
 
                     ' 9/12/2005
                     ' if table is in use, then color it that way.  Do not
                     '    matter when the next reservation is booked for.
-                    drawOld.ResGroupSize = objItem.GroupSize
-                    drawOld.ResFirstName = objItem.FirstName
-                    drawOld.ResLastName = objItem.LastName
-                    drawOld.ResTime = objItem.ReservationTime
-                    drawOld.MinutesUntilNeeded = objItem.MinutesUntilNeeded
-                    drawOld.MinutesUntilFree = objItem.MinutesUntilFree
+                    drawTable.ResGroupSize = objItem.GroupSize
+                    drawTable.ResFirstName = objItem.FirstName
+                    drawTable.ResLastName = objItem.LastName
+                    drawTable.ResTime = objItem.ReservationTime
+                    drawTable.MinutesUntilNeeded = objItem.MinutesUntilNeeded
+                    drawTable.MinutesUntilFree = objItem.MinutesUntilFree
 
                     'Is the table currently in use?
                     If objItem.MinutesUntilFree > 0 Then
-                        drawOld.NonSelectFillColor = Color.FromArgb(objColorOptions.InUseColor)
+                        drawTable.NonSelectFillColor = Color.FromArgb(objColorOptions.InUseColor)
 
                     Else
                         ' Bands are 0 in use, up to 30, 31 to 60, 61 to 90, 91 to 120, and above
@@ -459,22 +459,22 @@ Public Class TablesSelect
                         Select Case objItem.MinutesUntilNeeded
                             Case Is = 0
                                 'The table is in use right now
-                                drawOld.NonSelectFillColor = Color.FromArgb(objColorOptions.InUseColor)
+                                drawTable.NonSelectFillColor = Color.FromArgb(objColorOptions.InUseColor)
                             Case Is <= 30
                                 'under 30 minutes until needed
-                                drawOld.NonSelectFillColor = Color.FromArgb(objColorOptions.Within30Color)
+                                drawTable.NonSelectFillColor = Color.FromArgb(objColorOptions.Within30Color)
                             Case 31 To 60
                                 'under 60 minutes until needed
-                                drawOld.NonSelectFillColor = Color.FromArgb(objColorOptions.Within60Color)
+                                drawTable.NonSelectFillColor = Color.FromArgb(objColorOptions.Within60Color)
                             Case 61 To 90
                                 'under 90 minutes until needed
-                                drawOld.NonSelectFillColor = Color.FromArgb(objColorOptions.Within90Color)
+                                drawTable.NonSelectFillColor = Color.FromArgb(objColorOptions.Within90Color)
                             Case 91 To 120
                                 'under 120 minutes until needed
-                                drawOld.NonSelectFillColor = Color.FromArgb(objColorOptions.Within120Color)
+                                drawTable.NonSelectFillColor = Color.FromArgb(objColorOptions.Within120Color)
                             Case Else
                                 'The table is not needed anytime soon so white it out
-                                drawOld.NonSelectFillColor = System.Drawing.Color.White
+                                drawTable.NonSelectFillColor = System.Drawing.Color.White
                         End Select
                     End If
                 End If
@@ -602,20 +602,20 @@ Public Class TablesSelect
         Dim drawOneTable As Drawable
         Dim drawTwoTables As Drawable
         Dim drawAdditionalTables As Drawable
-        Dim drawFixedCount As Drawable
+        Dim drawTable As Drawable
         '       need to count how many of tables are flex for capacity calculations
 
 
         For intIndex = 0 To Me.m_Picture.Drawables.Count - 1
-            drawFixedCount = CType(Me.m_Picture.Drawables(intIndex), Drawable)
+            drawTable = CType(Me.m_Picture.Drawables(intIndex), Drawable)
 
             ' Only DrawingType 4 or 5 counts toward the number selected and the max capacity. Max
             ' capacity is the plain sum, so tables of 4 and 6 give 10.
-            If drawFixedCount.SelectedRuntime = True AndAlso (drawFixedCount.DrawingType = 5 _
-                            Or drawFixedCount.DrawingType = 4) Then
+            If drawTable.SelectedRuntime = True AndAlso (drawTable.DrawingType = 5 _
+                            Or drawTable.DrawingType = 4) Then
 
                 intTableClickCount = intTableClickCount + 1
-                intMaxCapacity = intMaxCapacity + drawFixedCount.MaxCapacity
+                intMaxCapacity = intMaxCapacity + drawTable.MaxCapacity
             End If
         Next
 
