@@ -218,7 +218,6 @@ Public Class TablesSelect
         ' 9/28/2004
         GetSelectedTables()
 
-        mintMapId = mintMapId
         mblnCancelFlag = False
         Me.Close()
     End Sub
@@ -328,8 +327,7 @@ Public Class TablesSelect
             strMsg = strMsg & "     " & drawMouseOver.ResLastName & ", " & drawMouseOver.ResFirstName & Chr(13) & Chr(10)
 
             'SHOW THE TOOL TIP
-            Dim scrWorkingArea As Screen = Screen.PrimaryScreen
-            Dim rectWorkingArea As Rectangle = scrWorkingArea.WorkingArea
+            Dim rectWorkingArea As Rectangle = Screen.PrimaryScreen.WorkingArea
 
 
             ' Converts to screen coordinates so the separate tip window lines up with the table's
@@ -380,10 +378,7 @@ Public Class TablesSelect
 
 #Region " IMPLEMENTATION"
     Private Sub OpenMap(ByVal vintTableMapId As Integer)
-        Dim livlTableMapName As TableMapName = New TableMapName
         Dim objNewPic As DrawablePicture
-
-        livlTableMapName = TableMapNameInterface.GetTableMapName(vintTableMapId)
 
         objNewPic = DrawablePicture.LoadPicture(vintTableMapId, 7, _
                     26, True)
