@@ -71,25 +71,25 @@ Public Class customer
 #End Region
 
    Private Sub flxReservations_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles flxReservations.Click
-      Dim ctxtCustomer As Panel
+      Dim pnlCustomer As Panel
       Dim pntCustomer As System.Drawing.Point
-      Dim inty As Integer
+      Dim intGridTop As Integer
 
       pntCustomer = New System.Drawing.Point
 
-      ctxtCustomer = New Panel
+      pnlCustomer = New Panel
 
-      inty = Me.Location.Y
-      inty = inty + flxReservations.Location.Y
+      intGridTop = Me.Location.Y
+      intGridTop = intGridTop + flxReservations.Location.Y
       pntCustomer.X = Me.Location.X + flxReservations.Location.X
       pntCustomer.Y = flxReservations.Rows(0).Top + flxReservations.Location.Y + Me.Location.Y
 
    End Sub
 
    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-    Dim bln As Boolean
-    bln = CloseIt()
-    If bln = False Then
+    Dim blnMayClose As Boolean
+    blnMayClose = CloseIt()
+    If blnMayClose = False Then
         mblnClosing = False
     Else
         Me.Close()
@@ -101,9 +101,9 @@ Public Class customer
    ''' open when the save is declined as failed.
    ''' </summary>
    Private Sub customer_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-    Dim bln As Boolean
-    bln = CloseIt()
-    If bln = False Then
+    Dim blnMayClose As Boolean
+    blnMayClose = CloseIt()
+    If blnMayClose = False Then
         e.Cancel = True
         mblnClosing = False
     End If
@@ -117,12 +117,12 @@ Public Class customer
    '-----------------------------
    ' CloseMe. Save Changes. and check if its a duplicate enty while new record (save)
    '-----------------------------
-   Dim blnTest As Boolean
+   Dim blnCanClose As Boolean
    ' On a False result the caller sets mblnClosing back to False, so the next close attempt
    ' prompts again.
    If Not mblnClosing Then
-      blnTest = SaveIfDirty()
-      If blnTest = True Then
+      blnCanClose = SaveIfDirty()
+      If blnCanClose = True Then
             ' The flag must be set before Me.Close. That call raises Closing, which re-enters here
             ' and has to return True at once.
             mblnClosing = True
@@ -174,9 +174,9 @@ End Function
    End Sub
 
    Private Sub SetFormCaption()
-      Dim Str As String
-      Str = "Customer - " & mobjCustomer.LastName & ", " & mobjCustomer.FirstName
-      Me.Text = Str.Trim(","c)
+      Dim strCaption As String
+      strCaption = "Customer - " & mobjCustomer.LastName & ", " & mobjCustomer.FirstName
+      Me.Text = strCaption.Trim(","c)
    End Sub
 
    Private Sub GetCustomer(ByVal intCustomerId As Integer)
