@@ -25,14 +25,13 @@ Public Class accounts
 
     Private Const mintAccountIdCol As Integer = 0
     Private Const mintAccountNameCol As Integer = 1
-    Private Const mintPrivilege As Integer = 2
-    Private Const mintStatus As Integer = 3
+    Private Const mintPrivilegeCol As Integer = 2
+    Private Const mintStatusCol As Integer = 3
 
 #Region "Events"
 
     Private Sub accounts_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim intAccountId As Integer
-        Dim cbo As ComboBox
 
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
         mblnLoading = True
@@ -44,12 +43,10 @@ Public Class accounts
         ' The id column has zero width and is not shown. Row changes read the account id from it.
         FormatC1FlexGridAddColumn(flxAccounts, mintAccountIdCol, "AccountId", 0, False)
         FormatC1FlexGridAddColumn(flxAccounts, mintAccountNameCol, "Account Name", 200)
-        FormatC1FlexGridAddColumn(flxAccounts, mintPrivilege, "Privilege", 100)
-        FormatC1FlexGridAddColumn(flxAccounts, mintStatus, "Status", 100)
+        FormatC1FlexGridAddColumn(flxAccounts, mintPrivilegeCol, "Privilege", 100)
+        FormatC1FlexGridAddColumn(flxAccounts, mintStatusCol, "Status", 100)
         FillGrid()
-        cbo = cboPrivilege
-        fillCombo(cbo, "ACCOUNTPRIVILEGE", "VALUE")
-        cboPrivilege = cbo
+        fillCombo(cboPrivilege, "ACCOUNTPRIVILEGE", "VALUE")
         intAccountId = CInt(flxAccounts(flxAccounts.Row, mintAccountIdCol))
         GetAccount(intAccountId)
         ObjectToForm()
@@ -71,10 +68,10 @@ Public Class accounts
     ''' asks again.
     ''' </summary>
     Private Sub accounts_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        Dim blnCancelClose As Boolean
+        Dim blnMayClose As Boolean
 
-        blnCancelClose = CloseIt()
-        If Not blnCancelClose Then
+        blnMayClose = CloseIt()
+        If Not blnMayClose Then
             e.Cancel = True
             mblnClosing = False
         End If
@@ -97,9 +94,9 @@ Public Class accounts
                     ' The row being left is refreshed from the saved object before the newly
                     ' selected account replaces it. A new account has no row of its own.
                     If Not mblnAddNewMode Then
-                        flxAccounts(mintCurrentRow, 1) = mobjAccount.AccountName
-                        flxAccounts(mintCurrentRow, 2) = GetText("ACCOUNTPRIVILEGE", mobjAccount.Privilege.ToString)
-                        flxAccounts(mintCurrentRow, 3) = GetText("ACCOUNTSTATUS", mobjAccount.Status.ToString)
+                        flxAccounts(mintCurrentRow, mintAccountNameCol) = mobjAccount.AccountName
+                        flxAccounts(mintCurrentRow, mintPrivilegeCol) = GetText("ACCOUNTPRIVILEGE", mobjAccount.Privilege.ToString)
+                        flxAccounts(mintCurrentRow, mintStatusCol) = GetText("ACCOUNTSTATUS", mobjAccount.Status.ToString)
                     End If
                     GetAccount(intAccountId)
                     ObjectToForm()
@@ -168,10 +165,10 @@ Public Class accounts
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        Dim blnCancelClose As Boolean
+        Dim blnMayClose As Boolean
 
-        blnCancelClose = CloseIt()
-        If Not blnCancelClose Then
+        blnMayClose = CloseIt()
+        If Not blnMayClose Then
             mblnClosing = False
         Else
             Me.Close()
@@ -218,16 +215,16 @@ Public Class accounts
         For Each objAccount As rmsDefinitions.Accounts In alstAccounts
             flxAccounts(intRow, mintAccountIdCol) = objAccount.AccountId
             flxAccounts(intRow, mintAccountNameCol) = objAccount.AccountName
-            flxAccounts(intRow, mintPrivilege) = GetText("ACCOUNTPRIVILEGE", objAccount.Privilege.ToString)
-            flxAccounts(intRow, mintStatus) = GetText("ACCOUNTSTATUS", objAccount.Status.ToString)
+            flxAccounts(intRow, mintPrivilegeCol) = GetText("ACCOUNTPRIVILEGE", objAccount.Privilege.ToString)
+            flxAccounts(intRow, mintStatusCol) = GetText("ACCOUNTSTATUS", objAccount.Status.ToString)
             intRow += 1
         Next
         If alstAccounts.Count > 0 Then flxAccounts.Row = flxAccounts.Rows.Fixed
     End Sub
 
-    Private Sub GetAccount(ByVal intAccountNumber As Integer)
+    Private Sub GetAccount(ByVal intAccountId As Integer)
 
-        mobjAccount = rmsInterface.AccountsInterface.GetAccount(intAccountNumber)
+        mobjAccount = rmsInterface.AccountsInterface.GetAccount(intAccountId)
 
     End Sub
 
@@ -361,7 +358,6 @@ Public Class accounts
     ''' </summary>
     Private Function SaveIfDirty(Optional ByVal blnClose As Boolean = False) As Boolean
         Dim intUserResponse As Integer
-        Dim blnSave As Boolean
         If mblnDirty Then
             If blnClose Then
                 intUserResponse = ShowQuestion(807)
@@ -370,8 +366,7 @@ Public Class accounts
             End If
 
             If intUserResponse = Windows.Forms.DialogResult.Yes Then
-                blnSave = Save()
-                Return blnSave
+                Return Save()
             Else
                 Return True
             End If
