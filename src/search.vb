@@ -79,7 +79,7 @@ Public Class search
 
     Private Sub setDefaults()
         ' SCR# 321 - Defaults retrieved from options to initially display Area Code 
-        Dim oOptions As New Options
+        Dim oOptions As Options
         oOptions = GetOptions()
         ctxtAreaCode.Value = oOptions.DefaultAreaCode.ToString
     End Sub
@@ -131,14 +131,14 @@ Public Class search
     End Sub
 
     Private Sub ctxtPhoneNumber_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ctxtPhoneNumber.KeyPress
-        ' ChrW(8) is backspace, so deleting still works while other non-digit keys are dropped.
-        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = ChrW(8)) Then
+        ' Backspace is let through, so deleting still works while other non-digit keys are dropped.
+        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back) Then
             e.Handled = True
         End If
     End Sub
 
     Private Sub ctxtAreaCode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ctxtAreaCode.KeyPress
-        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = ChrW(8)) Then
+        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back) Then
             e.Handled = True
         End If
     End Sub
