@@ -154,7 +154,6 @@ Public Class Occasion
         If mblnDirty Then
 
             Dim intRet As Int32
-            Dim blnRet As Boolean
 
             If blnClose Then
                 intRet = rmsDefinitions.Messages.ShowQuestion(807)
@@ -162,8 +161,7 @@ Public Class Occasion
                 intRet = rmsDefinitions.Messages.ShowQuestion(810)
             End If
             If intRet = DialogResult.Yes Then
-                blnRet = Save()
-                Return blnRet
+                Return Save()
             Else
                 Return True
             End If
