@@ -7,8 +7,7 @@ Public Class NoShows
 	Private Sub NoShows_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Me.Text = rmsDefinitions.Messages.GetString(854)
         ' Replaces the designer's label text at load, so change the wording through message 857.
-        Dim messageText As String = rmsDefinitions.Messages.GetString(857)
-        lblMessage.Text = messageText
+        lblMessage.Text = rmsDefinitions.Messages.GetString(857)
 	End Sub
 
     Private Sub NoShows_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
@@ -18,9 +17,9 @@ Public Class NoShows
     End Sub
 
     Private Sub btnContinue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnContinue.Click
-        Dim dataUpdate As Boolean = rmsInterface.ReservationsInterface.UpdateToNoShowStatus()
+        Dim blnUpdated As Boolean = rmsInterface.ReservationsInterface.UpdateToNoShowStatus()
         ' On failure the form stays open so the user can retry or cancel; only success closes it.
-        If Not dataUpdate Then
+        If Not blnUpdated Then
             rmsDefinitions.Messages.ShowMessage(855)
         Else
             rmsDefinitions.Messages.ShowMessage(856)
