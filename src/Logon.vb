@@ -71,17 +71,17 @@ Public Class Logon
 
         ' first see if the password is valid--validate the entries syntax for required
         ' parameters. If they are missing return
-        Dim lblnTemp As Boolean
+        Dim lblnValid As Boolean
         Dim lintPriviledgeLevel As Integer
-        Dim llngErrorCode As Integer
+        Dim lintErrorCode As Integer
 
         ' Both fields are trimmed, so leading and trailing spaces are ignored in both checks.
-        lblnTemp = rmsInterface.AccountsInterface.ValidateLogonData(ctxtLoginId.Text.Trim(), ctxtPassword.Text.Trim(), lintPriviledgeLevel, llngErrorCode)
+        lblnValid = rmsInterface.AccountsInterface.ValidateLogonData(ctxtLoginId.Text.Trim(), ctxtPassword.Text.Trim(), lintPriviledgeLevel, lintErrorCode)
 
-        If (Not lblnTemp) Then
+        If (Not lblnValid) Then
             ' Only codes 760 and 761 stop the login here; any other failure code goes on to the ID
             ' and password check.
-            Select Case llngErrorCode
+            Select Case lintErrorCode
                 Case 760
                     rmsDefinitions.Messages.ShowErrorMessage(760)
                     Exit Sub
@@ -95,9 +95,9 @@ Public Class Logon
 
         End If
 
-        lblnTemp = rmsInterface.AccountsInterface.VerifyIdPassword(ctxtLoginId.Text.Trim(), ctxtPassword.Text.Trim(), lintPriviledgeLevel)
+        lblnValid = rmsInterface.AccountsInterface.VerifyIdPassword(ctxtLoginId.Text.Trim(), ctxtPassword.Text.Trim(), lintPriviledgeLevel)
 
-        If (Not lblnTemp) Then
+        If (Not lblnValid) Then
             rmsDefinitions.Messages.ShowErrorMessage(762)
 
             mintPriviledgeLevel = lintPriviledgeLevel
