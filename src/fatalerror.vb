@@ -56,20 +56,20 @@ Public Class FatalError
 
     End Sub
 
-    Private Sub SaveText(ByVal sFileName As String)
-        Dim sWrite As IO.StreamWriter
+    Private Sub SaveText(ByVal strFileName As String)
+        Dim objWriter As IO.StreamWriter
 
         ' Appends, so a report saved earlier under the same name is kept.
-        sWrite = New IO.StreamWriter(sFileName, True)
+        objWriter = New IO.StreamWriter(strFileName, True)
 
-        sWrite.WriteLine(ctxtErrorDesc.Text)
+        objWriter.WriteLine(ctxtErrorDesc.Text)
 
-        sWrite.Close()
+        objWriter.Close()
 
     End Sub
 
     Private Sub btnSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSend.Click
-        Dim objInt As New rcmsInterface.rcmsInterface
+        Dim objService As New rcmsInterface.rcmsInterface
         Dim blnOK As Boolean
         Dim strFileName As String
         Dim ex As Exception
@@ -84,7 +84,7 @@ Public Class FatalError
         ' open.
         Try
             SaveText(strFileName)
-            blnOK = objInt.SendFatalError(ctxtErrorDesc.Text, txtEmail.Text, txtComment.Text, "1.4.0")
+            blnOK = objService.SendFatalError(ctxtErrorDesc.Text, txtEmail.Text, txtComment.Text, "1.4.0")
             If blnOK = True Then
                 'OK message
                 rmsDefinitions.Messages.ShowInformation(920)
