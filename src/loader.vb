@@ -4,13 +4,13 @@ Imports System.IO
 Public Class Loader
 
     Shared Sub Main()
-        Dim objD As AppDomain = AppDomain.CurrentDomain
+        Dim objDomain As AppDomain = AppDomain.CurrentDomain
         Dim blnRetry As Boolean
         Dim blnSetupOK As Boolean
 
         If AlreadyRunning() Then Return
         ' Both handlers show the crash dialog, then end the application.
-        AddHandler objD.UnhandledException, AddressOf GlobalExceptionHandler
+        AddHandler objDomain.UnhandledException, AddressOf GlobalExceptionHandler
 
         ' Add handler to handle the exception raised by main threads
         AddHandler Application.ThreadException, AddressOf MyThreadHandler
@@ -52,14 +52,12 @@ Public Class Loader
     Private Shared Sub GlobalExceptionHandler(ByVal sender As Object, ByVal e As UnhandledExceptionEventArgs)
         Dim frmFE As FatalError
         Dim ex As Exception
-        Dim strError As String
 
         frmFE = New FatalError()
         rmsControls.FormUtils.SetDialogFormProperties(frmFE)
         ex = e.ExceptionObject
-        strError = ex.ToString
 
-        frmFE.ShowDialog(strError)
+        frmFE.ShowDialog(ex.ToString)
 
         'Fatal error
         Application.Exit()
@@ -68,14 +66,12 @@ Public Class Loader
     Private Shared Sub MyThreadHandler(ByVal sender As Object, ByVal e As System.Threading.ThreadExceptionEventArgs)
         Dim frmFE As FatalError
         Dim ex As Exception
-        Dim strError As String
 
         frmFE = New FatalError()
         rmsControls.FormUtils.SetDialogFormProperties(frmFE)
         ex = e.Exception
-        strError = ex.ToString
 
-        frmFE.ShowDialog(strError)
+        frmFE.ShowDialog(ex.ToString)
 
         'Fatal error
         Application.Exit()
@@ -87,17 +83,14 @@ Public Class Loader
     Private Shared Function RunIt() As Boolean
         Dim objMain As Main
         Dim objUpgrade As Upgrade
-        Dim objLogon As Logon
         Dim objActivate As rmsInterface.Activation
         Dim blnLicensingOK As Boolean
-        Dim blnChangeVersion As Boolean
         Dim intLevel As Integer
         Dim blnCancel As Boolean
         Dim strDbname As String
-        Dim strVersionnumber As String
+        Dim strUpgradeFile As String
         Dim strDatabase As String
         Dim strVersion As String
-        Dim blnHasReg As Boolean
 
         objMain = New Main()
         objUpgrade = New Upgrade()
@@ -105,7 +98,6 @@ Public Class Loader
         'Chekc database existe
         If rmsInterface.CommonUtils.ValidateDatabaseExists() = False Then
             'Backup of 0 ust haves happened so database may be lost so we need to close the application
-            blnChangeVersion = True
             ' Returns before logon, so a missing database ends the program.
             Return False
         End If
@@ -113,11 +105,11 @@ Public Class Loader
 
         ' The "Upgrade" value is the path of the replacement file and "Upgrading" is the database
         ' it replaces. A non-empty "Upgrade" swaps them before logon opens the database.
-        blnHasReg = rmsInterface.RegistryInterface.GetRegistry("Upgrade", strVersionnumber)
-        If strVersionnumber IsNot Nothing Then
-            If strVersionnumber.Trim.Length > 0 Then
-                blnHasReg = rmsInterface.RegistryInterface.GetRegistry("Upgrading", strDbname)
-                ReplaceDatabaseWithUpgrade(strDbname, strVersionnumber)
+        rmsInterface.RegistryInterface.GetRegistry("Upgrade", strUpgradeFile)
+        If strUpgradeFile IsNot Nothing Then
+            If strUpgradeFile.Trim.Length > 0 Then
+                rmsInterface.RegistryInterface.GetRegistry("Upgrading", strDbname)
+                ReplaceDatabaseWithUpgrade(strDbname, strUpgradeFile)
                 rmsDefinitions.Messages.ShowInformation(895)
             End If
         End If
@@ -152,8 +144,7 @@ Public Class Loader
                 ' Blocks until the main window closes. Logout then decides whether the loop offers
                 ' logon again.
                 Application.Run(objMain)
-                blnChangeVersion = objMain.Logout
-                Return blnChangeVersion
+                Return objMain.Logout
             End If
 
         End If
@@ -207,8 +198,6 @@ Public Class Loader
         'Sets the registry for the Exe reference so other oorcesses ca nread from it
         Dim blnRegistryHasFailed As Boolean = False
         Dim objReg As Microsoft.Win32.RegistryKey
-        Dim itme As String
-        Dim objVer As Microsoft.Win32.RegistryKey
 
         Try
             objReg = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\RCMS", True)
@@ -236,8 +225,7 @@ Public Class Loader
         End If
         If blnRegistryHasFailed = False Then
             'Write your values:
-            itme = Directory.GetCurrentDirectory()
-            objReg.SetValue("Location", itme)
+            objReg.SetValue("Location", Directory.GetCurrentDirectory())
             'Write version number
             objReg.SetValue("Version", "1.4.0")
             objReg.Close()
