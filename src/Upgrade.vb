@@ -79,18 +79,12 @@ Public Class Upgrade
 
         Dim strBackup As String
         Dim blnResult As Boolean
-        Dim arlMessages As New ArrayList
-        Dim objAccounts As New Accounts
-        Dim objCustomers As New Customers
-        Dim objOptions As New Options
-        Dim objReservations As New Reservations
         Dim strOriginalFolder As String
         Dim strOriginalFile As String
         Dim strOriginalExtension As String
         Dim strTempFile As String
         Dim strVersion As String
-        Dim objExistingDatabaseFile As IO.FileInfo
-        Dim objTempFile As IO.FileInfo
+        Dim objStarterFile As IO.FileInfo
 
 
         Try
@@ -124,9 +118,9 @@ Public Class Upgrade
                 ' "Starter.smr" is resolved against the current working directory and copied
                 ' beside the original database as a new .ldr file.
                 strTempFile = "Starter.smr"
-                objExistingDatabaseFile = New IO.FileInfo(strTempFile)
+                objStarterFile = New IO.FileInfo(strTempFile)
                 strTempFile = strOriginalFolder & "\" & Now.Ticks.ToString & ".ldr"
-                objTempFile = objExistingDatabaseFile.CopyTo(strTempFile, True)
+                objStarterFile.CopyTo(strTempFile, True)
 
                 'open a connection to an existing database
                 Database.CloseDatabase()
@@ -236,11 +230,9 @@ Public Class Upgrade
     End Function
 
     Private Sub tmrUpdateStatus_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrUpdateStatus.Tick
-        Dim strText As String
         ' The status line adds the current index counter and record count from constants to the
         ' step text.
-        strText = mstrStatusText & " " & Messages.GetString(901, constants.intUpgraderIndexCounter.ToString, constants.intUpgraderRecordCount.ToString)
-        lblStatus.Text = strText
+        lblStatus.Text = mstrStatusText & " " & Messages.GetString(901, constants.intUpgraderIndexCounter.ToString, constants.intUpgraderRecordCount.ToString)
         Me.Refresh()
     End Sub
 End Class
