@@ -167,7 +167,7 @@ Public Class Restore
         Dim strZipFile As String
         Dim strDatabase As String
         Dim fs As FileStream
-        Dim us As FileStream
+        Dim fsBackup As FileStream
 
         Dim zs As C1ZStreamReader
         Dim strTempDB As String
@@ -208,11 +208,11 @@ Public Class Restore
             End If
 
             'Prepare to copy the database file
-            us = New FileStream(strZipFile, FileMode.Open, FileAccess.Read)
+            fsBackup = New FileStream(strZipFile, FileMode.Open, FileAccess.Read)
             fs = New FileStream(strTempDB, FileMode.Create, FileAccess.Write)
 
             ' Prepare  compressed stream
-            zs = New C1.C1Zip.C1ZStreamReader(us)
+            zs = New C1.C1Zip.C1ZStreamReader(fsBackup)
             StreamCopy(zs, fs)
 
             'Finish it off
@@ -259,8 +259,8 @@ Public Class Restore
 
             rmsDefinitions.Messages.ShowMessage(strFinalErrMsg)
         Finally
-            If Not us Is Nothing Then
-                us.Close()
+            If Not fsBackup Is Nothing Then
+                fsBackup.Close()
             End If
             If Not fs Is Nothing Then
                 fs.Close()
@@ -279,9 +279,9 @@ Public Class Restore
         While True
             ' Read may return fewer bytes than asked. Only 0 means the end. VB array bounds are
             ' inclusive, so buffer.Length is 32769.
-            Dim numBytesToRead As Integer = srcStream.Read(buffer, 0, buffer.Length)
-            If numBytesToRead = 0 Then Exit While ' EOF
-            dstStream.Write(buffer, 0, numBytesToRead)
+            Dim intBytesRead As Integer = srcStream.Read(buffer, 0, buffer.Length)
+            If intBytesRead = 0 Then Exit While ' EOF
+            dstStream.Write(buffer, 0, intBytesRead)
         End While
         dstStream.Flush()
     End Sub
