@@ -18,7 +18,7 @@ Partial Public Class SetupWizard
     ''' not yet in the tree. Returns False as soon as any level has no node.
     ''' </summary>
     Private Function SelectPathInTree(ByVal path As String) As Boolean
-        Dim intTemp As Int32
+        Dim intPart As Int32
         Dim oNode, oRootNode As Infragistics.Win.UltraWinTree.UltraTreeNode
         oNode = Me.UltraTree1.GetNodeByKey(path.ToLower)
 
@@ -37,11 +37,11 @@ Partial Public Class SetupWizard
         If oRootNode Is Nothing Then Return False
         Dim strPath As String = arrPath(0)
 
-        For intTemp = 1 To arrPath.Length - 1
+        For intPart = 1 To arrPath.Length - 1
             ' The next level's key is looked up only after this call for the current node, so the
             ' order of these steps matters.
             LoadTreeNodes(oRootNode, True, False)
-            strPath &= "\" & arrPath(intTemp)
+            strPath &= "\" & arrPath(intPart)
             oRootNode = Me.UltraTree1.GetNodeByKey(strPath.ToLower)
             If oRootNode Is Nothing Then Return False
         Next
@@ -112,9 +112,9 @@ End Class
     ''' Location value, then copies it there as Config.xml. Any error is ignored, so this step never
     ''' fails the install.
     ''' </summary>
-    Private Sub abc()
+    Private Sub RestoreConfigFile()
 
-        Dim blnOldController As Boolean = False
+        Dim blnUseCurrentUser As Boolean = False
         Dim objRegKey As RegistryKey
         Dim ex As Exception
 
@@ -127,23 +127,23 @@ End Class
             strFolder = CStr(objRegKey.GetValue("Location"))
             strFolder &= "\"
         Catch ex
-            blnOldController = True
+            blnUseCurrentUser = True
         End Try
 
         Try
 
-            If blnOldController = True Then
+            If blnUseCurrentUser = True Then
                 objRegKey = Registry.CurrentUser.OpenSubKey("Software\RCMS", True)
                 strFolder = CStr(objRegKey.GetValue("Location"))
                 strFolder &= "\"
             End If
 
-            Dim strUserFolder As String
-            strUserFolder = Environment.GetFolderPath(Environment.SpecialFolder.System)
-            strUserFolder &= "\"
+            Dim strSystemFolder As String
+            strSystemFolder = Environment.GetFolderPath(Environment.SpecialFolder.System)
+            strSystemFolder &= "\"
 
-            If File.Exists((strUserFolder & "rms_config.xml")) Then
-                File.Move(strUserFolder & "rms_config.xml", strFolder & "rms_config.xml")
+            If File.Exists((strSystemFolder & "rms_config.xml")) Then
+                File.Move(strSystemFolder & "rms_config.xml", strFolder & "rms_config.xml")
                 File.Copy(strFolder & "rms_config.xml", strFolder & "Config.xml", True)
             End If
 
@@ -152,12 +152,12 @@ End Class
 
     End Sub
     ''' <summary>
-    ''' Does the reverse of abc: copies Config.xml to rms_config.xml and moves that file into the
-    ''' Windows system folder.
+    ''' Does the reverse of RestoreConfigFile: copies Config.xml to rms_config.xml and moves that
+    ''' file into the Windows system folder.
     ''' </summary>
-    Private Sub bcd()
+    Private Sub KeepConfigFile()
 
-        Dim blnOldController As Boolean = False
+        Dim blnUseCurrentUser As Boolean = False
         Dim objRegKey As RegistryKey
         Dim ex As Exception
         Dim strFolder As String
@@ -168,11 +168,11 @@ End Class
             strFolder &= "\"
 
         Catch ex
-            blnOldController = True
+            blnUseCurrentUser = True
         End Try
 
         Try
-            If blnOldController = True Then
+            If blnUseCurrentUser = True Then
                 objRegKey = Registry.CurrentUser.OpenSubKey("Software\RCMS", True)
                 strFolder = CStr(objRegKey.GetValue("Location"))
                 strFolder &= "\"
@@ -181,13 +181,13 @@ End Class
             If File.Exists((strFolder & "Config.xml")) Then
                 File.Copy(strFolder & "Config.xml", strFolder & "rms_config.xml", True)
 
-                Dim strUserFolder As String
-                strUserFolder = Environment.GetFolderPath(Environment.SpecialFolder.System)
-                strUserFolder &= "\"
+                Dim strSystemFolder As String
+                strSystemFolder = Environment.GetFolderPath(Environment.SpecialFolder.System)
+                strSystemFolder &= "\"
 
                 ' The move fails if rms_config.xml already exists in the system folder, and that
                 ' error is ignored like every other one here.
-                File.Move(strFolder & "rms_config.xml", strUserFolder & "rms_config.xml")
+                File.Move(strFolder & "rms_config.xml", strSystemFolder & "rms_config.xml")
             End If
 
         Catch ex
@@ -198,7 +198,7 @@ End Class
     Public Overrides Sub Install(ByVal stateSaver As IDictionary)
         MyBase.Install(stateSaver)
 
-        abc()
+        RestoreConfigFile()
 
     End Sub
 
@@ -208,7 +208,7 @@ End Class
         ' passed in.
         If Not mySavedState Is Nothing Then
 
-            bcd()
+            KeepConfigFile()
 
             MyBase.Uninstall(mySavedState)
 
