@@ -12,7 +12,7 @@ Public Class CallLogInterface
             dbSQLBase.ExecuteNonQuery("INSERT INTO CallLog (AreaCode, PhoneNumber, TelCoName, CallDate, CallTime, CallStatus) " &
                                       "VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
                                       objCallLog.AreaCode, objCallLog.PhoneNumber, objCallLog.TelCoName,
-                                      objCallLog.CallDate.ToString("yyyy-MM-dd HH:mm:ss"), objCallLog.CallTime, CInt(objCallLog.CallStatus))
+                                      objCallLog.CallDate.ToString("yyyy-MM-dd HH:mm:ss"), objCallLog.CallTime, objCallLog.CallStatus)
             Return dbSQLBase.LastInsertId()
         Catch ex As Exception
             Log.LogWrite("CallLogInterface.Add: " & ex.Message)

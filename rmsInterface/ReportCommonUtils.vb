@@ -46,7 +46,7 @@ Public Class ReportCommonUtils
 
     ''' <summary>How the trends figures are summed: SumBy 0 none, below 1 hours/100, 1 day, 7 week, 30 month.</summary>
     Public Shared Function GetSummedBy(ByVal objOptions As TrendsReport) As String
-        Dim decSumBy As Decimal = CDec(objOptions.SumBy)
+        Dim decSumBy As Decimal = objOptions.SumBy
         Select Case decSumBy
             Case 0 : Return "Not summed"
             Case 1 : Return "Summed by day"
