@@ -1,5 +1,5 @@
 ' Stand-in for the ComponentOne FlexGrid control (C1.Win.C1FlexGrid), a bought control that can't be had here.
-' Written from the program's calls only: a grid that holds rows, columns and cell values, draws them with
+' Only what the program calls: a grid that holds rows, columns and cell values, draws them with
 ' fixed header rows, selection and scroll bars, moves its cursor by mouse and keyboard, edits cells in
 ' place, deletes and adds rows, sorts on a header click, merges equal cells, and prints with a preview.
 Imports System.ComponentModel

@@ -1,5 +1,5 @@
 ' Stand-in for the ComponentOne C1PrintPreview control (C1.Win.C1PrintPreview), which can't be
-' had here. Written from its callers (CustomerReport, TrendsReport): a print preview of a C1Report
+' had here. A print preview of a C1Report
 ' document's pages with a toolbar for print, export, paging, zoom and close. Each button
 ' raises PreviewButtonClick first, so the form can handle it (e.Handled) instead.
 Imports System.Drawing.Printing

@@ -1,5 +1,5 @@
 ' Stand-in for the ComponentOne C1PrintDocument component (C1.C1PrintDocument), which can't be
-' had here. Written from its one caller (TableReport.Designer.vb): a PrintDocument whose page
+' had here. As TableReport.Designer.vb uses it: a PrintDocument whose page
 ' settings string ("landscape:...;margins:l,r,t,b;papersize:w,h,...", hundredths of an inch) sets
 ' its default page settings.
 Namespace C1.C1PrintDocument

@@ -1,5 +1,5 @@
 ' Stand-in for the ComponentOne C1Report component (C1.Win.C1Report), which can't be had here.
-' Written from its callers (CustomerReport, TrendsReport): it loads a named report from this
+' It loads a named report from this
 ' project's own plain layout file (src/trends.xml), binds calculated fields to the columns of a
 ' DataView or DataTable, lays the rows out on pages (positions in twips, 1440 per inch), and
 ' prints them through Document, or writes them as plain text or PDF (PDFsharp).

@@ -1,5 +1,5 @@
 ' Stand-in for the bought Infragistics controls' shared types (appearance, value lists, settings enums).
-' Only what the program's own files use; written from those callers.
+' Only what the program's own files use.
 Namespace Infragistics.Win
 
     Public Enum DefaultableBoolean
