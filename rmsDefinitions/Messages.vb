@@ -2,11 +2,11 @@
 
 Public Module Messages
     Public Enum IDs
-        TitleAuto881 = 881
-        TitleAuto882 = 882
-        TitleAuto883 = 883
-        TitleAuto903 = 903
-        TitleAuto908 = 908
+        JoinFixedTables = 881
+        OverJoinCapacity = 882
+        OverMaxCapacity = 883
+        SelectTablesTitle = 903
+        TablesInUse = 908
     End Enum
 
     Private ReadOnly mTexts As New Dictionary(Of Integer, String) From {

@@ -183,7 +183,7 @@ Public Class TablesSelect
         ' is applied again here.
         m_Picture.BackColor = Me.BackColor
         'Set the form caption to what it should be
-        Me.Text = Messages.GetString(Messages.IDs.TitleAuto903)
+        Me.Text = Messages.GetString(Messages.IDs.SelectTablesTitle)
 
         'Show the new map/menu
         picCanvas.Invalidate()
@@ -527,7 +527,7 @@ Public Class TablesSelect
 
         'has the user selected more than one fixed table
         If intFixedCount > 1 Then
-            intChoice = Messages.ShowQuestion(Messages.IDs.TitleAuto881)
+            intChoice = Messages.ShowQuestion(Messages.IDs.JoinFixedTables)
             If intChoice = MsgBoxResult.No Then
                 Return False
             End If
@@ -540,7 +540,7 @@ Public Class TablesSelect
             ' to proceed.
 
             If Me.mintMaxCapacity < mintGroupSize Then
-                intChoice = Messages.ShowQuestion(Messages.IDs.TitleAuto883)
+                intChoice = Messages.ShowQuestion(Messages.IDs.OverMaxCapacity)
                 If intChoice = vbNo Then
                     Return False
                 End If
@@ -550,7 +550,7 @@ Public Class TablesSelect
             ' of the selected tables then ask the user if they want 
             ' to proceed.
             If Me.CalculateJoinCapacity < mintGroupSize Then
-                intChoice = Messages.ShowQuestion(Messages.IDs.TitleAuto882)
+                intChoice = Messages.ShowQuestion(Messages.IDs.OverJoinCapacity)
                 If intChoice = vbNo Then
                     Return False
                 End If
@@ -580,7 +580,7 @@ Public Class TablesSelect
             ' Drops the trailing ", ", so "T1, T2, " becomes "T1, T2". This runs only when at
             ' least one match was appended.
             strMsg = strMsg.Substring(0, strMsg.Length - 2)
-            intChoice = Messages.ShowQuestion(Messages.IDs.TitleAuto908, strMsg)
+            intChoice = Messages.ShowQuestion(Messages.IDs.TablesInUse, strMsg)
             If intChoice = vbNo Then
                 Return False
             End If
