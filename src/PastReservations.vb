@@ -648,7 +648,7 @@ Public Class PastReservations
                 ' If the area code is the wrong length then show warning
                 If objMsg = rmsDefinitions.MessagesBase.Reservation.INVALID_AREA_CODE_LENGTH Then
                     strParameter = CType(objOptions.DefaultAreaCodeLength(), String)
-                    intReply = rmsDefinitions.Messages.ShowQuestion(782, strParameter)
+                    intReply = rmsDefinitions.Messages.ShowQuestion(rmsDefinitions.MessagesBase.Reservation.INVALID_AREA_CODE_LENGTH, strParameter)
                     If intReply = MsgBoxResult.No Then
                         Return False
                     End If
@@ -656,14 +656,14 @@ Public Class PastReservations
                 ElseIf objMsg = rmsDefinitions.MessagesBase.Reservation.INVALID_PHONE_NUMBER_LENGTH Then
                     ' If the phone number is the wrong length then show warning
                     strParameter = CStr(objOptions.DefaultTelephoneLength())
-                    intReply = rmsDefinitions.Messages.ShowQuestion(794, strParameter)
+                    intReply = rmsDefinitions.Messages.ShowQuestion(rmsDefinitions.MessagesBase.Reservation.INVALID_PHONE_NUMBER_LENGTH, strParameter)
                     If intReply = MsgBoxResult.No Then
                         Return False
                     End If
 
                 ElseIf objMsg = rmsDefinitions.MessagesBase.Reservation.MISSING_CUSTOMER Then
                     ' Handle missing customer
-                    intReply = rmsDefinitions.Messages.ShowQuestion(789)
+                    intReply = rmsDefinitions.Messages.ShowQuestion(rmsDefinitions.MessagesBase.Reservation.MISSING_CUSTOMER)
                     If intReply = MsgBoxResult.No Then
                         Return False
                     End If
@@ -812,7 +812,7 @@ Public Class PastReservations
                 ' Each warning asks the user in turn. No stops the save; Yes moves on to the next
                 ' warning.
                 If objMsg = rmsDefinitions.MessagesBase.Reservation.RESERVATION_WARNING_NOTIFY_ANYWAY Then
-                    lngResponse = Messages.ShowQuestion(778)
+                    lngResponse = Messages.ShowQuestion(rmsDefinitions.MessagesBase.Reservation.RESERVATION_WARNING_NOTIFY_ANYWAY)
                     If lngResponse = MsgBoxResult.No Then
                         Return False
                     End If
@@ -820,7 +820,7 @@ Public Class PastReservations
 
                 ElseIf objMsg = rmsDefinitions.MessagesBase.Reservation.PAST_RESERVATION_STATE_ARRIVAL Then
                     ' Handle PAST_RESERVATION_STATE_ARRIVAL
-                    lngResponse = Messages.ShowQuestion(790)
+                    lngResponse = Messages.ShowQuestion(rmsDefinitions.MessagesBase.Reservation.PAST_RESERVATION_STATE_ARRIVAL)
                     If lngResponse = MsgBoxResult.No Then
                         Return False
                     End If
