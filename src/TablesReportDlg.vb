@@ -206,7 +206,6 @@ Public Partial Class TablesReportDlg
 
         Dim dtbReportData As New DataTable
 
-        rmsInterface.TableMapInterface.GetArrayList()
         dtbReportData.Columns.Add(New DataColumn("ReservationDate", GetType(System.DateTime))) 'Date
         dtbReportData.Columns.Add(New DataColumn("ReservationTime", GetType(Integer))) 'Time
         dtbReportData.Columns.Add(New DataColumn("ReservationTimeDisplay", GetType(String))) 'Time
