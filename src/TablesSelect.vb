@@ -316,15 +316,15 @@ Public Class TablesSelect
             ' we will begin creating the tooltip text for each 
             ' table group.
             Dim strMsg As String = ""
-            strMsg = strMsg & "TABLE INFORMATION:" & Chr(13) & Chr(10)
+            strMsg = strMsg & "TABLE INFORMATION:" & vbCrLf
 
             '====================================================================== Table Time
-            strMsg = strMsg & "Reservation Time: " & CommonUtils.FormatReservationTime(drawMouseOver.ResTime) & Chr(13) & Chr(10)
+            strMsg = strMsg & "Reservation Time: " & CommonUtils.FormatReservationTime(drawMouseOver.ResTime) & vbCrLf
             '====================================================================== Group Size
-            strMsg = strMsg & "Group Size: " & drawMouseOver.ResGroupSize.ToString() & Chr(13) & Chr(10)
+            strMsg = strMsg & "Group Size: " & drawMouseOver.ResGroupSize.ToString() & vbCrLf
             '====================================================================== Reservation Name
-            strMsg = strMsg & "Name: " & Chr(13) & Chr(10)
-            strMsg = strMsg & "     " & drawMouseOver.ResLastName & ", " & drawMouseOver.ResFirstName & Chr(13) & Chr(10)
+            strMsg = strMsg & "Name: " & vbCrLf
+            strMsg = strMsg & "     " & drawMouseOver.ResLastName & ", " & drawMouseOver.ResFirstName & vbCrLf
 
             'SHOW THE TOOL TIP
             Dim rectWorkingArea As Rectangle = Screen.PrimaryScreen.WorkingArea
