@@ -419,7 +419,6 @@ Partial Public Class SetupWizard
 
 	Private Function ValidateHours() As Boolean
 		Dim blnResult As Boolean
-		Dim intReturn As MsgBoxResult
 
 		Dim intErrorCode As Integer
 		Dim strWhichDay As String
@@ -658,7 +657,6 @@ Partial Public Class SetupWizard
 		' Load files and subdirectories beneath this node.
 		' Set loadDirectories to True to load directories.
 		' Set loadFiles to True to load files.
-		Dim node As Infragistics.Win.UltraWinTree.UltraTreeNode
 		Dim childNode As Infragistics.Win.UltraWinTree.UltraTreeNode
 		Dim deleteNode As Infragistics.Win.UltraWinTree.UltraTreeNode
 		Dim node_name As String
